@@ -1,0 +1,6 @@
+Partial Class FrmEinstellungen
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents ColorDialog As System.Windows.Forms.ColorDialog
+
+End Class

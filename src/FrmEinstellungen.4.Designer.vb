@@ -1,0 +1,4 @@
+Partial Class FrmEinstellungen
+    Inherits System.Windows.Forms.Form
+
+End Class

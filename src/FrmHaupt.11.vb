@@ -1,0 +1,400 @@
+Imports System.ComponentModel
+Imports System.IO
+Imports System.Threading
+Imports Excel = Microsoft.Office.Interop.Excel
+Imports Engine_PCDLRN
+Imports System.Linq
+
+Partial Public Class FrmHaupt
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents TimerAfterPCDMISStart As System.Windows.Forms.Timer
+    Public WithEvents TimerCloseProcess As System.Windows.Forms.Timer
+
+    Private Sub Tbx_ReihenRichtungAnzahlDerVersaetze_TextChanged(sender As Object, e As System.EventArgs) Handles tbx_ReihenRichtungAnzahlDerVersaetze.TextChanged
+        Try
+            If LaufvariablenPalettenlauf IsNot Nothing Then
+                If LaufvariablenPalettenlauf.Length > 0 Then
+                    ' When run variables are loaded, one change is let through unchecked, and the
+                    ' flag is reset so that only this single pass is skipped.
+                    If WennPrueffungAus = True Then
+                        WennPrueffungAus = False
+                        Exit Sub
+                    End If
+                End If
+            End If
+
+            With tbx_ReihenRichtungAnzahlDerVersaetze
+                'Nur Zahlen, keine Buchstaben, Sonderzeichen, etc.
+                If IsNumeric(.Text) = False Then
+                    ' Writing .Text raises TextChanged again, which then checks the value 1. The
+                    ' Exit Sub keeps this pass from going on with the rejected text.
+                    .Text = 1
+                    Exit Sub
+                Else
+                    TextDurchsuchen(tbx_ReihenRichtungAnzahlDerVersaetze)
+                    ' CLng rounds to a whole number, e.g. 2.6 becomes 3. Writing the rounded value
+                    ' raises TextChanged again, so the rest of the checks run on that next pass.
+                    If CLng(.Text) / 1 <> .Text Then
+                        .Text = CLng(.Text) / 1
+                        Exit Sub
+                    End If
+
+                    If lbl_AusgewaehltesProgramm.Text.Contains("\") = True Then
+
+                        ' Zero rows becomes 1. A single row hides the row offset because with one
+                        ' row it does not apply.
+                        Select Case CInt(sender.text)
+                            Case 0
+                                .Text = 1
+                            Case 1 'Bei Einzelprogrammen in Plätze je Spannplatz 1 (Reihe) =  Offset Reihe muss 0 sein
+                                tbx_ReihenRichtungOffset.Visible = False
+                            Case Else
+                                tbx_ReihenRichtungOffset.Visible = True
+                        End Select
+
+                    End If
+                    .Refresh()
+
+                End If
+            End With
+            ' Clearing the run variables makes later changes to this box go through the full check
+            ' and no longer hit the skip above.
+            LaufvariablenPalettenlauf = New String(, ) {}
+
+            If APPSetting.APP_Open = True Then
+                'Anzahl der Teile muss angezeigt werden
+                tbx_AnzahlDerTeile.Text = PartsCount()
+                tbx_AktuellerLauf.Text = 1
+
+                APPSetting.ReihenRichtungAnzahlDerVersaetze = CInt(tbx_ReihenRichtungAnzahlDerVersaetze.Text)
+                tbx_ReihenRichtungAnzahlDerVersaetze.Focus()
+
+                With dgvFictureAssignment
+                    If .Visible = True Then
+                        .Visible = False
+                        CreateFictureAssignmentDGV()
+                        ' While the grid is shown, it is rebuilt and the release list file is
+                        ' deleted, so SetSettings("New") starts without old place states. The grid
+                        ' stays hidden during the rebuild.
+                        If System.IO.File.Exists(APPSetting.FolderAlleUserEinstellungen & "ForTestReleasedList.ini") Then
+                            Kill(APPSetting.FolderAlleUserEinstellungen & "ForTestReleasedList.ini")
+                        End If
+                        SetSettings("New")
+                        SizeRowsColsFictureAssignment()
+                        .Visible = True
+                    Else
+                        'Anzahl Reihen schreiben 
+                        If System.IO.File.Exists(APPSetting.FolderAlleUserEinstellungen & "ForTestReleasedList.ini") Then
+                            ' Without a visible grid, only the row count in an existing release
+                            ' list is updated. No new file is created here.
+                            IniWrite("Settings", "RowCount", tbx_ReihenRichtungAnzahlDerVersaetze.Text, APPSetting.FolderAlleUserEinstellungen & "ForTestReleasedList.ini")
+                        End If
+                    End If
+                End With
+
+            End If
+
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+
+    Private Sub Tbx_SpannplatzRichtungOffset_TextChanged(sender As Object, e As EventArgs) Handles tbx_SpannplatzRichtungOffset.TextChanged
+        Try
+            With tbx_SpannplatzRichtungOffset
+                If IsNumeric(.Text) = False Then
+                    .Text = 0
+                    Exit Sub
+                Else
+                    ' TextDurchsuchen runs only on text that IsNumeric has accepted. Non-numeric
+                    ' text is replaced by 0 first.
+                    TextDurchsuchen(tbx_SpannplatzRichtungOffset)
+                    tbx_SpannplatzRichtungOffset.Focus()
+                End If
+            End With
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+
+    Private Sub Tbx_AktuellerLauf_TextChanged(sender As Object, e As EventArgs) Handles tbx_AktuellerLauf.TextChanged
+        Try
+            With tbx_AktuellerLauf
+
+                'Nur Zahlen, keine Buchstaben, Sonderzeichen, etc.
+                If IsNumeric(.Text) = False Then
+                    .Text = 1
+                    Exit Sub
+                Else
+                    TextDurchsuchen(tbx_AktuellerLauf)
+                    If CLng(.Text) / 1 <> .Text Then
+                        .Text = CLng(.Text) / 1
+                        Exit Sub
+                    End If
+
+                    If APPSetting.APP_Open = True Then
+                        Dim Anzahl As Integer = CInt(tbx_SpannplatzRichtungAnzahlDerVersaetze.Text * tbx_ReihenRichtungAnzahlDerVersaetze.Text)
+                        ' The late-bound comparison is numeric, so the current run is capped at
+                        ' places times rows, e.g. 3 x 4 = 12.
+                        If Not sender.text > Anzahl Then
+                            ' The parts handler is detached so this write does not run its
+                            ' clamping and StatusFixturePlaces. It is attached again right after.
+                            RemoveHandler tbx_AnzahlDerTeile.TextChanged, AddressOf Tbx_AnzahlDerTeile_TextChanged
+
+                            'Anzahl der Teile muss angezeigt werden
+                            tbx_AnzahlDerTeile.Text = PartsCount()
+
+                            AddHandler tbx_AnzahlDerTeile.TextChanged, AddressOf Tbx_AnzahlDerTeile_TextChanged
+                        Else
+
+                            tbx_AktuellerLauf.Text = Anzahl
+                        End If
+
+                        ' A current run of 0 is not allowed; runs count from 1.
+                        If sender.text = 0 Then
+                            tbx_AktuellerLauf.Text = 1
+                        End If
+                        If MessauftragLaeuft = False Then
+                            StatusFixturePlaces()
+                        End If
+
+                        APPSetting.StartPlatz = tbx_AktuellerLauf.Text
+                        .Refresh()
+                        .Focus()
+                    End If
+                End If
+            End With
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+
+    Private Sub Tbx_AnzahlDerTeile_TextChanged(sender As Object, e As EventArgs) Handles tbx_AnzahlDerTeile.TextChanged
+        Try
+            With tbx_AnzahlDerTeile
+
+                'Nur Zahlen, keine Buchstaben, Sonderzeichen, etc.
+                If IsNumeric(.Text) = False Then
+                    .Text = 1
+                    Exit Sub
+                Else
+                    TextDurchsuchen(tbx_AnzahlDerTeile)
+                    If CLng(.Text) / 1 <> .Text Then
+                        .Text = CLng(.Text) / 1
+                        Exit Sub
+                    End If
+
+
+                    If APPSetting.APP_Open = True Then
+
+                        Dim AnzahlTeile As Integer = PartsCount()
+
+                        ' The part count is capped at the places still left. When PartsCount gives
+                        ' less than 1, the entered value is kept.
+                        If sender.text > AnzahlTeile Then
+                            If AnzahlTeile >= 1 Then
+                                .Text = AnzahlTeile
+                            Else
+                                .Text = sender.text
+                            End If
+                        End If
+
+
+                        ' A part count of 0 means all remaining places.
+                        If sender.text = 0 Then
+                            tbx_AnzahlDerTeile.Text = AnzahlTeile
+                        End If
+
+                        If MessauftragLaeuft = False Then
+                            StatusFixturePlaces()
+                        End If
+
+                        tbx_AnzahlDerTeile.Refresh()
+                        tbx_AnzahlDerTeile.Focus()
+                    End If
+                End If
+            End With
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Remaining parts = places x rows - current run + 1, e.g. 3 x 4 - 5 + 1 = 8. Val reads only
+    ''' the leading digits. The result is 0 or less when the current run is past the last place, and
+    ''' 0 is returned on an exception.
+    ''' </summary>
+    Private Function PartsCount() As Integer
+        Try
+            Dim Platzes As Integer = Val(tbx_SpannplatzRichtungAnzahlDerVersaetze.Text)
+            Dim Reihen As Integer = Val(tbx_ReihenRichtungAnzahlDerVersaetze.Text)
+            Dim aktLaeuft As Integer = Val(tbx_AktuellerLauf.Text)
+            'aktueller Lauf wird nicht abgezogen, also ist es immer mindestens 1 ( oder 0)
+            Dim PartsCounter As Integer = Platzes * Reihen - aktLaeuft + 1
+
+            Return PartsCounter
+        Catch
+
+        End Try
+        Return 0
+    End Function
+
+    Private Sub Tbx_ReihenRichtungOffset_TextChanged(sender As Object, e As EventArgs) Handles tbx_ReihenRichtungOffset.TextChanged
+        Try
+            With tbx_ReihenRichtungOffset
+                If IsNumeric(.Text) = False Then
+                    .Text = 0
+                    Exit Sub
+                Else
+                    TextDurchsuchen(tbx_ReihenRichtungOffset)
+                    .Focus()
+                End If
+            End With
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+    Private Sub Tbx_StartOffsetX_TextChanged(sender As Object, e As EventArgs) Handles tbx_StartOffsetX.TextChanged
+        Try
+            With tbx_StartOffsetX
+                ' A lone "-" must be tested first because IsNumeric rejects it. Without this case,
+                ' starting a negative offset would reset the box to 0. The "-" is not stored in
+                ' the settings.
+                Select Case True
+                    Case .Text = "-"
+                        .Focus()
+                    Case IsNumeric(.Text) = True
+                        APPSetting.StartOffsetX = CDbl(.Text)
+                        .Focus()
+                    Case IsNumeric(.Text) = False
+                        .Text = 0
+                End Select
+            End With
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+
+        End Try
+
+    End Sub
+    Private Sub Tbx_StartOffsetY_TextChanged(sender As Object, e As EventArgs) Handles tbx_StartOffsetY.TextChanged
+        Try
+            With tbx_StartOffsetY
+                Select Case True
+                    Case .Text = "-"
+                        .Focus()
+                    Case IsNumeric(.Text) = True
+                        APPSetting.StartOffsetY = CDbl(.Text)
+                        .Focus()
+                    Case IsNumeric(.Text) = False
+                        .Text = 0
+                End Select
+            End With
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+
+        End Try
+    End Sub
+    Private Sub Tbx_StartOffsetZ_TextChanged(sender As Object, e As EventArgs) Handles tbx_StartOffsetZ.TextChanged
+        Try
+            With tbx_StartOffsetZ
+                Select Case True
+                    Case .Text = "-"
+                        .Focus()
+                    Case IsNumeric(.Text) = True
+                        APPSetting.StartOffsetZ = CDbl(.Text)
+                        .Focus()
+                    Case IsNumeric(.Text) = False
+                        .Text = 0
+                End Select
+            End With
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The timer is stopped first so the close and restart run only once per start.
+    ''' </summary>
+    Private Sub TimerCloseProcess_Tick(sender As Object, e As EventArgs) Handles TimerCloseProcess.Tick
+        Try
+            If Me.InvokeRequired = True Then
+                Me.Invoke(Sub() TimerCloseProcess.Stop())
+            Else
+                TimerCloseProcess.Stop()
+            End If
+            Dim p As New Engine_PCDLRN.PCDMIS
+            Dim t As Boolean = p.ClosePCDMISProces(APPSetting.FolderAlleUserEinstellungen, PCD.App)
+            ' RunWorkerAsync throws while the worker is still busy. The catch then stops the timer
+            ' and writes the stack trace.
+            AsyncWorker.RunWorkerAsync()
+        Catch ex As Exception
+            TimerCloseProcess.Stop()
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+    Private Sub AsyncWorker_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles AsyncWorker.DoWork
+        Try
+            AsyncWorker.CancelAsync()
+
+            Dim m As New Engine_PCDLRN.PCDMIS
+            Dim Version As String = m.ConvertPCDMISVersionStringToVersion(APPSetting.FolderAlleUserEinstellungen, m.GetLastUsedPCDMISVersion(APPSetting.FolderAlleEinstellungen, True))
+            PCD.App = m.StartPCDMISProces(APPSetting.FolderAlleUserEinstellungen, Not APPSetting.PCDMIS_Unsichtbar, Version, True)
+
+            If Not PCD.App Is Nothing Then
+                PCD.App.WaitUntilReady(300)
+                PCD.Parts = PCD.App.PartPrograms
+                PCD.App.Visible = Not APPSetting.PCDMIS_Unsichtbar
+            End If
+
+            ' The wait time is at least 1 second. It is turned into milliseconds below, e.g. 5
+            ' becomes 5000.
+            If APPSetting.WaitTimeOnStartPCDMIS <= 0 Then
+                APPSetting.WaitTimeOnStartPCDMIS = 1
+            End If
+
+            ' DoWork runs off the UI thread, so the wait form and the timer are only touched
+            ' through Invoke.
+            If Me.InvokeRequired Then
+                Me.Invoke(Sub()
+                              FrmWarten.Close()
+                              TimerAfterPCDMISStart.Interval = APPSetting.WaitTimeOnStartPCDMIS * 1000
+                              TimerAfterPCDMISStart.Start()
+                          End Sub)
+            Else
+                FrmWarten.Close()
+                TimerAfterPCDMISStart.Interval = APPSetting.WaitTimeOnStartPCDMIS * 1000
+                TimerAfterPCDMISStart.Start()
+
+            End If
+
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+
+
+    Private Sub GetPalletPlaces()
+        Try
+            ' Missing keys count as 1 row, 1 column and released, so places without a status entry
+            ' are added. Places are numbered 1 to rows x columns. An exception ends the loop and
+            ' keeps the places added so far.
+            Dim Rows As Integer = IniRead("Settings", "RowCount", "1", APPSetting.FolderAlleUserEinstellungen & "ForTestReleasedList.ini")
+            Dim Cols As Integer = IniRead("Settings", "ColumnCount", "1", APPSetting.FolderAlleUserEinstellungen & "ForTestReleasedList.ini")
+            Dim Places As Integer = Rows * Cols
+
+            For i As Integer = 1 To Places
+                Dim Status As String = IniRead("ReleaseStatus", i, True, APPSetting.FolderAlleUserEinstellungen & "ForTestReleasedList.ini")
+                If CBool(Status) Then
+                    PalletPlaces.Add(i)
+                End If
+            Next
+
+        Catch
+
+        End Try
+    End Sub
+
+End Class

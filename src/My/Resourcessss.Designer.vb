@@ -1,0 +1,5 @@
+Namespace My
+
+    Friend Class Resourcessss
+    End Class
+End Namespace

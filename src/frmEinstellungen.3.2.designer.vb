@@ -1,0 +1,6 @@
+Partial Class frmEinstellungen
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents grpVariablen As System.Windows.Forms.GroupBox
+
+End Class

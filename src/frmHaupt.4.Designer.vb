@@ -1,0 +1,4 @@
+Partial Class frmHaupt
+    Inherits System.Windows.Forms.Form
+
+End Class
