@@ -4,14 +4,14 @@ Public Class FrmBeimPPAbbruch
 
     Private Sub Frm_BeimPPAbbruch_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
-            Me.Text = Languege.PPAbbruch.Item(1)
+            Me.Text = Languege.PPAbbruch(1)
 
-            grp_Abbruchkriterium.Text = Languege.PPAbbruch.Item(2)
-            but_NeuStarten.Text = Languege.PPAbbruch.Item(3)
-            but_NaechstesPPAusfuehren.Text = Languege.PPAbbruch.Item(4)
-            but_MessungAbbrechen.Text = Languege.PPAbbruch.Item(5)
-            OK_Button.Text = Languege.PPAbbruch.Item(6)
-            LblProbeToSecurePosition.Text = Languege.PPAbbruch.Item(7)
+            grp_Abbruchkriterium.Text = Languege.PPAbbruch(2)
+            but_NeuStarten.Text = Languege.PPAbbruch(3)
+            but_NaechstesPPAusfuehren.Text = Languege.PPAbbruch(4)
+            but_MessungAbbrechen.Text = Languege.PPAbbruch(5)
+            OK_Button.Text = Languege.PPAbbruch(6)
+            LblProbeToSecurePosition.Text = Languege.PPAbbruch(7)
 
             With FrmHaupt.dgvMessauftragMehrfachlauf
                 Select Case APPSetting.Lauftyp
@@ -110,7 +110,7 @@ Public Class FrmBeimPPAbbruch
                         Case "Palettenlauf"
                             ' Marks the current pallet place as blocked and stores its release
                             ' status as False.
-                            Dim tmpRowCol = CurMeasurePlaceRowCol(APPSetting.AktuellerLaufPalette)
+                            Dim tmpRowCol = FrmHaupt.MyMeasurePlaceRowCol(APPSetting.AktuellerLaufPalette)
                             FrmHaupt.SetPictureInFictureBox(tmpRowCol.Row, tmpRowCol.Col, "BlockedForMeasure")
                             IniWrite("ReleaseStatus", APPSetting.AktuellerLaufPalette, False, APPSetting.FolderAlleUserEinstellungen & "ForTestReleasedList.ini")
                             If PalletPlaces?.Count > 0 Then

@@ -349,7 +349,7 @@ Partial Public Class FrmEinstellungen
         AktuellerWert = CInt(DefaultValue)
     End Function
 
-    Private Sub Frm_Einstellungen_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs)
+    Private Sub Frm_Einstellungen_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
         Try
 
             ' Reactivates barcode file reading only if reading is not started by hand, last-status

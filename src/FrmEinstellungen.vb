@@ -1,7 +1,7 @@
 Partial Public Class FrmEinstellungen
     Inherits System.Windows.Forms.Form
 
-    Private Sub Frm_Einstellungen_Load(sender As Object, e As EventArgs)
+    Private Sub Frm_Einstellungen_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
             ' Set while the dialog fills its controls and cleared at the end of a successful load.
             ListeWirdGeladen = True

@@ -13,13 +13,13 @@ Partial Public Class FrmHaupt
                 ' Add-ons run before the tab-specific lookup below, so the lookup sees whatever
                 ' state they leave behind.
                 RunAddOns(APPSetting.UseAddOns.UseAddOnAfterReceivedDataFromBarCodeReaderForTextBox.Use, APPSetting.UseAddOns.UseAddOnAfterReceivedDataFromBarCodeReader.ListOfUsedMethod,
-                          Languege.KommentareFuerMSGBOX.Item(97), "After received data from barcode reader for the text box")
+                          Languege.KommentareFuerMSGBOX(97), "After received data from barcode reader for the text box")
                 AddOnIsRunning = False
                 ' The tab is found by its caption text. The captions must equal these language
                 ' entries, or no case matches and a scan starts nothing.
                 Select Case RegisterKarten.TabPages(RegisterKarten.SelectedIndex).Text
 
-                    Case Languege.Registerkarten.Item(1) 'Einzellauf
+                    Case Languege.Registerkarten(1) 'Einzellauf
                         For Zeile As Integer = 0 To dgvMessauftragEinzell.RowCount - 1
                             dgvMessauftragEinzell.Rows(Zeile).DefaultCellStyle.BackColor = Color.FromArgb(31, 56, 63)
                             ' The fore colour is the lock flag. It is read back at the blocked
@@ -100,7 +100,7 @@ Partial Public Class FrmHaupt
                             End If
                         End If
 
-                    Case Languege.Registerkarten.Item(2) 'Listenübersicht
+                    Case Languege.Registerkarten(2) 'Listenübersicht
                         If rbt_AnsichtListen.Checked And tbxBarkodeStart.Text <> "" Then
                             ' No list is loaded while the list box is being reset.
                             If Not ListeBoxWirdResetet = True Then
@@ -121,7 +121,7 @@ Partial Public Class FrmHaupt
                             tbxBarkodeStart.Text = ""
                         End If
 
-                    Case Languege.Registerkarten.Item(17)
+                    Case Languege.Registerkarten(17)
 
                         Dim BarcodeZeichen = MyStartBarcodeString()
 
@@ -246,7 +246,7 @@ Partial Public Class FrmHaupt
 
             If APPSetting.MessungMitLokalerProgrammKopie Then
                 If Not IO.Directory.Exists(APPSetting.ProgrammDefaultPath) Then
-                    InfoPathDoesntExist(APPSetting.ProgrammDefaultPath, Languege.Einstellungen.Item(34))
+                    InfoPathDoesntExist(APPSetting.ProgrammDefaultPath, Languege.Einstellungen(34))
                     ' A missing local copy folder switches local copies off in the settings
                     ' object.
                     APPSetting.MessungMitLokalerProgrammKopie = False
@@ -254,7 +254,7 @@ Partial Public Class FrmHaupt
             End If
             If APPSetting.APPEinstellungenPfadWaehlbar Then
                 If Not IO.Directory.Exists(APPSetting.FolderAlleEinstellungen) Then
-                    InfoPathDoesntExist(APPSetting.FolderAlleEinstellungen, Languege.Einstellungen.Item(32))
+                    InfoPathDoesntExist(APPSetting.FolderAlleEinstellungen, Languege.Einstellungen(32))
                     ' A missing settings folder switches the selectable settings path off in the
                     ' settings object.
                     APPSetting.APPEinstellungenPfadWaehlbar = False
@@ -298,13 +298,13 @@ Partial Public Class FrmHaupt
             ' Picture sizes are computed only for the grid of the tab shown at start.
             Select Case RegisterKarten.TabPages(RegisterKarten.SelectedIndex).Text
 
-                Case Languege.Registerkarten.Item(1) 'Einzellauf
+                Case Languege.Registerkarten(1) 'Einzellauf
                     BildGroesseBerechnen(dgvMessauftragEinzell, eGridTabEinzellVon.Einzell)
 
-                Case Languege.Registerkarten.Item(2) 'Listenübersicht
+                Case Languege.Registerkarten(2) 'Listenübersicht
                     BildGroesseBerechnen(dgvMessauftragListen, eGridTabEinzellVon.List)
 
-                Case Languege.Registerkarten.Item(17) 'Palettenlauf
+                Case Languege.Registerkarten(17) 'Palettenlauf
                     BildGroesseBerechnen(dgvMessauftragListenPalettenlauf, eGridTabEinzellVon.ListPall)
 
             End Select

@@ -356,4 +356,46 @@ Partial Public Class FrmHaupt
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Switches the pallet tab between the program settings view (True) and the list of pallet
+    ''' programs (False). The list menus stay available in both views; import is not offered here.
+    ''' </summary>
+    Public Sub AnsichtProgrammeinstellungen(ByVal Anzeigen As Boolean)
+        Try
+            dgvMessauftragListenPalettenlauf.Visible = Not Anzeigen
+            ListeMenu.Visible = Not Anzeigen
+            NeuMenue.Visible = True
+            ListeLadenMenu.Visible = True
+            ListeSpeichernMenu.Visible = True
+            ImportMenu.Visible = False
+            HauptleisteAnzeige()
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Double click on the barcode file menu: only acts when starting by barcode is active. The
+    ''' work (monitoring on/off or one read) happens in TimerCopyBarcodeFromFile_Tick.
+    ''' </summary>
+    Public Sub MenueBarcodeFileReadingActivateDoubleClick() Handles MenueBarcodeFileReadingActivate.DoubleClick
+        Try
+            If APPSetting.StartMitBarCodeActiv = True Then
+                TimerCopyBarcodeFromFile.Start()
+            End If
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The dialog for saving the job lists, reached through the main window. It is the same
+    ''' default instance that the modules use directly.
+    ''' </summary>
+    Public ReadOnly Property frmSpeichernMarkiert As Global.PCDMIS_OI.frmSpeichernMarkiert
+        Get
+            Return My.Forms.frmSpeichernMarkiert
+        End Get
+    End Property
+
 End Class

@@ -1,12 +1,25 @@
 Partial Class frmEinstellungen
     Inherits System.Windows.Forms.Form
 
+    'Das Formular überschreibt den Löschvorgang, um die Komponentenliste zu bereinigen.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
     'REQUIRED BY THE WINDOws FORM DESIGNER
     'IT CAN BE MODIFIED USING THE WINDOws FORM DESIGNER.  
     'DO NOT MODIFY IT USING THE CODE EDITOR.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
 		Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmEinstellungen))
+		Me.components = New System.ComponentModel.Container()
 		Me.but_Uebernehmen = New System.Windows.Forms.Button()
 		Me.but_Abbrechen = New System.Windows.Forms.Button()
 		Me.grb_PCDMIS = New System.Windows.Forms.GroupBox()
@@ -22,9 +35,14 @@ Partial Class frmEinstellungen
 		Me.cbx_Name_1 = New System.Windows.Forms.ComboBox()
 		Me.chk_ProgrammkopieAnlegen = New System.Windows.Forms.CheckBox()
 		Me.chk_Unsichtbar = New System.Windows.Forms.CheckBox()
+		Me.Chk_PcdAutoStart = New System.Windows.Forms.CheckBox()
 		Me.ColorDialog = New System.Windows.Forms.ColorDialog()
 		Me.grb_LaufMehrfach = New System.Windows.Forms.GroupBox()
 		Me.anz_AbgeschlossenMasseOOT = New System.Windows.Forms.PictureBox()
+		Me.anz_AbgeschlossenMasseCrit = New System.Windows.Forms.PictureBox()
+		Me.lbl_PPMessungAbgeschlossenMasseCrit = New System.Windows.Forms.Label()
+		Me.lblWarningLimit = New System.Windows.Forms.Label()
+		Me.tbxWarningLimit = New System.Windows.Forms.TextBox()
 		Me.lbl_PPMessungAbgeschlossenMasseOOT = New System.Windows.Forms.Label()
 		Me.lbl_MessungLaeuft = New System.Windows.Forms.Label()
 		Me.lbl_PPMessungAbgeschlossen = New System.Windows.Forms.Label()
@@ -54,6 +72,8 @@ Partial Class frmEinstellungen
 		Me.chk_APPMinimieren = New System.Windows.Forms.CheckBox()
 		Me.chk_APPImmerVorne = New System.Windows.Forms.CheckBox()
 		Me.ChkProgrammAuswahlSperren = New System.Windows.Forms.CheckBox()
+		Me.LblProgrammeFilternNach = New System.Windows.Forms.Label()
+		Me.CbxProgrammeFilternNach = New System.Windows.Forms.ComboBox()
 		Me.chk_AufBarCodeFokusSetzen = New System.Windows.Forms.CheckBox()
 		Me.chk_BestaetigungBeiPPStartMitBCOhneBestaetigungMehrfachlauf = New System.Windows.Forms.CheckBox()
 		Me.lbl_S2 = New System.Windows.Forms.Label()
@@ -86,16 +106,21 @@ Partial Class frmEinstellungen
 		Me.chkNachEinscannenImmerEinProgrammStartenEinfachlauf = New System.Windows.Forms.CheckBox()
 		Me.chkSaveCloseProgramOptionEverytime = New System.Windows.Forms.CheckBox()
 		Me.chkStartBarcodeReadingByHand = New System.Windows.Forms.CheckBox()
+		Me.chkActivateLastStatus = New System.Windows.Forms.CheckBox()
 		Me.lblBarcodeStartFile = New System.Windows.Forms.Label()
 		Me.butSetFile = New System.Windows.Forms.Button()
 		Me.chkReadBarcodeFromFile = New System.Windows.Forms.CheckBox()
 		Me.chkNachProgrammStartRemotePanelAktivierenEinfachlauf = New System.Windows.Forms.CheckBox()
 		Me.chkBestaetigungBeiPPStartMitBCOhneBestaetigungEinfachlauf = New System.Windows.Forms.CheckBox()
+		Me.LblConfirmMeasSingle = New System.Windows.Forms.Label()
+		Me.chkBestaetigungBeiPPStartManuellOhneBestaetigungEinfachlauf = New System.Windows.Forms.CheckBox()
 		Me.grb_LaufEinzell = New System.Windows.Forms.GroupBox()
 		Me.anz_AbgeschlossenMasseOOTEinzell = New System.Windows.Forms.PictureBox()
 		Me.lbl_PPMessungAbgeschlossenMasseOOTEinzell = New System.Windows.Forms.Label()
 		Me.lbl_PPMessungAbgeschlossenEinzell = New System.Windows.Forms.Label()
 		Me.anz_AbgeschlossenEinzell = New System.Windows.Forms.PictureBox()
+		Me.anz_AbgeschlossenMasseCritEinzel = New System.Windows.Forms.PictureBox()
+		Me.lbl_PPMessungAbgeschlossenMasseCritEinzel = New System.Windows.Forms.Label()
 		Me.tabMehrfachlauf = New System.Windows.Forms.TabPage()
 		Me.grpMehrfachlauf = New System.Windows.Forms.GroupBox()
 		Me.grpVariablen = New System.Windows.Forms.GroupBox()
@@ -105,6 +130,13 @@ Partial Class frmEinstellungen
 		Me.grpStartoptionMehrfachlauf = New System.Windows.Forms.GroupBox()
 		Me.rbtEinstellungenMehrfachlauf = New System.Windows.Forms.RadioButton()
 		Me.rbtListeMehrfachlauf = New System.Windows.Forms.RadioButton()
+		Me.ChkMsgMoveWristMulti = New System.Windows.Forms.CheckBox()
+		Me.LblAttentionMoveWristMulti = New System.Windows.Forms.Label()
+		Me.Chk_OriginAfterAbortMulti = New System.Windows.Forms.CheckBox()
+		Me.GrpAvailableClosingOptionsMulti = New System.Windows.Forms.GroupBox()
+		Me.ChkRestartMulti = New System.Windows.Forms.CheckBox()
+		Me.ChkNextMrMulti = New System.Windows.Forms.CheckBox()
+		Me.ChkAbortMulti = New System.Windows.Forms.CheckBox()
 		Me.tabPalettenlauf = New System.Windows.Forms.TabPage()
 		Me.grpPalettenlauf = New System.Windows.Forms.GroupBox()
 		Me.butProgrammSetzenPalettenlauf = New System.Windows.Forms.Button()
@@ -117,6 +149,51 @@ Partial Class frmEinstellungen
 		Me.rbtListePalettenlauf = New System.Windows.Forms.RadioButton()
 		Me.chk_ParameterEingabemoeglichkeitBeiPalettenlaufSperren = New System.Windows.Forms.CheckBox()
 		Me.chk_BestaetigungBeiPPStartMitBCOhneBestaetigungPalettenlauf = New System.Windows.Forms.CheckBox()
+		Me.LblConfirmMeasPallet = New System.Windows.Forms.Label()
+		Me.chk_BestaetigungBeiPPStartManuellOhneBestaetigungPalettenlauf = New System.Windows.Forms.CheckBox()
+		Me.ChkLoadDefaultValPallet = New System.Windows.Forms.CheckBox()
+		Me.Chk_ShowClampingNumber = New System.Windows.Forms.CheckBox()
+		Me.Chk_OriginAfterAbortPallet = New System.Windows.Forms.CheckBox()
+		Me.ChkMsgMoveWristPallet = New System.Windows.Forms.CheckBox()
+		Me.LblAttentionMoveWristPallet = New System.Windows.Forms.Label()
+		Me.GrpAvailableClosingOptionsPallet = New System.Windows.Forms.GroupBox()
+		Me.ChkRestartPallet = New System.Windows.Forms.CheckBox()
+		Me.ChkNextMrPallet = New System.Windows.Forms.CheckBox()
+		Me.ChkAbortPallet = New System.Windows.Forms.CheckBox()
+		Me.TabAddOns = New System.Windows.Forms.TabPage()
+		Me.GrpUseAddOns = New System.Windows.Forms.GroupBox()
+		Me.chkUseAddOnStartOfOperatorInterface = New System.Windows.Forms.CheckBox()
+		Me.dgvUseAddOnStartOfOperatorInterface = New System.Windows.Forms.DataGridView()
+		Me.DataGridViewTextBoxColumn7 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+		Me.chkUseAddOnBeforeProgramStart = New System.Windows.Forms.CheckBox()
+		Me.dgvUseAddOnBeforeProgramStart = New System.Windows.Forms.DataGridView()
+		Me.DataGridViewTextBoxColumn3 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+		Me.chkUseAddOnBeforeProgramClose = New System.Windows.Forms.CheckBox()
+		Me.dgvUseAddOnBeforeProgramClose = New System.Windows.Forms.DataGridView()
+		Me.DataGridViewTextBoxColumn4 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+		Me.chkUseAddOnIfProgramClosed = New System.Windows.Forms.CheckBox()
+		Me.dgvUseAddOnIfProgramClosed = New System.Windows.Forms.DataGridView()
+		Me.DataGridViewTextBoxColumn5 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+		Me.chkUseAddOnAfterReceivedDataFromBarCodeReader = New System.Windows.Forms.CheckBox()
+		Me.dgvUseAddOnAfterReceivedDataFromBarCodeReader = New System.Windows.Forms.DataGridView()
+		Me.DataGridViewTextBoxColumn1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+		Me.chkUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox = New System.Windows.Forms.CheckBox()
+		Me.dgvUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox = New System.Windows.Forms.DataGridView()
+		Me.DataGridViewTextBoxColumn2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+		Me.chkUseAddOnAfterCreatingFileForSettingsByPalletRun = New System.Windows.Forms.CheckBox()
+		Me.dgvUseAddOnAfterCreatingFileForSettingsByPalletRun = New System.Windows.Forms.DataGridView()
+		Me.DataGridViewTextBoxColumn6 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+		Me.chkUseAddOnAfterPartProgramWasOpen = New System.Windows.Forms.CheckBox()
+		Me.dgvUseAddOnAfterPartProgramWasOpen = New System.Windows.Forms.DataGridView()
+		Me.DataGridViewTextBoxColumn8 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+		Me.ChkUseAddOnAfterClosingOfPictureForm = New System.Windows.Forms.CheckBox()
+		Me.DgvUseAddOnAfterClosingOfPictureForm = New System.Windows.Forms.DataGridView()
+		Me.DataGridViewTextBoxColumn9 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+		Me.chkAplicationRun = New System.Windows.Forms.CheckBox()
+		Me.butApplikationPfadSetzen = New System.Windows.Forms.Button()
+		Me.lblAplicationFullName = New System.Windows.Forms.Label()
+		Me.taskmenu = New System.Windows.Forms.ContextMenuStrip(Me.components)
+		Me.SettingsToolTip = New System.Windows.Forms.ToolTip(Me.components)
 		Me.grb_PCDMIS.SuspendLayout()
 		Me.grb_LaufMehrfach.SuspendLayout()
 		CType(Me.anz_AbgeschlossenMasseOOT, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -124,6 +201,7 @@ Partial Class frmEinstellungen
 		CType(Me.anz_Abgeschlossen, System.ComponentModel.ISupportInitialize).BeginInit()
 		CType(Me.anz_Demarkiert, System.ComponentModel.ISupportInitialize).BeginInit()
 		CType(Me.anz_Markiert, System.ComponentModel.ISupportInitialize).BeginInit()
+		CType(Me.anz_AbgeschlossenMasseCrit, System.ComponentModel.ISupportInitialize).BeginInit()
 		Me.grb_Anwendung.SuspendLayout()
 		Me.grb_Listenpfad.SuspendLayout()
 		Me.grb_ProzesseListe.SuspendLayout()
@@ -135,13 +213,27 @@ Partial Class frmEinstellungen
 		Me.grb_LaufEinzell.SuspendLayout()
 		CType(Me.anz_AbgeschlossenMasseOOTEinzell, System.ComponentModel.ISupportInitialize).BeginInit()
 		CType(Me.anz_AbgeschlossenEinzell, System.ComponentModel.ISupportInitialize).BeginInit()
+		CType(Me.anz_AbgeschlossenMasseCritEinzel, System.ComponentModel.ISupportInitialize).BeginInit()
 		Me.tabMehrfachlauf.SuspendLayout()
 		Me.grpMehrfachlauf.SuspendLayout()
 		Me.grpVariablen.SuspendLayout()
 		Me.grpStartoptionMehrfachlauf.SuspendLayout()
+		Me.GrpAvailableClosingOptionsMulti.SuspendLayout()
 		Me.tabPalettenlauf.SuspendLayout()
 		Me.grpPalettenlauf.SuspendLayout()
 		Me.grpStartoptionPalettenlauf.SuspendLayout()
+		Me.GrpAvailableClosingOptionsPallet.SuspendLayout()
+		Me.TabAddOns.SuspendLayout()
+		Me.GrpUseAddOns.SuspendLayout()
+		CType(Me.dgvUseAddOnStartOfOperatorInterface, System.ComponentModel.ISupportInitialize).BeginInit()
+		CType(Me.dgvUseAddOnBeforeProgramStart, System.ComponentModel.ISupportInitialize).BeginInit()
+		CType(Me.dgvUseAddOnBeforeProgramClose, System.ComponentModel.ISupportInitialize).BeginInit()
+		CType(Me.dgvUseAddOnIfProgramClosed, System.ComponentModel.ISupportInitialize).BeginInit()
+		CType(Me.dgvUseAddOnAfterReceivedDataFromBarCodeReader, System.ComponentModel.ISupportInitialize).BeginInit()
+		CType(Me.dgvUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox, System.ComponentModel.ISupportInitialize).BeginInit()
+		CType(Me.dgvUseAddOnAfterCreatingFileForSettingsByPalletRun, System.ComponentModel.ISupportInitialize).BeginInit()
+		CType(Me.dgvUseAddOnAfterPartProgramWasOpen, System.ComponentModel.ISupportInitialize).BeginInit()
+		CType(Me.DgvUseAddOnAfterClosingOfPictureForm, System.ComponentModel.ISupportInitialize).BeginInit()
 		Me.SuspendLayout()
 		'
 		'but_Uebernehmen
@@ -176,6 +268,7 @@ Partial Class frmEinstellungen
 		Me.grb_PCDMIS.Controls.Add(Me.cbx_Name_1)
 		Me.grb_PCDMIS.Controls.Add(Me.chk_ProgrammkopieAnlegen)
 		Me.grb_PCDMIS.Controls.Add(Me.chk_Unsichtbar)
+		Me.grb_PCDMIS.Controls.Add(Me.Chk_PcdAutoStart)
 		Me.grb_PCDMIS.Location = New System.Drawing.Point(466, 316)
 		Me.grb_PCDMIS.Name = "grb_PCDMIS"
 		Me.grb_PCDMIS.Size = New System.Drawing.Size(454, 187)
@@ -299,6 +392,16 @@ Partial Class frmEinstellungen
 		Me.chk_Unsichtbar.Text = "Unsichtbar"
 		Me.chk_Unsichtbar.UseVisualStyleBackColor = True
 		'
+		'Chk_PcdAutoStart
+		'
+		Me.Chk_PcdAutoStart.AutoSize = True
+		Me.Chk_PcdAutoStart.Location = New System.Drawing.Point(150, 19)
+		Me.Chk_PcdAutoStart.Name = "Chk_PcdAutoStart"
+		Me.Chk_PcdAutoStart.Size = New System.Drawing.Size(110, 18)
+		Me.Chk_PcdAutoStart.TabIndex = 14
+		Me.Chk_PcdAutoStart.Text = "PCDMIS Autostart"
+		Me.Chk_PcdAutoStart.UseVisualStyleBackColor = True
+		'
 		'ColorDialog
 		'
 		Me.ColorDialog.FullOpen = True
@@ -317,6 +420,10 @@ Partial Class frmEinstellungen
 		Me.grb_LaufMehrfach.Controls.Add(Me.anz_Abgeschlossen)
 		Me.grb_LaufMehrfach.Controls.Add(Me.anz_Demarkiert)
 		Me.grb_LaufMehrfach.Controls.Add(Me.anz_Markiert)
+		Me.grb_LaufMehrfach.Controls.Add(Me.anz_AbgeschlossenMasseCrit)
+		Me.grb_LaufMehrfach.Controls.Add(Me.lbl_PPMessungAbgeschlossenMasseCrit)
+		Me.grb_LaufMehrfach.Controls.Add(Me.lblWarningLimit)
+		Me.grb_LaufMehrfach.Controls.Add(Me.tbxWarningLimit)
 		Me.grb_LaufMehrfach.Location = New System.Drawing.Point(6, 249)
 		Me.grb_LaufMehrfach.Name = "grb_LaufMehrfach"
 		Me.grb_LaufMehrfach.Size = New System.Drawing.Size(912, 192)
@@ -424,6 +531,44 @@ Partial Class frmEinstellungen
 		Me.anz_Markiert.TabIndex = 3
 		Me.anz_Markiert.TabStop = False
 		'
+		'anz_AbgeschlossenMasseCrit
+		'
+		Me.anz_AbgeschlossenMasseCrit.Anchor = System.Windows.Forms.AnchorStyles.Top
+		Me.anz_AbgeschlossenMasseCrit.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+		Me.anz_AbgeschlossenMasseCrit.Location = New System.Drawing.Point(843, 68)
+		Me.anz_AbgeschlossenMasseCrit.Name = "anz_AbgeschlossenMasseCrit"
+		Me.anz_AbgeschlossenMasseCrit.Size = New System.Drawing.Size(63, 33)
+		Me.anz_AbgeschlossenMasseCrit.TabIndex = 16
+		Me.anz_AbgeschlossenMasseCrit.TabStop = False
+		'
+		'lbl_PPMessungAbgeschlossenMasseCrit
+		'
+		Me.lbl_PPMessungAbgeschlossenMasseCrit.Anchor = System.Windows.Forms.AnchorStyles.Top
+		Me.lbl_PPMessungAbgeschlossenMasseCrit.Location = New System.Drawing.Point(707, 68)
+		Me.lbl_PPMessungAbgeschlossenMasseCrit.Name = "lbl_PPMessungAbgeschlossenMasseCrit"
+		Me.lbl_PPMessungAbgeschlossenMasseCrit.Size = New System.Drawing.Size(131, 33)
+		Me.lbl_PPMessungAbgeschlossenMasseCrit.TabIndex = 15
+		Me.lbl_PPMessungAbgeschlossenMasseCrit.Text = "Messung kritisch"
+		Me.lbl_PPMessungAbgeschlossenMasseCrit.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+		'
+		'lblWarningLimit
+		'
+		Me.lblWarningLimit.Anchor = System.Windows.Forms.AnchorStyles.Top
+		Me.lblWarningLimit.Location = New System.Drawing.Point(16, 117)
+		Me.lblWarningLimit.Name = "lblWarningLimit"
+		Me.lblWarningLimit.Size = New System.Drawing.Size(479, 33)
+		Me.lblWarningLimit.TabIndex = 17
+		Me.lblWarningLimit.Text = "Warngrenze"
+		Me.lblWarningLimit.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+		'
+		'tbxWarningLimit
+		'
+		Me.tbxWarningLimit.Anchor = System.Windows.Forms.AnchorStyles.Top
+		Me.tbxWarningLimit.Location = New System.Drawing.Point(501, 123)
+		Me.tbxWarningLimit.Name = "tbxWarningLimit"
+		Me.tbxWarningLimit.Size = New System.Drawing.Size(63, 20)
+		Me.tbxWarningLimit.TabIndex = 18
+		'
 		'grb_Anwendung
 		'
 		Me.grb_Anwendung.Controls.Add(Me.lblTimes2)
@@ -445,6 +590,8 @@ Partial Class frmEinstellungen
 		Me.grb_Anwendung.Controls.Add(Me.chk_APPMinimieren)
 		Me.grb_Anwendung.Controls.Add(Me.chk_APPImmerVorne)
 		Me.grb_Anwendung.Controls.Add(Me.ChkProgrammAuswahlSperren)
+		Me.grb_Anwendung.Controls.Add(Me.LblProgrammeFilternNach)
+		Me.grb_Anwendung.Controls.Add(Me.CbxProgrammeFilternNach)
 		Me.grb_Anwendung.Location = New System.Drawing.Point(6, 6)
 		Me.grb_Anwendung.Name = "grb_Anwendung"
 		Me.grb_Anwendung.Size = New System.Drawing.Size(454, 337)
@@ -641,6 +788,24 @@ Partial Class frmEinstellungen
 		Me.ChkProgrammAuswahlSperren.TabIndex = 16
 		Me.ChkProgrammAuswahlSperren.Text = "Manuelle Programmauswahl sper"
 		Me.ChkProgrammAuswahlSperren.UseVisualStyleBackColor = True
+		'
+		'LblProgrammeFilternNach
+		'
+		Me.LblProgrammeFilternNach.AutoSize = True
+		Me.LblProgrammeFilternNach.Location = New System.Drawing.Point(220, 20)
+		Me.LblProgrammeFilternNach.Name = "LblProgrammeFilternNach"
+		Me.LblProgrammeFilternNach.Size = New System.Drawing.Size(100, 14)
+		Me.LblProgrammeFilternNach.TabIndex = 32
+		Me.LblProgrammeFilternNach.Text = "Programme filtern nach"
+		'
+		'CbxProgrammeFilternNach
+		'
+		Me.CbxProgrammeFilternNach.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+		Me.CbxProgrammeFilternNach.FormattingEnabled = True
+		Me.CbxProgrammeFilternNach.Location = New System.Drawing.Point(330, 17)
+		Me.CbxProgrammeFilternNach.Name = "CbxProgrammeFilternNach"
+		Me.CbxProgrammeFilternNach.Size = New System.Drawing.Size(110, 22)
+		Me.CbxProgrammeFilternNach.TabIndex = 33
 		'
 		'chk_AufBarCodeFokusSetzen
 		'
@@ -883,6 +1048,7 @@ Partial Class frmEinstellungen
 		Me.tabsEinstellungen.Controls.Add(Me.tabEinzellauf)
 		Me.tabsEinstellungen.Controls.Add(Me.tabMehrfachlauf)
 		Me.tabsEinstellungen.Controls.Add(Me.tabPalettenlauf)
+		Me.tabsEinstellungen.Controls.Add(Me.TabAddOns)
 		Me.tabsEinstellungen.Location = New System.Drawing.Point(12, 3)
 		Me.tabsEinstellungen.Name = "tabsEinstellungen"
 		Me.tabsEinstellungen.SelectedIndex = 0
@@ -930,6 +1096,9 @@ Partial Class frmEinstellungen
 		Me.grpEinzellauf.Controls.Add(Me.chkEinzelllauf)
 		Me.grpEinzellauf.Controls.Add(Me.chkBestaetigungBeiPPStartMitBCOhneBestaetigungEinfachlauf)
 		Me.grpEinzellauf.Controls.Add(Me.grb_LaufEinzell)
+		Me.grpEinzellauf.Controls.Add(Me.LblConfirmMeasSingle)
+		Me.grpEinzellauf.Controls.Add(Me.chkBestaetigungBeiPPStartManuellOhneBestaetigungEinfachlauf)
+		Me.grpEinzellauf.Controls.Add(Me.chkActivateLastStatus)
 		Me.grpEinzellauf.Location = New System.Drawing.Point(6, 6)
 		Me.grpEinzellauf.Name = "grpEinzellauf"
 		Me.grpEinzellauf.Size = New System.Drawing.Size(921, 446)
@@ -986,6 +1155,17 @@ Partial Class frmEinstellungen
 		Me.chkStartBarcodeReadingByHand.Text = "Start Bar Code Reading by hand_"
 		Me.chkStartBarcodeReadingByHand.UseVisualStyleBackColor = True
 		'
+		'chkActivateLastStatus
+		'
+		Me.chkActivateLastStatus.AutoSize = True
+		Me.chkActivateLastStatus.Enabled = False
+		Me.chkActivateLastStatus.Location = New System.Drawing.Point(31, 340)
+		Me.chkActivateLastStatus.Name = "chkActivateLastStatus"
+		Me.chkActivateLastStatus.Size = New System.Drawing.Size(120, 18)
+		Me.chkActivateLastStatus.TabIndex = 27
+		Me.chkActivateLastStatus.Text = "ActivateLastStatus_"
+		Me.chkActivateLastStatus.UseVisualStyleBackColor = True
+		'
 		'lblBarcodeStartFile
 		'
 		Me.lblBarcodeStartFile.AutoSize = True
@@ -1037,12 +1217,31 @@ Partial Class frmEinstellungen
 		Me.chkBestaetigungBeiPPStartMitBCOhneBestaetigungEinfachlauf.Text = "Programmstart mit Bar Code leser ohne Bestätigung"
 		Me.chkBestaetigungBeiPPStartMitBCOhneBestaetigungEinfachlauf.UseVisualStyleBackColor = True
 		'
+		'LblConfirmMeasSingle
+		'
+		Me.LblConfirmMeasSingle.Location = New System.Drawing.Point(338, 19)
+		Me.LblConfirmMeasSingle.Name = "LblConfirmMeasSingle"
+		Me.LblConfirmMeasSingle.Size = New System.Drawing.Size(300, 18)
+		Me.LblConfirmMeasSingle.TabIndex = 28
+		Me.LblConfirmMeasSingle.Text = "Programmstart ohne Bestätigung"
+		'
+		'chkBestaetigungBeiPPStartManuellOhneBestaetigungEinfachlauf
+		'
+		Me.chkBestaetigungBeiPPStartManuellOhneBestaetigungEinfachlauf.Location = New System.Drawing.Point(338, 43)
+		Me.chkBestaetigungBeiPPStartManuellOhneBestaetigungEinfachlauf.Name = "chkBestaetigungBeiPPStartManuellOhneBestaetigungEinfachlauf"
+		Me.chkBestaetigungBeiPPStartManuellOhneBestaetigungEinfachlauf.Size = New System.Drawing.Size(300, 18)
+		Me.chkBestaetigungBeiPPStartManuellOhneBestaetigungEinfachlauf.TabIndex = 29
+		Me.chkBestaetigungBeiPPStartManuellOhneBestaetigungEinfachlauf.Text = "Programmstart manuell ohne Bestätigung"
+		Me.chkBestaetigungBeiPPStartManuellOhneBestaetigungEinfachlauf.UseVisualStyleBackColor = True
+		'
 		'grb_LaufEinzell
 		'
 		Me.grb_LaufEinzell.Controls.Add(Me.anz_AbgeschlossenMasseOOTEinzell)
 		Me.grb_LaufEinzell.Controls.Add(Me.lbl_PPMessungAbgeschlossenMasseOOTEinzell)
 		Me.grb_LaufEinzell.Controls.Add(Me.lbl_PPMessungAbgeschlossenEinzell)
 		Me.grb_LaufEinzell.Controls.Add(Me.anz_AbgeschlossenEinzell)
+		Me.grb_LaufEinzell.Controls.Add(Me.anz_AbgeschlossenMasseCritEinzel)
+		Me.grb_LaufEinzell.Controls.Add(Me.lbl_PPMessungAbgeschlossenMasseCritEinzel)
 		Me.grb_LaufEinzell.Location = New System.Drawing.Point(6, 139)
 		Me.grb_LaufEinzell.Name = "grb_LaufEinzell"
 		Me.grb_LaufEinzell.Size = New System.Drawing.Size(909, 118)
@@ -1090,10 +1289,34 @@ Partial Class frmEinstellungen
 		Me.anz_AbgeschlossenEinzell.TabIndex = 7
 		Me.anz_AbgeschlossenEinzell.TabStop = False
 		'
+		'anz_AbgeschlossenMasseCritEinzel
+		'
+		Me.anz_AbgeschlossenMasseCritEinzel.Anchor = System.Windows.Forms.AnchorStyles.Top
+		Me.anz_AbgeschlossenMasseCritEinzel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+		Me.anz_AbgeschlossenMasseCritEinzel.Location = New System.Drawing.Point(691, 68)
+		Me.anz_AbgeschlossenMasseCritEinzel.Name = "anz_AbgeschlossenMasseCritEinzel"
+		Me.anz_AbgeschlossenMasseCritEinzel.Size = New System.Drawing.Size(63, 33)
+		Me.anz_AbgeschlossenMasseCritEinzel.TabIndex = 16
+		Me.anz_AbgeschlossenMasseCritEinzel.TabStop = False
+		'
+		'lbl_PPMessungAbgeschlossenMasseCritEinzel
+		'
+		Me.lbl_PPMessungAbgeschlossenMasseCritEinzel.Anchor = System.Windows.Forms.AnchorStyles.Top
+		Me.lbl_PPMessungAbgeschlossenMasseCritEinzel.Location = New System.Drawing.Point(555, 68)
+		Me.lbl_PPMessungAbgeschlossenMasseCritEinzel.Name = "lbl_PPMessungAbgeschlossenMasseCritEinzel"
+		Me.lbl_PPMessungAbgeschlossenMasseCritEinzel.Size = New System.Drawing.Size(131, 33)
+		Me.lbl_PPMessungAbgeschlossenMasseCritEinzel.TabIndex = 15
+		Me.lbl_PPMessungAbgeschlossenMasseCritEinzel.Text = "Messung kritisch"
+		Me.lbl_PPMessungAbgeschlossenMasseCritEinzel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+		'
 		'tabMehrfachlauf
 		'
 		Me.tabMehrfachlauf.BackColor = System.Drawing.Color.Silver
 		Me.tabMehrfachlauf.Controls.Add(Me.grpMehrfachlauf)
+		Me.tabMehrfachlauf.Controls.Add(Me.ChkMsgMoveWristMulti)
+		Me.tabMehrfachlauf.Controls.Add(Me.LblAttentionMoveWristMulti)
+		Me.tabMehrfachlauf.Controls.Add(Me.Chk_OriginAfterAbortMulti)
+		Me.tabMehrfachlauf.Controls.Add(Me.GrpAvailableClosingOptionsMulti)
 		Me.tabMehrfachlauf.Location = New System.Drawing.Point(4, 23)
 		Me.tabMehrfachlauf.Name = "tabMehrfachlauf"
 		Me.tabMehrfachlauf.Size = New System.Drawing.Size(933, 514)
@@ -1188,6 +1411,84 @@ Partial Class frmEinstellungen
 		Me.rbtListeMehrfachlauf.Text = "ListeMehrfachlauf"
 		Me.rbtListeMehrfachlauf.UseVisualStyleBackColor = True
 		'
+		'ChkMsgMoveWristMulti
+		'
+		Me.ChkMsgMoveWristMulti.AutoSize = True
+		Me.ChkMsgMoveWristMulti.Location = New System.Drawing.Point(12, 468)
+		Me.ChkMsgMoveWristMulti.Name = "ChkMsgMoveWristMulti"
+		Me.ChkMsgMoveWristMulti.Size = New System.Drawing.Size(120, 18)
+		Me.ChkMsgMoveWristMulti.TabIndex = 20
+		Me.ChkMsgMoveWristMulti.Text = "MsgMoveWrist_"
+		Me.ChkMsgMoveWristMulti.UseVisualStyleBackColor = True
+		'
+		'LblAttentionMoveWristMulti
+		'
+		Me.LblAttentionMoveWristMulti.AutoSize = True
+		Me.LblAttentionMoveWristMulti.Visible = False
+		Me.LblAttentionMoveWristMulti.Location = New System.Drawing.Point(200, 469)
+		Me.LblAttentionMoveWristMulti.Name = "LblAttentionMoveWristMulti"
+		Me.LblAttentionMoveWristMulti.Size = New System.Drawing.Size(60, 14)
+		Me.LblAttentionMoveWristMulti.TabIndex = 21
+		Me.LblAttentionMoveWristMulti.Text = "Attention_"
+		'
+		'Chk_OriginAfterAbortMulti
+		'
+		Me.Chk_OriginAfterAbortMulti.AutoSize = True
+		Me.Chk_OriginAfterAbortMulti.Location = New System.Drawing.Point(12, 490)
+		Me.Chk_OriginAfterAbortMulti.Name = "Chk_OriginAfterAbortMulti"
+		Me.Chk_OriginAfterAbortMulti.Size = New System.Drawing.Size(120, 18)
+		Me.Chk_OriginAfterAbortMulti.TabIndex = 22
+		Me.Chk_OriginAfterAbortMulti.Text = "OriginAfterAbort_"
+		Me.Chk_OriginAfterAbortMulti.UseVisualStyleBackColor = True
+		'
+		'GrpAvailableClosingOptionsMulti
+		'
+		Me.GrpAvailableClosingOptionsMulti.Controls.Add(Me.ChkRestartMulti)
+		Me.GrpAvailableClosingOptionsMulti.Controls.Add(Me.ChkNextMrMulti)
+		Me.GrpAvailableClosingOptionsMulti.Controls.Add(Me.ChkAbortMulti)
+		Me.GrpAvailableClosingOptionsMulti.Location = New System.Drawing.Point(466, 462)
+		Me.GrpAvailableClosingOptionsMulti.Name = "GrpAvailableClosingOptionsMulti"
+		Me.GrpAvailableClosingOptionsMulti.Size = New System.Drawing.Size(452, 48)
+		Me.GrpAvailableClosingOptionsMulti.TabIndex = 23
+		Me.GrpAvailableClosingOptionsMulti.Text = "AvailableClosingOptions_"
+		Me.GrpAvailableClosingOptionsMulti.TabStop = False
+		'
+		'ChkRestartMulti
+		'
+		Me.ChkRestartMulti.AutoSize = True
+		Me.ChkRestartMulti.Checked = True
+		Me.ChkRestartMulti.CheckState = System.Windows.Forms.CheckState.Checked
+		Me.ChkRestartMulti.Location = New System.Drawing.Point(6, 20)
+		Me.ChkRestartMulti.Name = "ChkRestartMulti"
+		Me.ChkRestartMulti.Size = New System.Drawing.Size(80, 18)
+		Me.ChkRestartMulti.TabIndex = 0
+		Me.ChkRestartMulti.Text = "Restart_"
+		Me.ChkRestartMulti.UseVisualStyleBackColor = True
+		'
+		'ChkNextMrMulti
+		'
+		Me.ChkNextMrMulti.AutoSize = True
+		Me.ChkNextMrMulti.Checked = True
+		Me.ChkNextMrMulti.CheckState = System.Windows.Forms.CheckState.Checked
+		Me.ChkNextMrMulti.Location = New System.Drawing.Point(150, 20)
+		Me.ChkNextMrMulti.Name = "ChkNextMrMulti"
+		Me.ChkNextMrMulti.Size = New System.Drawing.Size(80, 18)
+		Me.ChkNextMrMulti.TabIndex = 1
+		Me.ChkNextMrMulti.Text = "NextMr_"
+		Me.ChkNextMrMulti.UseVisualStyleBackColor = True
+		'
+		'ChkAbortMulti
+		'
+		Me.ChkAbortMulti.AutoSize = True
+		Me.ChkAbortMulti.Checked = True
+		Me.ChkAbortMulti.CheckState = System.Windows.Forms.CheckState.Checked
+		Me.ChkAbortMulti.Location = New System.Drawing.Point(300, 20)
+		Me.ChkAbortMulti.Name = "ChkAbortMulti"
+		Me.ChkAbortMulti.Size = New System.Drawing.Size(80, 18)
+		Me.ChkAbortMulti.TabIndex = 2
+		Me.ChkAbortMulti.Text = "Abort_"
+		Me.ChkAbortMulti.UseVisualStyleBackColor = True
+		'
 		'tabPalettenlauf
 		'
 		Me.tabPalettenlauf.BackColor = System.Drawing.Color.Silver
@@ -1209,6 +1510,14 @@ Partial Class frmEinstellungen
 		Me.grpPalettenlauf.Controls.Add(Me.grpStartoptionPalettenlauf)
 		Me.grpPalettenlauf.Controls.Add(Me.chk_ParameterEingabemoeglichkeitBeiPalettenlaufSperren)
 		Me.grpPalettenlauf.Controls.Add(Me.chk_BestaetigungBeiPPStartMitBCOhneBestaetigungPalettenlauf)
+		Me.grpPalettenlauf.Controls.Add(Me.LblConfirmMeasPallet)
+		Me.grpPalettenlauf.Controls.Add(Me.chk_BestaetigungBeiPPStartManuellOhneBestaetigungPalettenlauf)
+		Me.grpPalettenlauf.Controls.Add(Me.ChkLoadDefaultValPallet)
+		Me.grpPalettenlauf.Controls.Add(Me.Chk_ShowClampingNumber)
+		Me.grpPalettenlauf.Controls.Add(Me.Chk_OriginAfterAbortPallet)
+		Me.grpPalettenlauf.Controls.Add(Me.ChkMsgMoveWristPallet)
+		Me.grpPalettenlauf.Controls.Add(Me.LblAttentionMoveWristPallet)
+		Me.grpPalettenlauf.Controls.Add(Me.GrpAvailableClosingOptionsPallet)
 		Me.grpPalettenlauf.Location = New System.Drawing.Point(6, 6)
 		Me.grpPalettenlauf.Name = "grpPalettenlauf"
 		Me.grpPalettenlauf.Size = New System.Drawing.Size(924, 636)
@@ -1310,6 +1619,410 @@ Partial Class frmEinstellungen
 		Me.chk_BestaetigungBeiPPStartMitBCOhneBestaetigungPalettenlauf.Text = "Programmstart mit Bar Code leser ohne Bestätigung"
 		Me.chk_BestaetigungBeiPPStartMitBCOhneBestaetigungPalettenlauf.UseVisualStyleBackColor = True
 		'
+		'LblConfirmMeasPallet
+		'
+		Me.LblConfirmMeasPallet.Location = New System.Drawing.Point(466, 19)
+		Me.LblConfirmMeasPallet.Name = "LblConfirmMeasPallet"
+		Me.LblConfirmMeasPallet.Size = New System.Drawing.Size(444, 18)
+		Me.LblConfirmMeasPallet.TabIndex = 33
+		Me.LblConfirmMeasPallet.Text = "Programmstart ohne Bestätigung"
+		'
+		'chk_BestaetigungBeiPPStartManuellOhneBestaetigungPalettenlauf
+		'
+		Me.chk_BestaetigungBeiPPStartManuellOhneBestaetigungPalettenlauf.Location = New System.Drawing.Point(466, 43)
+		Me.chk_BestaetigungBeiPPStartManuellOhneBestaetigungPalettenlauf.Name = "chk_BestaetigungBeiPPStartManuellOhneBestaetigungPalettenlauf"
+		Me.chk_BestaetigungBeiPPStartManuellOhneBestaetigungPalettenlauf.Size = New System.Drawing.Size(444, 18)
+		Me.chk_BestaetigungBeiPPStartManuellOhneBestaetigungPalettenlauf.TabIndex = 34
+		Me.chk_BestaetigungBeiPPStartManuellOhneBestaetigungPalettenlauf.Text = "Programmstart manuell ohne Bestätigung"
+		Me.chk_BestaetigungBeiPPStartManuellOhneBestaetigungPalettenlauf.UseVisualStyleBackColor = True
+		'
+		'ChkLoadDefaultValPallet
+		'
+		Me.ChkLoadDefaultValPallet.Location = New System.Drawing.Point(6, 245)
+		Me.ChkLoadDefaultValPallet.Name = "ChkLoadDefaultValPallet"
+		Me.ChkLoadDefaultValPallet.Size = New System.Drawing.Size(444, 18)
+		Me.ChkLoadDefaultValPallet.TabIndex = 35
+		Me.ChkLoadDefaultValPallet.Text = "LoadDefaultValues_"
+		Me.ChkLoadDefaultValPallet.UseVisualStyleBackColor = True
+		'
+		'Chk_ShowClampingNumber
+		'
+		Me.Chk_ShowClampingNumber.Location = New System.Drawing.Point(6, 269)
+		Me.Chk_ShowClampingNumber.Name = "Chk_ShowClampingNumber"
+		Me.Chk_ShowClampingNumber.Size = New System.Drawing.Size(444, 18)
+		Me.Chk_ShowClampingNumber.TabIndex = 36
+		Me.Chk_ShowClampingNumber.Text = "ShowClampingNumber_"
+		Me.Chk_ShowClampingNumber.UseVisualStyleBackColor = True
+		'
+		'Chk_OriginAfterAbortPallet
+		'
+		Me.Chk_OriginAfterAbortPallet.Location = New System.Drawing.Point(6, 293)
+		Me.Chk_OriginAfterAbortPallet.Name = "Chk_OriginAfterAbortPallet"
+		Me.Chk_OriginAfterAbortPallet.Size = New System.Drawing.Size(444, 18)
+		Me.Chk_OriginAfterAbortPallet.TabIndex = 37
+		Me.Chk_OriginAfterAbortPallet.Text = "OriginAfterAbort_"
+		Me.Chk_OriginAfterAbortPallet.UseVisualStyleBackColor = True
+		'
+		'ChkMsgMoveWristPallet
+		'
+		Me.ChkMsgMoveWristPallet.AutoSize = True
+		Me.ChkMsgMoveWristPallet.Location = New System.Drawing.Point(6, 317)
+		Me.ChkMsgMoveWristPallet.Name = "ChkMsgMoveWristPallet"
+		Me.ChkMsgMoveWristPallet.Size = New System.Drawing.Size(120, 18)
+		Me.ChkMsgMoveWristPallet.TabIndex = 38
+		Me.ChkMsgMoveWristPallet.Text = "MsgMoveWrist_"
+		Me.ChkMsgMoveWristPallet.UseVisualStyleBackColor = True
+		'
+		'LblAttentionMoveWristPallet
+		'
+		Me.LblAttentionMoveWristPallet.AutoSize = True
+		Me.LblAttentionMoveWristPallet.Visible = False
+		Me.LblAttentionMoveWristPallet.Location = New System.Drawing.Point(200, 318)
+		Me.LblAttentionMoveWristPallet.Name = "LblAttentionMoveWristPallet"
+		Me.LblAttentionMoveWristPallet.Size = New System.Drawing.Size(60, 14)
+		Me.LblAttentionMoveWristPallet.TabIndex = 39
+		Me.LblAttentionMoveWristPallet.Text = "Attention_"
+		'
+		'GrpAvailableClosingOptionsPallet
+		'
+		Me.GrpAvailableClosingOptionsPallet.Controls.Add(Me.ChkRestartPallet)
+		Me.GrpAvailableClosingOptionsPallet.Controls.Add(Me.ChkNextMrPallet)
+		Me.GrpAvailableClosingOptionsPallet.Controls.Add(Me.ChkAbortPallet)
+		Me.GrpAvailableClosingOptionsPallet.Location = New System.Drawing.Point(6, 341)
+		Me.GrpAvailableClosingOptionsPallet.Name = "GrpAvailableClosingOptionsPallet"
+		Me.GrpAvailableClosingOptionsPallet.Size = New System.Drawing.Size(912, 50)
+		Me.GrpAvailableClosingOptionsPallet.TabIndex = 40
+		Me.GrpAvailableClosingOptionsPallet.Text = "AvailableClosingOptions_"
+		Me.GrpAvailableClosingOptionsPallet.TabStop = False
+		'
+		'ChkRestartPallet
+		'
+		Me.ChkRestartPallet.AutoSize = True
+		Me.ChkRestartPallet.Checked = True
+		Me.ChkRestartPallet.CheckState = System.Windows.Forms.CheckState.Checked
+		Me.ChkRestartPallet.Location = New System.Drawing.Point(19, 20)
+		Me.ChkRestartPallet.Name = "ChkRestartPallet"
+		Me.ChkRestartPallet.Size = New System.Drawing.Size(80, 18)
+		Me.ChkRestartPallet.TabIndex = 0
+		Me.ChkRestartPallet.Text = "Restart_"
+		Me.ChkRestartPallet.UseVisualStyleBackColor = True
+		'
+		'ChkNextMrPallet
+		'
+		Me.ChkNextMrPallet.AutoSize = True
+		Me.ChkNextMrPallet.Checked = True
+		Me.ChkNextMrPallet.CheckState = System.Windows.Forms.CheckState.Checked
+		Me.ChkNextMrPallet.Location = New System.Drawing.Point(250, 20)
+		Me.ChkNextMrPallet.Name = "ChkNextMrPallet"
+		Me.ChkNextMrPallet.Size = New System.Drawing.Size(80, 18)
+		Me.ChkNextMrPallet.TabIndex = 1
+		Me.ChkNextMrPallet.Text = "NextMr_"
+		Me.ChkNextMrPallet.UseVisualStyleBackColor = True
+		'
+		'ChkAbortPallet
+		'
+		Me.ChkAbortPallet.AutoSize = True
+		Me.ChkAbortPallet.Checked = True
+		Me.ChkAbortPallet.CheckState = System.Windows.Forms.CheckState.Checked
+		Me.ChkAbortPallet.Location = New System.Drawing.Point(480, 20)
+		Me.ChkAbortPallet.Name = "ChkAbortPallet"
+		Me.ChkAbortPallet.Size = New System.Drawing.Size(80, 18)
+		Me.ChkAbortPallet.TabIndex = 2
+		Me.ChkAbortPallet.Text = "Abort_"
+		Me.ChkAbortPallet.UseVisualStyleBackColor = True
+		'
+		'TabAddOns
+		'
+		Me.TabAddOns.BackColor = System.Drawing.Color.Silver
+		Me.TabAddOns.Controls.Add(Me.GrpUseAddOns)
+		Me.TabAddOns.Controls.Add(Me.chkAplicationRun)
+		Me.TabAddOns.Controls.Add(Me.butApplikationPfadSetzen)
+		Me.TabAddOns.Controls.Add(Me.lblAplicationFullName)
+		Me.TabAddOns.Location = New System.Drawing.Point(4, 23)
+		Me.TabAddOns.Name = "TabAddOns"
+		Me.TabAddOns.Padding = New System.Windows.Forms.Padding(3)
+		Me.TabAddOns.Size = New System.Drawing.Size(933, 514)
+		Me.TabAddOns.TabIndex = 4
+		Me.TabAddOns.Text = "AddOns"
+		'
+		'GrpUseAddOns
+		'
+		Me.GrpUseAddOns.Controls.Add(Me.chkUseAddOnStartOfOperatorInterface)
+		Me.GrpUseAddOns.Controls.Add(Me.dgvUseAddOnStartOfOperatorInterface)
+		Me.GrpUseAddOns.Controls.Add(Me.chkUseAddOnBeforeProgramStart)
+		Me.GrpUseAddOns.Controls.Add(Me.dgvUseAddOnBeforeProgramStart)
+		Me.GrpUseAddOns.Controls.Add(Me.chkUseAddOnBeforeProgramClose)
+		Me.GrpUseAddOns.Controls.Add(Me.dgvUseAddOnBeforeProgramClose)
+		Me.GrpUseAddOns.Controls.Add(Me.chkUseAddOnIfProgramClosed)
+		Me.GrpUseAddOns.Controls.Add(Me.dgvUseAddOnIfProgramClosed)
+		Me.GrpUseAddOns.Controls.Add(Me.chkUseAddOnAfterReceivedDataFromBarCodeReader)
+		Me.GrpUseAddOns.Controls.Add(Me.dgvUseAddOnAfterReceivedDataFromBarCodeReader)
+		Me.GrpUseAddOns.Controls.Add(Me.chkUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox)
+		Me.GrpUseAddOns.Controls.Add(Me.dgvUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox)
+		Me.GrpUseAddOns.Controls.Add(Me.chkUseAddOnAfterCreatingFileForSettingsByPalletRun)
+		Me.GrpUseAddOns.Controls.Add(Me.dgvUseAddOnAfterCreatingFileForSettingsByPalletRun)
+		Me.GrpUseAddOns.Controls.Add(Me.chkUseAddOnAfterPartProgramWasOpen)
+		Me.GrpUseAddOns.Controls.Add(Me.dgvUseAddOnAfterPartProgramWasOpen)
+		Me.GrpUseAddOns.Controls.Add(Me.ChkUseAddOnAfterClosingOfPictureForm)
+		Me.GrpUseAddOns.Controls.Add(Me.DgvUseAddOnAfterClosingOfPictureForm)
+		Me.GrpUseAddOns.Location = New System.Drawing.Point(6, 6)
+		Me.GrpUseAddOns.Name = "GrpUseAddOns"
+		Me.GrpUseAddOns.Size = New System.Drawing.Size(921, 460)
+		Me.GrpUseAddOns.TabIndex = 0
+		Me.GrpUseAddOns.TabStop = False
+		Me.GrpUseAddOns.Text = "AddOns"
+		'
+		'chkUseAddOnStartOfOperatorInterface
+		'
+		Me.chkUseAddOnStartOfOperatorInterface.Location = New System.Drawing.Point(6, 19)
+		Me.chkUseAddOnStartOfOperatorInterface.Name = "chkUseAddOnStartOfOperatorInterface"
+		Me.chkUseAddOnStartOfOperatorInterface.Size = New System.Drawing.Size(297, 18)
+		Me.chkUseAddOnStartOfOperatorInterface.TabIndex = 1
+		Me.chkUseAddOnStartOfOperatorInterface.Text = "StartOfOperatorInterface_"
+		Me.chkUseAddOnStartOfOperatorInterface.UseVisualStyleBackColor = True
+		'
+		'dgvUseAddOnStartOfOperatorInterface
+		'
+		Me.dgvUseAddOnStartOfOperatorInterface.AllowUserToAddRows = False
+		Me.dgvUseAddOnStartOfOperatorInterface.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+		Me.dgvUseAddOnStartOfOperatorInterface.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewTextBoxColumn7})
+		Me.dgvUseAddOnStartOfOperatorInterface.Location = New System.Drawing.Point(6, 41)
+		Me.dgvUseAddOnStartOfOperatorInterface.Name = "dgvUseAddOnStartOfOperatorInterface"
+		Me.dgvUseAddOnStartOfOperatorInterface.Size = New System.Drawing.Size(297, 120)
+		Me.dgvUseAddOnStartOfOperatorInterface.TabIndex = 2
+		'
+		'DataGridViewTextBoxColumn7
+		'
+		Me.DataGridViewTextBoxColumn7.HeaderText = "AddOn"
+		Me.DataGridViewTextBoxColumn7.Name = "DataGridViewTextBoxColumn7"
+		'
+		'chkUseAddOnBeforeProgramStart
+		'
+		Me.chkUseAddOnBeforeProgramStart.Location = New System.Drawing.Point(312, 19)
+		Me.chkUseAddOnBeforeProgramStart.Name = "chkUseAddOnBeforeProgramStart"
+		Me.chkUseAddOnBeforeProgramStart.Size = New System.Drawing.Size(297, 18)
+		Me.chkUseAddOnBeforeProgramStart.TabIndex = 3
+		Me.chkUseAddOnBeforeProgramStart.Text = "BeforeProgramStart_"
+		Me.chkUseAddOnBeforeProgramStart.UseVisualStyleBackColor = True
+		'
+		'dgvUseAddOnBeforeProgramStart
+		'
+		Me.dgvUseAddOnBeforeProgramStart.AllowUserToAddRows = False
+		Me.dgvUseAddOnBeforeProgramStart.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+		Me.dgvUseAddOnBeforeProgramStart.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewTextBoxColumn3})
+		Me.dgvUseAddOnBeforeProgramStart.Location = New System.Drawing.Point(312, 41)
+		Me.dgvUseAddOnBeforeProgramStart.Name = "dgvUseAddOnBeforeProgramStart"
+		Me.dgvUseAddOnBeforeProgramStart.Size = New System.Drawing.Size(297, 120)
+		Me.dgvUseAddOnBeforeProgramStart.TabIndex = 4
+		'
+		'DataGridViewTextBoxColumn3
+		'
+		Me.DataGridViewTextBoxColumn3.HeaderText = "AddOn"
+		Me.DataGridViewTextBoxColumn3.Name = "DataGridViewTextBoxColumn3"
+		'
+		'chkUseAddOnBeforeProgramClose
+		'
+		Me.chkUseAddOnBeforeProgramClose.Location = New System.Drawing.Point(618, 19)
+		Me.chkUseAddOnBeforeProgramClose.Name = "chkUseAddOnBeforeProgramClose"
+		Me.chkUseAddOnBeforeProgramClose.Size = New System.Drawing.Size(297, 18)
+		Me.chkUseAddOnBeforeProgramClose.TabIndex = 5
+		Me.chkUseAddOnBeforeProgramClose.Text = "BeforeProgramClose_"
+		Me.chkUseAddOnBeforeProgramClose.UseVisualStyleBackColor = True
+		'
+		'dgvUseAddOnBeforeProgramClose
+		'
+		Me.dgvUseAddOnBeforeProgramClose.AllowUserToAddRows = False
+		Me.dgvUseAddOnBeforeProgramClose.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+		Me.dgvUseAddOnBeforeProgramClose.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewTextBoxColumn4})
+		Me.dgvUseAddOnBeforeProgramClose.Location = New System.Drawing.Point(618, 41)
+		Me.dgvUseAddOnBeforeProgramClose.Name = "dgvUseAddOnBeforeProgramClose"
+		Me.dgvUseAddOnBeforeProgramClose.Size = New System.Drawing.Size(297, 120)
+		Me.dgvUseAddOnBeforeProgramClose.TabIndex = 6
+		'
+		'DataGridViewTextBoxColumn4
+		'
+		Me.DataGridViewTextBoxColumn4.HeaderText = "AddOn"
+		Me.DataGridViewTextBoxColumn4.Name = "DataGridViewTextBoxColumn4"
+		'
+		'chkUseAddOnIfProgramClosed
+		'
+		Me.chkUseAddOnIfProgramClosed.Location = New System.Drawing.Point(6, 166)
+		Me.chkUseAddOnIfProgramClosed.Name = "chkUseAddOnIfProgramClosed"
+		Me.chkUseAddOnIfProgramClosed.Size = New System.Drawing.Size(297, 18)
+		Me.chkUseAddOnIfProgramClosed.TabIndex = 7
+		Me.chkUseAddOnIfProgramClosed.Text = "IfProgramClosed_"
+		Me.chkUseAddOnIfProgramClosed.UseVisualStyleBackColor = True
+		'
+		'dgvUseAddOnIfProgramClosed
+		'
+		Me.dgvUseAddOnIfProgramClosed.AllowUserToAddRows = False
+		Me.dgvUseAddOnIfProgramClosed.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+		Me.dgvUseAddOnIfProgramClosed.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewTextBoxColumn5})
+		Me.dgvUseAddOnIfProgramClosed.Location = New System.Drawing.Point(6, 188)
+		Me.dgvUseAddOnIfProgramClosed.Name = "dgvUseAddOnIfProgramClosed"
+		Me.dgvUseAddOnIfProgramClosed.Size = New System.Drawing.Size(297, 120)
+		Me.dgvUseAddOnIfProgramClosed.TabIndex = 8
+		'
+		'DataGridViewTextBoxColumn5
+		'
+		Me.DataGridViewTextBoxColumn5.HeaderText = "AddOn"
+		Me.DataGridViewTextBoxColumn5.Name = "DataGridViewTextBoxColumn5"
+		'
+		'chkUseAddOnAfterReceivedDataFromBarCodeReader
+		'
+		Me.chkUseAddOnAfterReceivedDataFromBarCodeReader.Location = New System.Drawing.Point(312, 166)
+		Me.chkUseAddOnAfterReceivedDataFromBarCodeReader.Name = "chkUseAddOnAfterReceivedDataFromBarCodeReader"
+		Me.chkUseAddOnAfterReceivedDataFromBarCodeReader.Size = New System.Drawing.Size(297, 18)
+		Me.chkUseAddOnAfterReceivedDataFromBarCodeReader.TabIndex = 9
+		Me.chkUseAddOnAfterReceivedDataFromBarCodeReader.Text = "AfterReceivedDataFromBarCodeReader_"
+		Me.chkUseAddOnAfterReceivedDataFromBarCodeReader.UseVisualStyleBackColor = True
+		'
+		'dgvUseAddOnAfterReceivedDataFromBarCodeReader
+		'
+		Me.dgvUseAddOnAfterReceivedDataFromBarCodeReader.AllowUserToAddRows = False
+		Me.dgvUseAddOnAfterReceivedDataFromBarCodeReader.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+		Me.dgvUseAddOnAfterReceivedDataFromBarCodeReader.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewTextBoxColumn1})
+		Me.dgvUseAddOnAfterReceivedDataFromBarCodeReader.Location = New System.Drawing.Point(312, 188)
+		Me.dgvUseAddOnAfterReceivedDataFromBarCodeReader.Name = "dgvUseAddOnAfterReceivedDataFromBarCodeReader"
+		Me.dgvUseAddOnAfterReceivedDataFromBarCodeReader.Size = New System.Drawing.Size(297, 120)
+		Me.dgvUseAddOnAfterReceivedDataFromBarCodeReader.TabIndex = 10
+		'
+		'DataGridViewTextBoxColumn1
+		'
+		Me.DataGridViewTextBoxColumn1.HeaderText = "AddOn"
+		Me.DataGridViewTextBoxColumn1.Name = "DataGridViewTextBoxColumn1"
+		'
+		'chkUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox
+		'
+		Me.chkUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox.Location = New System.Drawing.Point(618, 166)
+		Me.chkUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox.Name = "chkUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox"
+		Me.chkUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox.Size = New System.Drawing.Size(297, 18)
+		Me.chkUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox.TabIndex = 11
+		Me.chkUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox.Text = "AfterReceivedDataFromBarCodeReaderForTheTextBox_"
+		Me.chkUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox.UseVisualStyleBackColor = True
+		'
+		'dgvUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox
+		'
+		Me.dgvUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox.AllowUserToAddRows = False
+		Me.dgvUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+		Me.dgvUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewTextBoxColumn2})
+		Me.dgvUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox.Location = New System.Drawing.Point(618, 188)
+		Me.dgvUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox.Name = "dgvUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox"
+		Me.dgvUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox.Size = New System.Drawing.Size(297, 120)
+		Me.dgvUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox.TabIndex = 12
+		'
+		'DataGridViewTextBoxColumn2
+		'
+		Me.DataGridViewTextBoxColumn2.HeaderText = "AddOn"
+		Me.DataGridViewTextBoxColumn2.Name = "DataGridViewTextBoxColumn2"
+		'
+		'chkUseAddOnAfterCreatingFileForSettingsByPalletRun
+		'
+		Me.chkUseAddOnAfterCreatingFileForSettingsByPalletRun.Location = New System.Drawing.Point(6, 313)
+		Me.chkUseAddOnAfterCreatingFileForSettingsByPalletRun.Name = "chkUseAddOnAfterCreatingFileForSettingsByPalletRun"
+		Me.chkUseAddOnAfterCreatingFileForSettingsByPalletRun.Size = New System.Drawing.Size(297, 18)
+		Me.chkUseAddOnAfterCreatingFileForSettingsByPalletRun.TabIndex = 13
+		Me.chkUseAddOnAfterCreatingFileForSettingsByPalletRun.Text = "AfterCreatingFileForSettingsByPalletRun_"
+		Me.chkUseAddOnAfterCreatingFileForSettingsByPalletRun.UseVisualStyleBackColor = True
+		'
+		'dgvUseAddOnAfterCreatingFileForSettingsByPalletRun
+		'
+		Me.dgvUseAddOnAfterCreatingFileForSettingsByPalletRun.AllowUserToAddRows = False
+		Me.dgvUseAddOnAfterCreatingFileForSettingsByPalletRun.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+		Me.dgvUseAddOnAfterCreatingFileForSettingsByPalletRun.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewTextBoxColumn6})
+		Me.dgvUseAddOnAfterCreatingFileForSettingsByPalletRun.Location = New System.Drawing.Point(6, 335)
+		Me.dgvUseAddOnAfterCreatingFileForSettingsByPalletRun.Name = "dgvUseAddOnAfterCreatingFileForSettingsByPalletRun"
+		Me.dgvUseAddOnAfterCreatingFileForSettingsByPalletRun.Size = New System.Drawing.Size(297, 120)
+		Me.dgvUseAddOnAfterCreatingFileForSettingsByPalletRun.TabIndex = 14
+		'
+		'DataGridViewTextBoxColumn6
+		'
+		Me.DataGridViewTextBoxColumn6.HeaderText = "AddOn"
+		Me.DataGridViewTextBoxColumn6.Name = "DataGridViewTextBoxColumn6"
+		'
+		'chkUseAddOnAfterPartProgramWasOpen
+		'
+		Me.chkUseAddOnAfterPartProgramWasOpen.Location = New System.Drawing.Point(312, 313)
+		Me.chkUseAddOnAfterPartProgramWasOpen.Name = "chkUseAddOnAfterPartProgramWasOpen"
+		Me.chkUseAddOnAfterPartProgramWasOpen.Size = New System.Drawing.Size(297, 18)
+		Me.chkUseAddOnAfterPartProgramWasOpen.TabIndex = 15
+		Me.chkUseAddOnAfterPartProgramWasOpen.Text = "AfterPartProgramWasOpen_"
+		Me.chkUseAddOnAfterPartProgramWasOpen.UseVisualStyleBackColor = True
+		'
+		'dgvUseAddOnAfterPartProgramWasOpen
+		'
+		Me.dgvUseAddOnAfterPartProgramWasOpen.AllowUserToAddRows = False
+		Me.dgvUseAddOnAfterPartProgramWasOpen.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+		Me.dgvUseAddOnAfterPartProgramWasOpen.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewTextBoxColumn8})
+		Me.dgvUseAddOnAfterPartProgramWasOpen.Location = New System.Drawing.Point(312, 335)
+		Me.dgvUseAddOnAfterPartProgramWasOpen.Name = "dgvUseAddOnAfterPartProgramWasOpen"
+		Me.dgvUseAddOnAfterPartProgramWasOpen.Size = New System.Drawing.Size(297, 120)
+		Me.dgvUseAddOnAfterPartProgramWasOpen.TabIndex = 16
+		'
+		'DataGridViewTextBoxColumn8
+		'
+		Me.DataGridViewTextBoxColumn8.HeaderText = "AddOn"
+		Me.DataGridViewTextBoxColumn8.Name = "DataGridViewTextBoxColumn8"
+		'
+		'ChkUseAddOnAfterClosingOfPictureForm
+		'
+		Me.ChkUseAddOnAfterClosingOfPictureForm.Location = New System.Drawing.Point(618, 313)
+		Me.ChkUseAddOnAfterClosingOfPictureForm.Name = "ChkUseAddOnAfterClosingOfPictureForm"
+		Me.ChkUseAddOnAfterClosingOfPictureForm.Size = New System.Drawing.Size(297, 18)
+		Me.ChkUseAddOnAfterClosingOfPictureForm.TabIndex = 17
+		Me.ChkUseAddOnAfterClosingOfPictureForm.Text = "AfterClosingOfPictureForm_"
+		Me.ChkUseAddOnAfterClosingOfPictureForm.UseVisualStyleBackColor = True
+		'
+		'DgvUseAddOnAfterClosingOfPictureForm
+		'
+		Me.DgvUseAddOnAfterClosingOfPictureForm.AllowUserToAddRows = False
+		Me.DgvUseAddOnAfterClosingOfPictureForm.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+		Me.DgvUseAddOnAfterClosingOfPictureForm.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewTextBoxColumn9})
+		Me.DgvUseAddOnAfterClosingOfPictureForm.Location = New System.Drawing.Point(618, 335)
+		Me.DgvUseAddOnAfterClosingOfPictureForm.Name = "DgvUseAddOnAfterClosingOfPictureForm"
+		Me.DgvUseAddOnAfterClosingOfPictureForm.Size = New System.Drawing.Size(297, 120)
+		Me.DgvUseAddOnAfterClosingOfPictureForm.TabIndex = 18
+		'
+		'DataGridViewTextBoxColumn9
+		'
+		Me.DataGridViewTextBoxColumn9.HeaderText = "AddOn"
+		Me.DataGridViewTextBoxColumn9.Name = "DataGridViewTextBoxColumn9"
+		'
+		'chkAplicationRun
+		'
+		Me.chkAplicationRun.AutoSize = True
+		Me.chkAplicationRun.Location = New System.Drawing.Point(12, 476)
+		Me.chkAplicationRun.Name = "chkAplicationRun"
+		Me.chkAplicationRun.Size = New System.Drawing.Size(120, 18)
+		Me.chkAplicationRun.TabIndex = 1
+		Me.chkAplicationRun.Text = "AplicationRun_"
+		Me.chkAplicationRun.UseVisualStyleBackColor = True
+		'
+		'butApplikationPfadSetzen
+		'
+		Me.butApplikationPfadSetzen.Enabled = False
+		Me.butApplikationPfadSetzen.Location = New System.Drawing.Point(250, 470)
+		Me.butApplikationPfadSetzen.Name = "butApplikationPfadSetzen"
+		Me.butApplikationPfadSetzen.Size = New System.Drawing.Size(143, 29)
+		Me.butApplikationPfadSetzen.TabIndex = 2
+		Me.butApplikationPfadSetzen.Text = "ApplikationPfadSetzen_"
+		Me.butApplikationPfadSetzen.UseVisualStyleBackColor = True
+		'
+		'lblAplicationFullName
+		'
+		Me.lblAplicationFullName.AutoSize = True
+		Me.lblAplicationFullName.Enabled = False
+		Me.lblAplicationFullName.Location = New System.Drawing.Point(400, 478)
+		Me.lblAplicationFullName.Name = "lblAplicationFullName"
+		Me.lblAplicationFullName.Size = New System.Drawing.Size(16, 14)
+		Me.lblAplicationFullName.TabIndex = 3
+		Me.lblAplicationFullName.Text = "..."
+		'
+		'taskmenu
+		'
+		Me.taskmenu.Name = "taskmenu"
+		Me.taskmenu.Size = New System.Drawing.Size(61, 4)
+		'
 		'frmEinstellungen
 		'
 		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
@@ -1335,6 +2048,7 @@ Partial Class frmEinstellungen
 		CType(Me.anz_Abgeschlossen, System.ComponentModel.ISupportInitialize).EndInit()
 		CType(Me.anz_Demarkiert, System.ComponentModel.ISupportInitialize).EndInit()
 		CType(Me.anz_Markiert, System.ComponentModel.ISupportInitialize).EndInit()
+		CType(Me.anz_AbgeschlossenMasseCrit, System.ComponentModel.ISupportInitialize).EndInit()
 		Me.grb_Anwendung.ResumeLayout(False)
 		Me.grb_Anwendung.PerformLayout()
 		Me.grb_Listenpfad.ResumeLayout(False)
@@ -1349,16 +2063,34 @@ Partial Class frmEinstellungen
 		Me.grb_LaufEinzell.ResumeLayout(False)
 		CType(Me.anz_AbgeschlossenMasseOOTEinzell, System.ComponentModel.ISupportInitialize).EndInit()
 		CType(Me.anz_AbgeschlossenEinzell, System.ComponentModel.ISupportInitialize).EndInit()
+		CType(Me.anz_AbgeschlossenMasseCritEinzel, System.ComponentModel.ISupportInitialize).EndInit()
 		Me.tabMehrfachlauf.ResumeLayout(False)
+		Me.tabMehrfachlauf.PerformLayout()
 		Me.grpMehrfachlauf.ResumeLayout(False)
 		Me.grpMehrfachlauf.PerformLayout()
 		Me.grpVariablen.ResumeLayout(False)
 		Me.grpVariablen.PerformLayout()
 		Me.grpStartoptionMehrfachlauf.ResumeLayout(False)
+		Me.GrpAvailableClosingOptionsMulti.ResumeLayout(False)
+		Me.GrpAvailableClosingOptionsMulti.PerformLayout()
 		Me.tabPalettenlauf.ResumeLayout(False)
 		Me.grpPalettenlauf.ResumeLayout(False)
 		Me.grpPalettenlauf.PerformLayout()
 		Me.grpStartoptionPalettenlauf.ResumeLayout(False)
+		Me.GrpAvailableClosingOptionsPallet.ResumeLayout(False)
+		Me.GrpAvailableClosingOptionsPallet.PerformLayout()
+		CType(Me.dgvUseAddOnStartOfOperatorInterface, System.ComponentModel.ISupportInitialize).EndInit()
+		CType(Me.dgvUseAddOnBeforeProgramStart, System.ComponentModel.ISupportInitialize).EndInit()
+		CType(Me.dgvUseAddOnBeforeProgramClose, System.ComponentModel.ISupportInitialize).EndInit()
+		CType(Me.dgvUseAddOnIfProgramClosed, System.ComponentModel.ISupportInitialize).EndInit()
+		CType(Me.dgvUseAddOnAfterReceivedDataFromBarCodeReader, System.ComponentModel.ISupportInitialize).EndInit()
+		CType(Me.dgvUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox, System.ComponentModel.ISupportInitialize).EndInit()
+		CType(Me.dgvUseAddOnAfterCreatingFileForSettingsByPalletRun, System.ComponentModel.ISupportInitialize).EndInit()
+		CType(Me.dgvUseAddOnAfterPartProgramWasOpen, System.ComponentModel.ISupportInitialize).EndInit()
+		CType(Me.DgvUseAddOnAfterClosingOfPictureForm, System.ComponentModel.ISupportInitialize).EndInit()
+		Me.GrpUseAddOns.ResumeLayout(False)
+		Me.TabAddOns.ResumeLayout(False)
+		Me.TabAddOns.PerformLayout()
 		Me.ResumeLayout(False)
 
 	End Sub

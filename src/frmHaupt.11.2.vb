@@ -17,7 +17,7 @@ Partial Public Class frmHaupt
             Me.WindowState = APPSetting.curAPP_WindowState
 
             ' Mechanismus nach dem defenieren des Lauftyps einleiten
-            Select Case Lauftyp
+            Select Case APPSetting.Lauftyp
 
                 Case "Einfachlauf"
                     'Die Bereiche die vor der Messung gesperrt waren, werden freigegeben.
@@ -36,17 +36,17 @@ Partial Public Class frmHaupt
                         PCD_Events = Nothing
                         Select Case AbfrageSollProgrammGeschlossenWerden()
                             Case vbYes
-                                If IsNothing(PCD_Part) = False Then
+                                If IsNothing(PCD.Part) = False Then
                                     ' The part is closed with the PC-DMIS window made visible, and
                                     ' its previous visibility is restored after a 200 ms pause.
-                                    Dim VisFlag As Boolean = PCD_App.Visible
+                                    Dim VisFlag As Boolean = PCD.App.Visible
                                     If VisFlag = False Then
-                                        PCD_App.Visible = True
+                                        PCD.App.Visible = True
                                     End If
-                                    PCD_Part.Close()
+                                    PCD.Part.Close()
                                     System.Threading.Thread.Sleep(200)
-                                    PCD_App.Visible = VisFlag
-                                    PCD_Part = Nothing
+                                    PCD.App.Visible = VisFlag
+                                    PCD.Part = Nothing
                                     ' After closing, wait the configured program-end time before
                                     ' continuing.
                                     System.Threading.Thread.Sleep(APPSetting.Zeit_ProgrammEnde)
@@ -60,7 +60,7 @@ Partial Public Class frmHaupt
                                 'Fortschrittsanzeige auf Null
                                 ValueSetzen(PP_Fortschritt, 0)
                                 Show()
-                                If APPSetting.StartMitBarCodeActiv = True Then tbx_BarkodeStart.Focus()
+                                If APPSetting.StartMitBarCodeActiv = True Then tbxBarkodeStart.Focus()
                             ' Without a yes, the program stays open. With PC-DMIS hidden, File and
                             ' Close are left enabled so the operator can close it later, while
                             ' configuration, language and exit stay locked.
@@ -75,16 +75,16 @@ Partial Public Class frmHaupt
                         End Select
                     Else
                         ' Without release rights, the finished program is closed without asking.
-                        If IsNothing(PCD_Part) = False Then
+                        If IsNothing(PCD.Part) = False Then
                             PCD_Events = Nothing
-                            Dim VisFlag As Boolean = PCD_App.Visible
+                            Dim VisFlag As Boolean = PCD.App.Visible
                             If VisFlag = False Then
-                                PCD_App.Visible = True
+                                PCD.App.Visible = True
                             End If
-                            PCD_Part.Close()
+                            PCD.Part.Close()
                             System.Threading.Thread.Sleep(200)
-                            PCD_App.Visible = VisFlag
-                            PCD_Part = Nothing
+                            PCD.App.Visible = VisFlag
+                            PCD.Part = Nothing
                             System.Threading.Thread.Sleep(APPSetting.Zeit_ProgrammEnde)
                             If ProgrammAbgebrochenManuellGeschlossen = True Then
                                 ProgrammAbgebrochenManuellGeschlossen = False
@@ -124,7 +124,7 @@ Partial Public Class frmHaupt
     Private Sub DateiMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DateiMenu.Click
         Try
             ' Close Program is offered only while PC-DMIS has open parts.
-            If PCD_Parts.Count > 0 Then
+            If PCD.Parts.Count > 0 Then
                 ProgrammSchließenMenu.Enabled = True
             Else
                 ProgrammSchließenMenu.Enabled = False
@@ -148,7 +148,7 @@ Partial Public Class frmHaupt
             RegisterKarten.TabPages(2).Enabled = False
             RegisterKarten.TabPages(3).Enabled = True
             'Mechanismus nach dem defenieren des Lauftyps einleiten
-            Select Case Lauftyp
+            Select Case APPSetting.Lauftyp
                 Case "Einfachlauf"
                     ' A single run leaves MessauftragMenu enabled, both here and when unlocking.
                     ObjectEnabled(DateiMenu, False)
@@ -202,7 +202,7 @@ Partial Public Class frmHaupt
             RegisterKarten.TabPages(2).Enabled = True
             RegisterKarten.TabPages(3).Enabled = False
             'Mechanismus nach dem defenieren des Lauftyps einleiten
-            Select Case Lauftyp
+            Select Case APPSetting.Lauftyp
                 Case "Einfachlauf"
                     ObjectEnabled(DateiMenu, True)
                     ObjectEnabled(ListeMenu, True)
@@ -211,7 +211,7 @@ Partial Public Class frmHaupt
                     ValueSetzen(PP_Fortschritt, 0)
                     'TAB-Seite Einzelteile-Automat anwählen
                     RegisterKarten.SelectTab(0)
-                    WirdGemessen = False
+                    APPSetting.WirdGemessen = False
                     'Zurücksetzen der Programmunterbrechung durch Messraum-Ueberwachung
                     PartTerminationType = -1
                     'Zurücksetzen, loeschen der Selektierung einer Zeile
@@ -226,7 +226,7 @@ Partial Public Class frmHaupt
                     ValueSetzen(PP_Fortschritt, 0)
                     'TAB-Seite Mehrfachlauf anwählen
                     RegisterKarten.SelectTab(1)
-                    WirdGemessen = False
+                    APPSetting.WirdGemessen = False
                     'Zurücksetzen der Programmunterbrechung durch Messraum-Ueberwachung
                     PartTerminationType = -1
                     ' The internal counter goes back to -1 while the visible run box shows 1.
@@ -244,7 +244,7 @@ Partial Public Class frmHaupt
                     tbx_AnzahlDerTeile.Enabled = True
                     'TAB-Seite Paletten-Setups anwählen
                     RegisterKarten.SelectTab(2)
-                    WirdGemessen = False
+                    APPSetting.WirdGemessen = False
                     'Zurücksetzen der Programmunterbrechung durch Messraum-Ueberwachung
                     PartTerminationType = -1
                     ' -1 marks no pallet run in progress.
@@ -376,176 +376,7 @@ Partial Public Class frmHaupt
 
 #End Region
 
-    ''' <summary>
-    ''' Returns True also when nothing was open. It returns False only if closing threw, and the
-    ''' caller then starts nothing.
-    ''' </summary>
-    Private Function AlleProgrammeGeschlossen() As Boolean
-        Try
-            If PCD_Parts.Count > 0 Then
-                ' Handlers are unhooked before CloseAll for the same reason as in the stop
-                ' handling.
-                If IsNothing(PCD_Events) = False Then PCD_Events = Nothing
-                Dim VisFlag As Boolean = PCD_App.Visible
-                If VisFlag = False Then
-                    PCD_App.Visible = True
-                End If
-                PCD_Parts.CloseAll()
-                System.Threading.Thread.Sleep(200)
-                PCD_App.Visible = VisFlag
-                System.Threading.Thread.Sleep(APPSetting.Zeit_ProgrammEnde)
-            End If
-
-            Return True
-        Catch ex As Exception
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
-            Return False
-        End Try
-    End Function
-
-    Private Sub ProgrammMitMausStarten(ByVal e As DataGridViewCellMouseEventArgs)
-        Try
-            ' VB's And does not short-circuit, so AlleProgrammeGeschlossen runs and closes every
-            ' open program even when barcode start is active or the row header was clicked.
-            If (APPSetting.StartMitBarCodeActiv = False And e.ColumnIndex > -1 And AlleProgrammeGeschlossen() = True) Then
-                ' Nur wenn in der richtigen Spalte geklickt wurde
-                APPSetting.ErsteVariablenEingabeUebernommen = False
-                ' The variable input form is made fully visible before the new start.
-                frmVariableEinzelUndMehrfachlaufEinrichten.Opacity = 1
-                Dim I As Integer
-                ' In der Datenliste die einzelnen Zeile gehen
-                For I = 0 To dgvMessauftragEinzell.RowCount - 1
-                    ' Alle Zeilen zurückstellen auf die Standartfarbe
-                    dgvMessauftragEinzell.Rows(I).DefaultCellStyle.BackColor = System.Drawing.Color.White
-                Next I
-                ' Remembers which list row this single run was started from.
-                StartRowSingleType = e.RowIndex
-                ' Befindet sich in dieser Listen zeile auch ein Programm
-                If Not (dgvMessauftragEinzell.Rows(e.RowIndex).Cells("Programm_Einzell").Value = "") Then
-                    ' Zeile markieren
-                    dgvMessauftragEinzell.Rows(e.RowIndex).Selected = True
-                    'Waitcursor aktivieren
-                    WaitCursorAktivieren()
-                    frmAnzeigeKurzReport.Close()
-                    ' Removes the previous run's result file before the new start.
-                    If File.Exists(APPSetting.FolderForErgebnisKonverterInfos + "LastRunFile.dat") Then
-                        Kill(APPSetting.FolderForErgebnisKonverterInfos + "LastRunFile.dat")
-                    End If
-                    ' The path cell is joined directly to the program name, so it must already end
-                    ' with a directory separator.
-                    ProgrammQuelle = dgvMessauftragEinzell.Rows(e.RowIndex).Cells("Pfad_Einzell").Value & dgvMessauftragEinzell.Rows(e.RowIndex).Cells("Programm_Einzell").Value
-                    ObjektWeitergeben = e
-                    ' A short pause before handing the click over to the single start.
-                    System.Threading.Thread.Sleep(100)
-                    StartArt = "Manual-Singles"
-                    ProgrammEinzellStarten(ObjektWeitergeben)
-                End If
-            End If
-        Catch ex As Exception
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
-        End Try
-    End Sub
 #End Region
 
-#Region "Pallet-Setting for a Remote Panel"
-
-    Private Sub butConfigPallet_Click(sender As Object, e As EventArgs) Handles butConfigPallet.Click
-        Try
-            ConfigPalletVisibleOrNotVisible()
-        Catch ex As Exception
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
-        End Try
-    End Sub
-
-    Private Sub ConfigPalletNotVisible()
-        Try
-            With dgvFictureAssignment
-                .Visible = False
-                ' Shows the same tooltip and disabled image as the hide branch of
-                ' ConfigPalletVisibleOrNotVisible.
-                myToolTip.Show(Languege.Menu(38), butConfigPallet)
-                butConfigPallet.BackgroundImage = My.Resources.button_action_make_fav_Desabled
-                .Refresh()
-            End With
-        Catch ex As Exception
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
-        End Try
-    End Sub
-
-    Private Sub ConfigPalletVisibleOrNotVisible()
-        Try
-            With dgvFictureAssignment
-                Select Case .Visible
-                    Case False
-                        ' "..." means no program is selected, and the fixture grid is only opened
-                        ' for a selected program.
-                        If lbl_AusgewaehltesProgramm.Text <> "..." Then
-                            ShowFictureSettings()
-                            ' Release status is not reloaded while a measuring order is running,
-                            ' so the grid keeps its previous images.
-                            If MessauftragLaeuft = False Then StatusFixturePlaces()
-                            myToolTip.Show(Languege.Menu(39), butConfigPallet)
-                            .Visible = True
-                            butConfigPallet.BackgroundImage = BildMitGeaenderteFarbe(My.Resources.button_action_make_fav, 1.0F, -0.1F, 1.0F, 0.0F, 4)
-                        End If
-                    ' When hiding, the button image shows disabled if no program is selected.
-                    Case True
-                        .Visible = False
-                        myToolTip.Show(Languege.Menu(38), butConfigPallet)
-                        Select Case lbl_AusgewaehltesProgramm.Text = "..."
-                            Case True
-                                butConfigPallet.BackgroundImage = My.Resources.button_action_make_fav_Desabled
-                            Case False
-                                butConfigPallet.BackgroundImage = My.Resources.button_action_make_fav
-                        End Select
-                End Select
-                .Refresh()
-            End With
-        Catch ex As Exception
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
-        End Try
-    End Sub
-
-    Private Function StatusFixturePlaces() As Boolean
-        Dim RowCol As New RowCol
-        Try
-            ' The grid is hidden while every place image is replaced and shown again only after
-            ' the loop finishes.
-            dgvFictureAssignment.Visible = False
-            ' Places are numbered 1 to places-per-row times rows, e.g. 3 x 4 gives places 1 to 12.
-            ' Non-numeric text in any of these boxes makes CInt throw, and the grid then stays
-            ' hidden from the line above.
-            For PP As Integer = 1 To CInt(tbx_SpannplatzRichtungAnzahlDerVersaetze.Text) * CInt(tbx_ReihenRichtungAnzahlDerVersaetze.Text)
-                RowCol = myMeasurePlaceRowCol(PP)
-                ' Places whose row or column lies outside the grid are skipped rather than raising
-                ' an index error.
-                If Not dgvFictureAssignment.RowCount - 1 < RowCol.Row And Not dgvFictureAssignment.ColumnCount - 1 < RowCol.Col Then
-                    ' Only places from the current run up to current run plus part count minus one
-                    ' are looked up. For example, start 5 and 3 parts checks places 5, 6 and 7;
-                    ' all others show as not enabled.
-                    If PP < CInt(tbx_AktuellerLauf.Text) Or PP > (CInt(tbx_AktuellerLauf.Text) + CInt(tbx_AnzahlDerTeile.Text) - 1) Then
-                        SetPictureInFictureBox(RowCol.Row, RowCol.Col, "NotEnabled")
-                    Else
-                        ' A stored value that CBool cannot convert throws, which ends the loop
-                        ' early and leaves the grid hidden.
-                        Select Case CBool(IniRead("ReleaseStatus", PP, 1, APPSetting.FolderAlleUserEinstellungen + "ForTestReleasedList.ini"))
-                            Case False
-                                SetPictureInFictureBox(RowCol.Row, RowCol.Col, "BlockedForMeasure")
-                            Case True
-                                SetPictureInFictureBox(RowCol.Row, RowCol.Col, "FreeForMeasure")
-                        End Select
-                    End If
-                    dgvFictureAssignment.Refresh()
-                End If
-            Next
-            dgvFictureAssignment.Visible = True
-        Catch ex As Exception
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
-        End Try
-        ' The result is always False; callers cannot use it to tell success from failure.
-        Return False
-    End Function
-
-#End Region
 
 End Class

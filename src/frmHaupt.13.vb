@@ -345,41 +345,6 @@ Partial Public Class frmHaupt
       Return True
    End Function
 
-   Private Sub tbxBarkodeProgrammListePalettenlauf_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbxBarkodeProgrammListePalettenlauf.TextChanged
-      Try
-         ' If no program is selected yet, the configured pallet start program can be chosen first,
-         ' so the scan has something to start.
-         Select Case lbl_AusgewaehltesProgramm.Text = "..." Or IsNothing(lbl_AusgewaehltesProgramm.Text)
-            Case True
-               Select Case APPSetting.NachEinscannenImmerEinProgrammStartenPalettenlauf
-                  Case True
-                     ProgrammFuerPaletteAuswahl(APPSetting.StartProgrammNamePalettenlauf)
-               End Select
-         End Select
-
-
-         Select Case rbtAuflistungPalettenlauf.Checked And Not tbxBarkodeProgrammListePalettenlauf.Text = ""
-            Case True
-               ' The setting is in seconds and the timer needs milliseconds. Example: 3 gives 3000
-               ' ms.
-               TimerBCProgrammStart.Interval = APPSetting.VerzoegerungsZeitBeimBCStart * 1000
-               frmAnzeigeKurzReport.Close()
-               ' Removes LastRunFile.dat so no file from an earlier run is left when the scanned
-               ' run starts.
-               If File.Exists(APPSetting.FolderForErgebnisKonverterInfos & "LastRunFile.dat") Then Kill(APPSetting.FolderForErgebnisKonverterInfos & "LastRunFile.dat")
-
-               If Not tbxBarkodeProgrammListePalettenlauf.Text = "" Then TimerBCProgrammStart.Enabled = True
-
-            Case False
-               ' Scans are discarded unless the pallet listing view is active. Clearing raises
-               ' TextChanged once more with empty text. Assigning the same empty text again raises
-               ' nothing, so this does not loop.
-               tbxBarkodeProgrammListePalettenlauf.Text = ""
-         End Select
-      Catch ex As Exception
-         DebugdateiSchreibenUndSchliessen(ex.StackTrace)
-      End Try
-   End Sub
 
 
    ''' <summary>

@@ -100,7 +100,7 @@ Partial Public Class frmHaupt
         End Try
     End Sub
 
-    Private Sub tbx_BarkodeStart_TextChanged(sender As Object, e As EventArgs) Handles tbx_BarkodeStart.TextChanged
+    Private Sub tbx_BarkodeStart_TextChanged(sender As Object, e As EventArgs) Handles tbxBarkodeStart.TextChanged
         Try
             ' Events from PC-DMIS are ignored until the next run has started.
             IsAfterOnStartEvent = False
@@ -116,7 +116,7 @@ Partial Public Class frmHaupt
                 Kill(APPSetting.FolderForErgebnisKonverterInfos & "LastRunFile.dat")
             End If
             ' An empty text still resets the flags above but does not arm the start timer.
-            If tbx_BarkodeStart.Text <> "" Then
+            If tbxBarkodeStart.Text <> "" Then
                 tbx_PPFilter.Text = ""
                 TimerBCProgrammStart.Start()
             End If
@@ -148,7 +148,7 @@ Partial Public Class frmHaupt
     ''' through SendDlgItemMessage. Focus is still moved to PC-DMIS for every dialog after the
     ''' start.
     ''' </summary>
-    Private Sub PCD_Events_OnOpenRemotePanelDialog(ByVal PartProg As PCDLRN.PartProgram, ByVal DialogId As Integer, ByVal hWnd As Integer, ByVal Message As String, ByVal BtnId1 As Integer, ByVal BtnId2 As Integer, ByVal BtnId3 As Integer, ByVal BtnId4 As Integer, ByVal DefaultBtn As Integer)
+    Private Sub PCD_Events_OnOpenRemotePanelDialog(ByVal PartProg As PCDLRN.PartProgram, ByVal DialogId As Integer, ByVal hWnd As Integer, ByVal Message As String, ByVal BtnId1 As Integer, ByVal BtnId2 As Integer, ByVal BtnId3 As Integer, ByVal BtnId4 As Integer, ByVal DefaultBtn As Integer) Handles PCD_Events.OnOpenRemotePanelDialog
         Try
             If IsAfterOnStartEvent Then
                 If ProgrammVerzeichnis = PartProg.FullName Then
@@ -169,7 +169,7 @@ Partial Public Class frmHaupt
         End Try
     End Sub
 
-    Private Sub PCD_Events_OnOpenRemotePanelDialog2(ByVal PartProg As PCDLRN.PartProgram, ByVal DialogId As Integer, ByVal hWnd As Integer, ByVal Message As String, ByVal BtnId1 As Integer, ByVal BtnId2 As Integer, ByVal BtnId3 As Integer, ByVal BtnId4 As Integer, ByVal BtnId5 As Integer, ByVal DefaultBtn As Integer)
+    Private Sub PCD_Events_OnOpenRemotePanelDialog2(ByVal PartProg As PCDLRN.PartProgram, ByVal DialogId As Integer, ByVal hWnd As Integer, ByVal Message As String, ByVal BtnId1 As Integer, ByVal BtnId2 As Integer, ByVal BtnId3 As Integer, ByVal BtnId4 As Integer, ByVal BtnId5 As Integer, ByVal DefaultBtn As Integer) Handles PCD_Events.OnOpenRemotePanelDialog2
         Try
             If IsAfterOnStartEvent Then
                 'PCDMIS in Focus setzen wenn bei Überfahrtbewegung Option Fahren ausstehend
@@ -180,7 +180,7 @@ Partial Public Class frmHaupt
         End Try
     End Sub
 
-    Private Sub Pcd_EventsMaschine_ErrorMsg(ByVal Msg As String, ByVal ErrorType As Integer)
+    Private Sub Pcd_EventsMaschine_ErrorMsg(ByVal Msg As String, ByVal ErrorType As Integer) Handles Pcd_EventsMaschine.ErrorMsg
         Try
             MsgBoxType = "Error"
             PCDMISErrorMsgBoxText = Msg.ToString
@@ -489,7 +489,7 @@ Partial Public Class frmHaupt
         Return True
     End Function
 
-    Private Sub PCD_Events_OnPCDMessageBoxOpen(ByVal PCDMessageBox As PCDLRN.PCDMessageBox)
+    Private Sub PCD_Events_OnPCDMessageBoxOpen(ByVal PCDMessageBox As PCDLRN.PCDMessageBox) Handles PCD_Events.OnPCDMessageBoxOpen
         Try
             If IsAfterOnStartEvent Then
                 MsgBoxType = "Update"
@@ -512,7 +512,7 @@ Partial Public Class frmHaupt
         End Try
     End Sub
 
-    Private Sub PCD_Events_OnPCDMessageBoxClose(ByVal PCDMessageBox As PCDLRN.PCDMessageBox, ByVal PushedBtnID As Integer)
+    Private Sub PCD_Events_OnPCDMessageBoxClose(ByVal PCDMessageBox As PCDLRN.PCDMessageBox, ByVal PushedBtnID As Integer) Handles PCD_Events.OnPCDMessageBoxClose
         Try
             If IsAfterOnStartEvent Then
                 RemotePanelButtonsDefaultValues()
@@ -522,7 +522,7 @@ Partial Public Class frmHaupt
         End Try
     End Sub
 
-    Private Sub PCD_Events_OnCommentInputDialogOpen(ByVal CommentInputDialog As PCDLRN.CommentInputDialog)
+    Private Sub PCD_Events_OnCommentInputDialogOpen(ByVal CommentInputDialog As PCDLRN.CommentInputDialog) Handles PCD_Events.OnCommentInputDialogOpen
         Try
             If IsAfterOnStartEvent Then
                 ' Assigned before the button setup for the same reason. The text box is pre-filled
@@ -536,8 +536,8 @@ Partial Public Class frmHaupt
                                   tbxMeinKommentar.BackColor = StartFarbe
                                   TimerEingabeFeldTimer.Enabled = True
                                   tbxMeinKommentar.Visible = True
-                                  PCD_Cmd = PCD_Part.Commands.CurrentCommand
-                                  Dim PCDMis_Kommentar As PCDLRN.Comment = PCD_Cmd.CommentCommand
+                                  PCD.Cmd = PCD.Part.Commands.CurrentCommand
+                                  Dim PCDMis_Kommentar As PCDLRN.Comment = PCD.Cmd.CommentCommand
                                   tbxMeinKommentar.Text = PCDMis_Kommentar.Input
                                   If APPSetting.APP_Minimieren = False Then AktiviereFenster(Text)
                                   tbxMeinKommentar.Focus()
@@ -547,8 +547,8 @@ Partial Public Class frmHaupt
                     tbxMeinKommentar.BackColor = StartFarbe
                     TimerEingabeFeldTimer.Enabled = True
                     tbxMeinKommentar.Visible = True
-                    PCD_Cmd = PCD_Part.Commands.CurrentCommand
-                    Dim PCDMis_Kommentar As PCDLRN.Comment = PCD_Cmd.CommentCommand
+                    PCD.Cmd = PCD.Part.Commands.CurrentCommand
+                    Dim PCDMis_Kommentar As PCDLRN.Comment = PCD.Cmd.CommentCommand
                     tbxMeinKommentar.Text = PCDMis_Kommentar.Input
                     If APPSetting.APP_Minimieren = False Then AktiviereFenster(Text)
                     tbxMeinKommentar.Focus()

@@ -23,7 +23,6 @@ Partial Public Class frmHaupt
     Inherits System.Windows.Forms.Form
 
 #Region "Deklarationen"
-    Private Const SchliessenZeit As Integer = 1500
 
     Private StartPic As Bitmap  'Bild zur übertragung auf  den Background beim Maximieren und ändern der Fenstergröße
 
@@ -74,7 +73,7 @@ Partial Public Class frmHaupt
 
 #Region "Barcodeeinlese Timer"
 
-    Private Sub tbx_BarkodeStart_Leave(sender As Object, e As EventArgs) Handles tbx_BarkodeStart.Leave, tbxBarkodeProgrammListePalettenlauf.Leave, _
+    Private Sub tbx_BarkodeStart_Leave(sender As Object, e As EventArgs) Handles tbxBarkodeStart.Leave, tbxBarkodeProgrammListePalettenlauf.Leave, _
         tbxBarkodeListenListe.Leave 'in allen drei lst_BarkodeArt handeln wir gleich ab
         Try
             ' Leaving any of the three barcode boxes stops the blinking. It resets Pic and the bar
@@ -192,7 +191,7 @@ Partial Public Class frmHaupt
             If APPSetting.PCDMIS_Unsichtbar = True Then  'PCDMIS wieder sichtbar machen beim Schließen, wenn unsichbar
                 ' PCD_App may be Nothing if no PC-DMIS session was attached. In that case
                 ' visibility is left alone.
-                If IsNothing(PCD_App) = False Then PCD_App.Visible = True
+                If IsNothing(PCD.App) = False Then PCD.App.Visible = True
             End If
 
             ' Every step from here on runs on both paths, but only if nothing above threw. Any
@@ -200,7 +199,7 @@ Partial Public Class frmHaupt
             If File.Exists(APPSetting.FolderForErgebnisKonverterInfos & "LastRunFile.dat") = True Then 'Ergebnishandlingdatei löschen
                 Kill(APPSetting.FolderForErgebnisKonverterInfos & "LastRunFile.dat")
             End If
-            PCD_App = Nothing
+            PCD.App = Nothing
             ' Writes "False" to the Ready value of the PCDMIS-OI Status key in the per-user VB
             ' program settings in the registry. It comes just before End so the flag only changes
             ' once the cleanups above have run.
@@ -272,9 +271,9 @@ Partial Public Class frmHaupt
         Try
             ' PCD_App must be set here. If it is Nothing, the exception is logged and no
             ' configuration opens.
-            PCD_Part = PCD_App.ActivePartProgram
+            PCD.Part = PCD.App.ActivePartProgram
 
-            Select Case IsNothing(PCD_Part)
+            Select Case IsNothing(PCD.Part)
                 Case False  'Wenn Programm geladen dann Palettenkonfiguration geöffnen
 
                     Me.Hide() 'frmPalettenlauf Konfigurieren
@@ -295,7 +294,7 @@ Partial Public Class frmHaupt
                         If r = DialogResult.OK Then
                             ' The chosen program is opened in OFFLINE mode, then the code waits
                             ' 500 ms before the configuration form is shown.
-                            PCD_Part = PCD_App.PartPrograms.Open(.FileName, "OFFLINE")
+                            PCD.Part = PCD.App.PartPrograms.Open(.FileName, "OFFLINE")
                             Threading.Thread.Sleep(500)
                             Me.Hide() 'frmPalettenlauf Konfigurieren
                             frmPalettenlaufKonfigurieren.Show()
@@ -560,7 +559,7 @@ Partial Public Class frmHaupt
 
 #Region "Identifikation, Barkoderkennung"
 
-    Private Sub BarkodeStartGotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbx_BarkodeStart.GotFocus, tbxBarkodeListenListe.GotFocus, _
+    Private Sub BarkodeStartGotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbxBarkodeStart.GotFocus, tbxBarkodeListenListe.GotFocus, _
         tbxBarkodeProgrammListePalettenlauf.GotFocus
         Try
             ' Starts the blinking from the plain image with Pic at 0, the same state that Leave
@@ -676,5 +675,65 @@ Partial Public Class frmHaupt
 #End Region
 
 #End Region
+
+#Region " Beenden"
+
+    Private Sub frm_Haupt_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        Try
+
+            APPSchliessen()
+
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
+        End Try
+    End Sub
+
+    Private Sub Beenden_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenMenu.Click
+        Try
+
+
+            APPSchliessen()
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
+        End Try
+    End Sub
+
+#End Region
+
+   Private Sub tbxBarkodeProgrammListePalettenlauf_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbxBarkodeProgrammListePalettenlauf.TextChanged
+      Try
+         ' If no program is selected yet, the configured pallet start program can be chosen first,
+         ' so the scan has something to start.
+         Select Case lbl_AusgewaehltesProgramm.Text = "..." Or IsNothing(lbl_AusgewaehltesProgramm.Text)
+            Case True
+               Select Case APPSetting.NachEinscannenImmerEinProgrammStartenPalettenlauf
+                  Case True
+                     ProgrammFuerPaletteAuswahl(APPSetting.StartProgrammNamePalettenlauf)
+               End Select
+         End Select
+
+
+         Select Case rbtAuflistungPalettenlauf.Checked And Not tbxBarkodeProgrammListePalettenlauf.Text = ""
+            Case True
+               ' The setting is in seconds and the timer needs milliseconds. Example: 3 gives 3000
+               ' ms.
+               TimerBCProgrammStart.Interval = APPSetting.VerzoegerungsZeitBeimBCStart * 1000
+               frmAnzeigeKurzReport.Close()
+               ' Removes LastRunFile.dat so no file from an earlier run is left when the scanned
+               ' run starts.
+               If File.Exists(APPSetting.FolderForErgebnisKonverterInfos & "LastRunFile.dat") Then Kill(APPSetting.FolderForErgebnisKonverterInfos & "LastRunFile.dat")
+
+               If Not tbxBarkodeProgrammListePalettenlauf.Text = "" Then TimerBCProgrammStart.Enabled = True
+
+            Case False
+               ' Scans are discarded unless the pallet listing view is active. Clearing raises
+               ' TextChanged once more with empty text. Assigning the same empty text again raises
+               ' nothing, so this does not loop.
+               tbxBarkodeProgrammListePalettenlauf.Text = ""
+         End Select
+      Catch ex As Exception
+         DebugdateiSchreibenUndSchliessen(ex.StackTrace)
+      End Try
+   End Sub
 
 End Class

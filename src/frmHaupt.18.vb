@@ -19,14 +19,14 @@ Partial Public Class frmHaupt
         Try
 
 
-            Select Case Lauftyp
+            Select Case APPSetting.Lauftyp
                 Case "Einfachlauf", "Mehrfachlauf"
 
                     Select Case ProgrammVerzeichnis = ""
 
 
                         Case 1
-                            Select Case Lauftyp
+                            Select Case APPSetting.Lauftyp
 
                                 Case "Einfachlauf"
                                     Select Case APPSetting.GeladeneListe.Einzellauf = ""
@@ -159,7 +159,7 @@ Partial Public Class frmHaupt
             ObjektTimerMsgBoxUpdate = TimerMsgBoxUpdate
 
             If FensterStatus = "Minimiert" Then
-                PCD_App.Minimize()
+                PCD.App.Minimize()
 
             End If
 
@@ -180,7 +180,7 @@ Partial Public Class frmHaupt
             ' Zeilenzähler
             StepCounter = 0
 
-            Select Case Lauftyp
+            Select Case APPSetting.Lauftyp
 
                 Case "Einfachlauf"
 
@@ -285,11 +285,11 @@ Partial Public Class frmHaupt
 
             ' The event objects are fetched only when not yet set, so repeated starts reuse them.
             If IsNothing(PCD_Events) Then
-                PCD_Events = PCD_App.ApplicationEvents
+                PCD_Events = PCD.App.ApplicationEvents
             End If
 
             If IsNothing(Pcd_EventsMaschine) Then
-                Pcd_EventsMaschine = PCD_App.ActivePartProgram.ActiveMachine
+                Pcd_EventsMaschine = PCD.App.ActivePartProgram.ActiveMachine
             End If
 
 
@@ -328,7 +328,7 @@ Partial Public Class frmHaupt
             End If
 
 
-            PCD_Part.AsyncExecute()
+            PCD.Part.AsyncExecute()
 
         Catch ex As Exception
             ' The timer is stopped again so a failure cannot restart execution on the next tick.
@@ -337,7 +337,7 @@ Partial Public Class frmHaupt
         End Try
     End Sub 'Start des Messprogrammes
 
-    Private Sub PCD_Events_OnUpdateStatusMessage(Msg As String)
+    Private Sub PCD_Events_OnUpdateStatusMessage(Msg As String) Handles PCD_Events.OnUpdateStatusMessage
 
         Try
 
@@ -376,9 +376,9 @@ Partial Public Class frmHaupt
     Public Sub Register_0()
 
         Try
-            If WirdGemessen = False Then
+            If APPSetting.WirdGemessen = False Then
 
-                Lauftyp = "Einfachlauf"
+                APPSetting.Lauftyp = "Einfachlauf"
 
                 ProgrammStartenMenu.Visible = True
 
@@ -428,9 +428,9 @@ Partial Public Class frmHaupt
     Public Sub Register_1()
         Try
 
-            If WirdGemessen = False Then
+            If APPSetting.WirdGemessen = False Then
 
-                Lauftyp = "Mehrfachlauf"
+                APPSetting.Lauftyp = "Mehrfachlauf"
                 StartArt = "Manual-Multiple"
 
 
@@ -502,9 +502,9 @@ Partial Public Class frmHaupt
     Public Sub Register_2()
         Try
 
-            If WirdGemessen = False Then
+            If APPSetting.WirdGemessen = False Then
 
-                Lauftyp = "Palettenlauf"
+                APPSetting.Lauftyp = "Palettenlauf"
                 StartArt = "Manual-Pallet"
 
 
@@ -709,141 +709,143 @@ Partial Public Class frmHaupt
     End Sub
 
 
-    ''' <summary>
-    ''' This handles the pallet row count and follows the same rules as the column count handler. It
-    ''' writes the key RowCount instead of ColumnCount.
-    ''' </summary>
-    Private Sub tbx_ReihenRichtungAnzahlDerVersaetze_TextChanged(sender As Object, e As System.EventArgs) Handles tbx_ReihenRichtungAnzahlDerVersaetze.TextChanged
-
-
-        Try
-            If LaufvariablenPalettenlauf IsNot Nothing Then
-
-                If LaufvariablenPalettenlauf.Length > 0 Then
-
-                    If WennPrueffungAus = True Then
-                        WennPrueffungAus = False
-                        Exit Sub
-                    End If
-
-                End If
-
-            End If
-
-
-            With tbx_ReihenRichtungAnzahlDerVersaetze
-
-                If IsNumeric(.Text) = False Then
-                    .Text = 1
-                    Exit Sub 'Ohne untenstehende If Abfrage wird die Sub aufgerufen. Hoffentlich klappt's trotzdem?
-                End If
-
-                Call TextDurchsuchen(tbx_ReihenRichtungAnzahlDerVersaetze)
-
-                ' As with the columns, "3.7" becomes "4". The rewrite re-enters this handler to
-                ' finish.
-                If CLng(.Text) \ 1 <> CDbl(.Text) Then
-                    .Text = CLng(.Text) \ 1
-                    Exit Sub
-                End If
-
-                Select Case CInt(sender.text)
-
-                    Case 0
-                        .Text = 1
-
-                    Case 1
-                        tbx_ReihenRichtungOffset.Visible = False
-
-                    Case Else
-                        tbx_ReihenRichtungOffset.Visible = True
-                End Select
-
-                .Refresh()
-
-            End With
-
-            ' The array is cleared so the next row edit is validated.
-            ReDim LaufvariablenPalettenlauf(-1, -1)
-
-
-            If APPSetting.APP_Open = True Then
-
-                tbx_AnzahlDerTeile.Text = CDbl(tbx_SpannplatzRichtungAnzahlDerVersaetze.Text) * CDbl(tbx_ReihenRichtungAnzahlDerVersaetze.Text) - CDbl(tbx_AktuellerLauf.Text) + 1 'AnzahlTeile
-
-                tbx_AktuellerLauf.Text = 1
-                APPSetting.ReihenRichtungAnzahlDerVersaetze = tbx_ReihenRichtungAnzahlDerVersaetze.Text
-
-                tbx_ReihenRichtungAnzahlDerVersaetze.Focus()
-
-
-                With dgvFictureAssignment
-
-                    If .Visible = True Then
-
-                        .Visible = False
-                        Me.Refresh()
-                        Call CreateFictureAssignmentDGV()
-
-                        If System.IO.File.Exists(APPSetting.FolderAlleUserEinstellungen & "ForTestReleasedList.ini") Then
-                            Kill(APPSetting.FolderAlleUserEinstellungen & "ForTestReleasedList.ini")
-                        End If
-
-                        SetSettings("New")
-                        Call SizeRowsColsFictureAssignment()
-
-                        .Visible = True
-                        Me.Refresh()
-
-                    Else
-
-                        ' The row count is written only when the list file exists.
-                        If System.IO.File.Exists(APPSetting.FolderAlleUserEinstellungen & "ForTestReleasedList.ini") Then
-                            IniWrite("Settings", "RowCount", tbx_ReihenRichtungAnzahlDerVersaetze.Text, APPSetting.FolderAlleUserEinstellungen & "ForTestReleasedList.ini")
-                        End If
-
-                    End If
-
-                End With
-
-            End If
-
-
-        Catch ex As Exception
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
-
-        End Try
-
-    End Sub
-
-
-    ''' <summary>
-    ''' A non-numeric offset falls back to 0, unlike the counts, which fall back to 1.
-    ''' </summary>
-    Private Sub tbx_SpannplatzRichtungOffset_TextChanged(sender As Object, e As System.EventArgs) Handles tbx_SpannplatzRichtungOffset.TextChanged
-
-
-
-        Try
-            With tbx_SpannplatzRichtungOffset
-                If IsNumeric(.Text) = False Then
-                    .Text = 0
-                    Exit Sub 'Ohne untenstehende If Abfrage wird die Sub aufgerufen. Hoffentlich klappt's trotzdem?
-                Else
-                    Call TextDurchsuchen(tbx_SpannplatzRichtungOffset)
-                    tbx_SpannplatzRichtungOffset.Focus()
-                End If
-
-            End With
-
-        Catch ex As Exception
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
-
-        End Try
-
-    End Sub
 
 
 #End Region
+
+#Region "Tooltip"
+
+    Private Sub RegisterKarten_Selected(ByVal sender As Object, ByVal e As System.Windows.Forms.TabControlEventArgs) Handles RegisterKarten.Selected
+
+        Try
+
+            ' During a measurement the tabs stay on the tab of the running Lauftyp: 0 Einfachlauf,
+            ' 1 Mehrfachlauf, 2 Palettenlauf.
+            If APPSetting.WirdGemessen = True Then
+
+                Select Case APPSetting.Lauftyp
+
+                    Case "Einfachlauf"
+                        Select Case RegisterKarten.SelectedIndex
+                            Case 1, 2
+                                RegisterKarten.SelectTab(0)
+                        End Select
+
+                    Case "Mehrfachlauf"
+
+                        Select Case RegisterKarten.SelectedIndex
+                            Case 0, 2
+                                RegisterKarten.SelectTab(1)
+                        End Select
+
+                    Case "Palettenlauf"
+                        Select Case RegisterKarten.SelectedIndex
+                            Case 0, 1
+                                RegisterKarten.SelectTab(2)
+                        End Select
+
+                End Select
+
+            Else
+                ConfigPalletNotVisible()
+            End If
+
+            myToolTip.Show(Nothing, butConfigPallet)
+
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
+        End Try
+
+    End Sub
+
+#End Region
+
+#Region "Gridgröße anpassen - Register wechseln"
+
+    Private Sub RegisterMenu_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RegisterKarten.SelectedIndexChanged
+
+        Try
+
+            ' Events raised before APP_Open is set are ignored, so form setup does not resize
+            ' grids or change the status bar.
+            If APPSetting.APP_Open = True Then
+                Select Case RegisterKarten.SelectedIndex
+                    Case 0
+                        Register_0()
+                    Case 1
+                        Register_1()
+
+                    Case 2
+                        Register_2()
+
+                    ' Tab 3 stays open only with the remote panel enabled or while measuring.
+                    ' Otherwise the tab of the current Lauftyp is selected, which raises this
+                    ' event again for that tab.
+                    Case 3
+                        If APPSetting.RemotePanelEnabled = False Then
+                            If APPSetting.WirdGemessen = False Then
+                                Select Case APPSetting.Lauftyp
+                                    Case "Einfachlauf"
+                                        RegisterKarten.SelectTab(0)
+                                    Case "Mehrfachlauf"
+                                        RegisterKarten.SelectTab(1)
+                                    Case "Palettenlauf"
+                                        RegisterKarten.SelectTab(2)
+                                End Select
+                            End If
+                        End If
+
+                End Select
+                GridBreiteSetzen()
+
+
+                If APPSetting.WirdGemessen = False Then StatusText.Text = WartenAufMessauftrag
+                StatusText.BackColor = BackColor
+                tooStatus.BackColor = BackColor
+
+            End If
+
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
+        End Try
+    End Sub
+
+#End Region
+
+	Public Sub LogProrammSchreiben(ByVal curInfo As String)
+
+		Dim LogZeile As String
+
+		Try
+			If APPSetting.LogDateiSchreiben = True Then
+				Dim Benutzer As String = StringErgaenzen(BenutzerName, 20)
+
+				LogZeile = ""
+
+				Select Case StartArt
+					Case "Manual-Filestart"
+						' The spaces after StartArt depend on its length. "Manual-Filestart" plus
+						' 2 spaces and "Barcode Reader" plus 4 both give 18 characters. An unknown
+						' StartArt writes an empty line.
+						LogZeile = Today & "  " & TimeOfDay & "  " & StartArt & "  " & Benutzer & curInfo & " (" & PCDMISVersion & ")"
+					Case "Barcode Reader"
+						LogZeile = Today & "  " & TimeOfDay & "  " & StartArt & "    " & Benutzer & curInfo & " (" & PCDMISVersion & ")"
+					Case "Manual-Singles"
+						LogZeile = Today & "  " & TimeOfDay & "  " & StartArt & "    " & Benutzer & curInfo & " (" & PCDMISVersion & ")"
+					Case "Manual-Multiple"
+						LogZeile = Today & "  " & TimeOfDay & "  " & StartArt & "   " & Benutzer & curInfo & " (" & PCDMISVersion & ")"
+					Case "Manual-Pallet"
+						LogZeile = Today & "  " & TimeOfDay & "  " & StartArt & "   " & Benutzer & curInfo & " (" & PCDMISVersion & ")"
+				End Select
+
+				' File number 1 is opened for append and closed right after each line.
+				FileOpen(1, (APPSetting.FolderAlleUserEinstellungen & "PP.log"), OpenMode.Append)
+				PrintLine(1, LogZeile)
+				FileClose(1)
+			End If
+		Catch ex As Exception
+			DebugdateiSchreibenUndSchliessen(ex.StackTrace)
+		End Try
+	End Sub
 
 End Class

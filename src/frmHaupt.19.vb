@@ -6,7 +6,6 @@ Imports System.ComponentModel
 Partial Public Class frmHaupt
     Inherits Form
 
-    Friend WithEvents TimerShutDownPCDMISAndStartPCDMIS As System.Windows.Forms.Timer
 
 #Region "Events"
 #Region "Fixture Plates"
@@ -213,27 +212,6 @@ Partial Public Class frmHaupt
 
 #End Region
 
-    Private Sub TimerShutDownPCDMISAndStartPCDMIS_Tick(sender As Object, e As EventArgs) Handles TimerShutDownPCDMISAndStartPCDMIS.Tick
-
-        Try
-
-            ' Stopping first makes this tick one-shot. A second tick would call Quit on Nothing.
-            TimerShutDownPCDMISAndStartPCDMIS.Stop()
-
-            PCD_App.Quit()
-            PCD_App = Nothing
-            Dim ProzessEnde As Boolean = ProcesseGeschlossen("PCDLRN")
-            ' This gives the quit process time to exit before the worker connects again.
-            Thread.Sleep(1000)
-            ' RunWorkerAsync throws if the worker is still busy. The Catch stops the timer in that
-            ' case too.
-            AsyncWorker.RunWorkerAsync()
-
-        Catch ex As Exception
-            TimerShutDownPCDMISAndStartPCDMIS.Stop()
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
-        End Try
-    End Sub
     Private Sub TimerCloseProcess_Tick(sender As Object, e As EventArgs) Handles TimerCloseProcess.Tick
 
         Try
@@ -273,71 +251,5 @@ Partial Public Class frmHaupt
     End Sub
 #End Region
 
-    ''' <summary>
-    ''' This attaches to a running PCDLRN process or starts a new one. Errors inside either branch
-    ''' are swallowed, so the result may be Nothing or the previous PCD_App.
-    ''' </summary>
-    Private Function RunningPCDMIS() As PCDLRN.Application
-
-        Try
-            Dim PCD_AppProzess As Boolean = ProcessGeoeffnet("PCDLRN")
-
-            If Not PCD_AppProzess Then 'Wenn kein Prozess vorhanden ist, dann öffne Process
-
-                Try
-                    Thread.Sleep(1000)
-                    If InvokeRequired Then
-                        ' The sleeps run inside Invoke. The UI is blocked for at least 3 s plus
-                        ' the WaitUntilReady time.
-                        Invoke(Sub()
-                                   PCD_App = CreateObject("PCDLRN.Application")
-                                   Thread.Sleep(1000)
-                                   PCD_App.WaitUntilReady(5000)
-                                   Thread.Sleep(2000)
-                                   PCD_App.Visible = True
-                               End Sub)
-                    Else
-                        PCD_App = CreateObject("PCDLRN.Application")
-                        Thread.Sleep(1000)
-                        PCD_App.WaitUntilReady(5000)
-                        Thread.Sleep(2000)
-                        PCD_App.Visible = True
-                    End If
-
-                Catch ex As Exception
-                End Try
-
-            ElseIf PCD_AppProzess = True Then
-
-                Try
-                    Thread.Sleep(1000)
-                    If InvokeRequired Then
-                        Invoke(Sub()
-                                   PCD_App = GetObject("", "PCDLRN.Application")
-                                   ' The process already exists here, so only a short wait is
-                                   ' used.
-                                   PCD_App.WaitUntilReady(500)
-                                   PCD_App.Visible = True
-                               End Sub)
-                    Else
-                        PCD_App = GetObject("", "PCDLRN.Application")
-                        PCD_App.WaitUntilReady(500)
-                        PCD_App.Visible = True
-                    End If
-
-                Catch ex As Exception
-
-                End Try
-            End If
-
-            Return PCD_App
-
-        Catch ex As Exception
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
-        End Try
-
-        Return PCD_App
-
-    End Function
 
 End Class

@@ -7,13 +7,6 @@ Partial Public Class frmHaupt
 
     Dim StartanzeigeZeit As Integer = 5000
     Dim StartanzeigeZeitMitArgument As Integer = 100
-    Dim ListenTyp As String = ""
-    Dim BCProgrammStartGestartet As Boolean = False
-    Dim ForTestReleased As New List(Of Boolean)
-    Dim PCDMISErrorMsgBoxText As String = ""
-    Dim MsgBoxType As String = ""
-    Dim PCDMISMsgBoxText As String = ""
-    Dim CFGDateiname As String = ""
 
     Public Sub New()
         InitializeComponent()

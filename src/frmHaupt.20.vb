@@ -24,7 +24,7 @@ Partial Public Class frmHaupt
 
         Try
 
-            PCD_Parts = PCD_App.PartPrograms
+            PCD.Parts = PCD.App.PartPrograms
 
             ' The run proceeds while PartProgramStartCounter is below ShutDownCounter or a restart
             ' flag is pending. Otherwise the measurement software is restarted first. With
@@ -107,7 +107,7 @@ Partial Public Class frmHaupt
                                    TimerBarcodeActiviert.Stop()
                                    TimerRunPartProgram.Stop()
 
-                                   Select Case Lauftyp
+                                   Select Case APPSetting.Lauftyp
 
                                        Case "Palettenlauf"
 
@@ -116,14 +116,14 @@ Partial Public Class frmHaupt
                                            ' PCD_Part must be open here in a Palettenlauf. If it
                                            ' is Nothing, the exception skips TimerCloseProcess and
                                            ' all timers stay stopped.
-                                           TempPalettenProgramm = PCD_Part.FullName
+                                           TempPalettenProgramm = PCD.Part.FullName
 
-                                           PCD_Part.Close()
+                                           PCD.Part.Close()
                                            Thread.Sleep(1000)
 
                                            ' Cleared after closing, so nothing after this point
                                            ' uses the closed program object.
-                                           PCD_Part = Nothing
+                                           PCD.Part = Nothing
 
                                    End Select
 
@@ -161,18 +161,18 @@ Partial Public Class frmHaupt
                         TimerBarcodeActiviert.Stop()
                         TimerRunPartProgram.Stop()
 
-                        Select Case Lauftyp
+                        Select Case APPSetting.Lauftyp
 
                             Case "Palettenlauf"
 
                                 ' As in the Invoke branch, the path is saved for the reopen after
                                 ' the restart, and PCD_Part must be open here.
-                                TempPalettenProgramm = PCD_Part.FullName
+                                TempPalettenProgramm = PCD.Part.FullName
 
-                                PCD_Part.Close()
+                                PCD.Part.Close()
                                 Thread.Sleep(1000)
 
-                                PCD_Part = Nothing
+                                PCD.Part = Nothing
 
                         End Select
 
@@ -189,7 +189,7 @@ Partial Public Class frmHaupt
                     APPSetting.PCDLRNProcessRestart = False
                     APPSetting.PartProgramStartCounter += 1
                     SetTimerBarcodeActiviertFalse()
-                    Select Case Lauftyp
+                    Select Case APPSetting.Lauftyp
 
                         Case "Einfachlauf"
 
@@ -230,7 +230,7 @@ Partial Public Class frmHaupt
                             ' Fehlerabsicherung - müssen bei Neustart auf den Wert 0 stehen
                             AnzahlDerOOTMerkmale = 0
 
-                            AktuellesProgrammUndFreigabeLesenPalettenlauf()
+                            AktuellesProgrammUndFreigabeLesenPalettenlauf(dgvFictureAssignment)
 
                             StatusText.Text = MessauftragWirdAusgefuehrt
                             StatusText.BackColor = Color.LightYellow
@@ -258,7 +258,7 @@ Partial Public Class frmHaupt
                             FensterStatus = "Minimiert"
                             ' Only a minimized window is maximized; a normal window is left as it
                             ' is.
-                            PCD_App.Maximize()
+                            PCD.App.Maximize()
 
                         Case PCDMIS_OI.mdlWindowState_PCDMIS.EnumWindowState_PCDMIS.WindowState_PCDMIS_Maximized
 
@@ -266,7 +266,7 @@ Partial Public Class frmHaupt
 
                     End Select
 
-                    If WirdGemessen = True Then
+                    If APPSetting.WirdGemessen = True Then
 
                         Select Case ProgrammVerzeichnis
                             ' With an empty path, nothing is opened or started.
@@ -281,11 +281,11 @@ Partial Public Class frmHaupt
                                     ' and nothing is opened.
                                     Case False
 
-                                        WirdGemessen = False
+                                        APPSetting.WirdGemessen = False
 
-                                        PCDMIS_OI.mdlKommentareFuerMSGBOX.InfoProgrammNichtGefunden()
+                                        PCDMIS_OI.mdlKommentareFuerMSGBOX.InfoProgrammNichtGefunden(ProgrammVerzeichnis)
 
-                                        StatusText.Text = MessauftragWurdeUntebrochen
+                                        StatusText.Text = MessauftragWurdeUnterbrochen
                                         StatusText.BackColor = Color.LightCoral
                                         tooStatus.BackColor = Color.LightCoral
 
@@ -298,34 +298,34 @@ Partial Public Class frmHaupt
                                 ' ************************************************************
                                 ' Einfachlauf
                                 ' ************************************************************
-                                Select Case Lauftyp
+                                Select Case APPSetting.Lauftyp
 
                                     Case "Einfachlauf"
 
-                                        ProgrammQuelle = ProgrammVerzeichnis
+                                        APPSetting.ProgrammQuelle = ProgrammVerzeichnis
 
                                         Dim PcdAppVisible As Boolean
 
                                         ' Wenn PCD_Part mit PartProgram verknüpft ist muss dieses Programm erst geschlossen werden
-                                        If PCD_Parts.Count > 0 Then
+                                        If PCD.Parts.Count > 0 Then
 
                                             'Falls die PCDMIS-Oberfläche im Hintergrund geöffnet ist (alle Programmschritte sind in PCD_Part noch sichtbar)
                                             'kann ein Umschalten der ShowProgramStepsInEditWindow-Eigenschaft die laufenden Programmschritte zurücksetzen.
                                             'Deshalb muss die PCDMIS-Oberfläche kurzzeitig sichtbar gemacht werden bevor diese wieder in den Hintergrund verschwindet.
 
-                                            PcdAppVisible = PCD_App.Visible
+                                            PcdAppVisible = PCD.App.Visible
 
                                             If PcdAppVisible = False Then
 
-                                                PCD_App.Visible = True
+                                                PCD.App.Visible = True
 
                                             End If
 
-                                            PCD_Parts.CloseAll()
+                                            PCD.Parts.CloseAll()
 
                                             Thread.Sleep(200)       'Falls die OI viele schnelle Durchläufe ausführen soll - immer ein kleines Zeitfenster offen lassen
 
-                                            PCD_App.Visible = PcdAppVisible
+                                            PCD.App.Visible = PcdAppVisible
 
                                             ' Zeit_ProgrammEnde is in milliseconds and is only
                                             ' waited for when a program had to be closed.
@@ -346,7 +346,7 @@ Partial Public Class frmHaupt
                                         End If
 
                                         ' PCD_Part als das CMM-Object in pc_dmis aufrufen
-                                        PCD_Part = PCD_Parts.Open(ProgrammVerzeichnis, "CMM1")
+                                        PCD.Part = PCD.Parts.Open(ProgrammVerzeichnis, "CMM1")
                                         ' Zeit_ProgrammStart is in milliseconds. PCD_Part.FullName
                                         ' below is read only after this wait.
                                         Thread.Sleep(APPSetting.Zeit_ProgrammStart)
@@ -355,7 +355,7 @@ Partial Public Class frmHaupt
                                         ' three-letter extension with its dot: "Teil.PRG" becomes
                                         ' "Teil.cfg". A name shorter than four characters makes
                                         ' Strings.Left throw, which ends in the Catch below.
-                                        CFGDateiname = Strings.Left(PCD_Part.FullName, PCD_Part.FullName.Length - 4) & ".cfg"
+                                        CFGDateiname = Strings.Left(PCD.Part.FullName, PCD.Part.FullName.Length - 4) & ".cfg"
 
                                         ' Wenn CFG-Datei zum Einfachprogramm übernommen werden soll.
                                         Select Case APPSetting.UebergebenImEinzelllauf = True And System.IO.File.Exists(CFGDateiname)
@@ -388,25 +388,25 @@ Partial Public Class frmHaupt
                                         Dim PcdAppVisible As Boolean
 
                                         ' Wenn PCD_Part mit PartProgram verknüpft ist muss dieses Programm erst geschlossen werden.
-                                        If PCD_Parts.Count > 0 Then
+                                        If PCD.Parts.Count > 0 Then
 
                                             'Falls die PCDMIS-Oberfläche im Hintergrund geöffnet ist (alle Programmschritte sind in PCD_Part noch sichtbar)
                                             'kann ein Umschalten der ShowProgramStepsInEditWindow-Eigenschaft die laufenden Programmschritte zurücksetzen.
                                             'Deshalb muss die PCDMIS-Oberfläche kurzzeitig sichtbar gemacht werden bevor diese wieder in den Hintergrund verschwindet.
 
-                                            PcdAppVisible = PCD_App.Visible
+                                            PcdAppVisible = PCD.App.Visible
 
                                             If PcdAppVisible = False Then
 
-                                                PCD_App.Visible = True
+                                                PCD.App.Visible = True
 
                                             End If
 
-                                            PCD_Parts.CloseAll()
+                                            PCD.Parts.CloseAll()
 
                                             Thread.Sleep(200)       'Falls die OI viele schnelle Durchläufe ausführen soll - immer ein kleines Zeitfenster offen lassen
 
-                                            PCD_App.Visible = PcdAppVisible
+                                            PCD.App.Visible = PcdAppVisible
 
                                             ' Same wait as in the Einfachlauf, only after closing
                                             ' programs.
@@ -419,7 +419,7 @@ Partial Public Class frmHaupt
                                         ' Zeit wird benötigt um von pc_dmis die Programmdefinition einzulesen
                                         '   - falls Programm nicht in Maske eingetragen wurde oder nicht gefunden wird. Dann soll abgebrochen werden
 
-                                        ProgrammQuelle = ProgrammVerzeichnis
+                                        APPSetting.ProgrammQuelle = ProgrammVerzeichnis
 
                                         If APPSetting.MessungMitLokalerProgrammKopie = True Then
 
@@ -429,7 +429,7 @@ Partial Public Class frmHaupt
                                         End If
 
                                         ' PCD_Part als das CMM-Object in pc_dmis aufrufen
-                                        PCD_Part = PCD_Parts.Open(ProgrammVerzeichnis, "CMM1")
+                                        PCD.Part = PCD.Parts.Open(ProgrammVerzeichnis, "CMM1")
 
                                         ' Same start wait as in the Einfachlauf.
                                         Thread.Sleep(APPSetting.Zeit_ProgrammStart)
@@ -444,13 +444,13 @@ Partial Public Class frmHaupt
                                         ' Ermittelt aus welchem Programm gemessen wird (falls das passende CFG-File vorhanden ist). Es werden die GesetztVariablen sowie die Pfade
                                         ' für in PCD_OI_Reports_Definitions gespeicherte Pfade ausgelesen
                                         ' Wird für die Protokollausgabe benötigt.
-                                        VariablenUndEinstellungenEinfachlauf(ProgrammVerzeichnis, ProgrammQuelle)
+                                        VariablenUndEinstellungenEinfachlauf(ProgrammVerzeichnis, APPSetting.ProgrammQuelle)
 
                                         ' Ohne Reports-Definitions muss kein solcher Schritt unternommen werden - nur Zeitverlust
 
                                         ' Ermittelt die Bauteil-ID aus einer Datei die in PCD_OI_Reports_Definitions gespeichert ist.
 
-                                        CFGDateiname = Strings.Left(ProgrammQuelle, ProgrammQuelle.Length - 4) & ".cfg"
+                                        CFGDateiname = Strings.Left(APPSetting.ProgrammQuelle, APPSetting.ProgrammQuelle.Length - 4) & ".cfg"
 
                                         ' Here the CFG name is built from ProgrammQuelle, while
                                         ' the Einfachlauf builds it from PCD_Part.FullName.
@@ -609,7 +609,7 @@ Partial Public Class frmHaupt
                            TimerRunPartProgram.Enabled = Timer.RunPartProgram
 
 
-                           Select Case Lauftyp
+                           Select Case APPSetting.Lauftyp
 
                                Case "Einfachlauf", "Mehrfachlauf"
 
@@ -619,12 +619,12 @@ Partial Public Class frmHaupt
 
                                Case "Palettenlauf"
 
-                                   If Lauftyp = "Palettenlauf" Then
+                                   If APPSetting.Lauftyp = "Palettenlauf" Then
 
                                        ' Reopens the pallet program closed before the restart.
                                        ' MessungVorbereiten needs PCD_Part open in a pallet run,
                                        ' because its restart branch reads FullName.
-                                       PCD_Part = PCD_App.PartPrograms.Open(TempPalettenProgramm, "CMM1")
+                                       PCD.Part = PCD.App.PartPrograms.Open(TempPalettenProgramm, "CMM1")
 
                                        ' Nur geringe Wartezeit notwendig, da Programm bereits vor dem Öffnen erzeugt wurde
                                        Thread.Sleep(1000)
@@ -681,7 +681,7 @@ Partial Public Class frmHaupt
                 TimerRunPartProgram.Enabled = Timer.RunPartProgram
 
 
-                Select Case Lauftyp
+                Select Case APPSetting.Lauftyp
 
                     Case "Einfachlauf", "Mehrfachlauf"
 
@@ -691,10 +691,10 @@ Partial Public Class frmHaupt
 
                     Case "Palettenlauf"
 
-                        If Lauftyp = "Palettenlauf" Then
+                        If APPSetting.Lauftyp = "Palettenlauf" Then
 
                             ' Same reopen as in the Invoke branch.
-                            PCD_Part = PCD_App.PartPrograms.Open(TempPalettenProgramm, "CMM1")
+                            PCD.Part = PCD.App.PartPrograms.Open(TempPalettenProgramm, "CMM1")
 
                             ' Nur geringe Wartezeit notwendig, da Programm bereits vor dem Öffnen erzeugt wurde
                             Thread.Sleep(1000)
@@ -774,7 +774,7 @@ Partial Public Class frmHaupt
 
             ' Files are ignored while a measurement is running. They stay in place and are picked
             ' up on a later call.
-            If WirdGemessen = False AndAlso System.IO.File.Exists(APPSetting.BarcodeFileForReading) = True Then
+            If APPSetting.WirdGemessen = False AndAlso System.IO.File.Exists(APPSetting.BarcodeFileForReading) = True Then
 
                 UserAccessRights = New Engine.UserAccessRights(APPSetting.FolderAlleUserEinstellungen)
 
@@ -809,9 +809,9 @@ Partial Public Class frmHaupt
 
                         ' If a run started in the meantime, the barcode is dropped. The file is
                         ' already deleted at this point.
-                        If WirdGemessen = True Then Exit Try
+                        If APPSetting.WirdGemessen = True Then Exit Try
 
-                        tbx_BarkodeStart.Text = BarcodeWertFromcode128csv
+                        tbxBarkodeStart.Text = BarcodeWertFromcode128csv
 
                     Catch ex As Exception
 
@@ -957,5 +957,96 @@ Partial Public Class frmHaupt
     End Sub
 
 #End Region
+
+    Friend WithEvents TimerShutDownPCDMISAndStartPCDMIS As System.Windows.Forms.Timer
+
+    Private Sub TimerShutDownPCDMISAndStartPCDMIS_Tick(sender As Object, e As EventArgs) Handles TimerShutDownPCDMISAndStartPCDMIS.Tick
+
+        Try
+
+            ' Stopping first makes this tick one-shot. A second tick would call Quit on Nothing.
+            TimerShutDownPCDMISAndStartPCDMIS.Stop()
+
+            PCD.App.Quit()
+            PCD.App = Nothing
+            Dim ProzessEnde As Boolean = ProcesseGeschlossen("PCDLRN")
+            ' This gives the quit process time to exit before the worker connects again.
+            Thread.Sleep(1000)
+            ' RunWorkerAsync throws if the worker is still busy. The Catch stops the timer in that
+            ' case too.
+            AsyncWorker.RunWorkerAsync()
+
+        Catch ex As Exception
+            TimerShutDownPCDMISAndStartPCDMIS.Stop()
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' This attaches to a running PCDLRN process or starts a new one. Errors inside either branch
+    ''' are swallowed, so the result may be Nothing or the previous PCD_App.
+    ''' </summary>
+    Private Function RunningPCDMIS() As PCDLRN.Application
+
+        Try
+            Dim PCD_AppProzess As Boolean = ProcessGeoeffnet("PCDLRN")
+
+            If Not PCD_AppProzess Then 'Wenn kein Prozess vorhanden ist, dann öffne Process
+
+                Try
+                    Thread.Sleep(1000)
+                    If InvokeRequired Then
+                        ' The sleeps run inside Invoke. The UI is blocked for at least 3 s plus
+                        ' the WaitUntilReady time.
+                        Invoke(Sub()
+                                   PCD.App = CreateObject("PCDLRN.Application")
+                                   Thread.Sleep(1000)
+                                   PCD.App.WaitUntilReady(5000)
+                                   Thread.Sleep(2000)
+                                   PCD.App.Visible = True
+                               End Sub)
+                    Else
+                        PCD.App = CreateObject("PCDLRN.Application")
+                        Thread.Sleep(1000)
+                        PCD.App.WaitUntilReady(5000)
+                        Thread.Sleep(2000)
+                        PCD.App.Visible = True
+                    End If
+
+                Catch ex As Exception
+                End Try
+
+            ElseIf PCD_AppProzess = True Then
+
+                Try
+                    Thread.Sleep(1000)
+                    If InvokeRequired Then
+                        Invoke(Sub()
+                                   PCD.App = GetObject("", "PCDLRN.Application")
+                                   ' The process already exists here, so only a short wait is
+                                   ' used.
+                                   PCD.App.WaitUntilReady(500)
+                                   PCD.App.Visible = True
+                               End Sub)
+                    Else
+                        PCD.App = GetObject("", "PCDLRN.Application")
+                        PCD.App.WaitUntilReady(500)
+                        PCD.App.Visible = True
+                    End If
+
+                Catch ex As Exception
+
+                End Try
+            End If
+
+            Return PCD.App
+
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
+        End Try
+
+        Return PCD.App
+
+    End Function
 
 End Class

@@ -21,6 +21,9 @@ Partial Public Class frmHaupt
     Public Structure Bereiche
         Public Variablen As BereichLage
         Public Freigabe As BereichLage
+        ' Position of the variables box beside the areas box (set at start, read when the areas
+        ' box is shown).
+        Public fx As BereichLage
     End Structure
 
     Public Structure PressMouseMultiselect
@@ -57,19 +60,10 @@ Partial Public Class frmHaupt
 
 #End Region
 
-#Region "Delegats"
-    Public Delegate Sub OE(ByVal ObjectID As Object, ByVal bEnable As Boolean)
-    Public Delegate Sub MYObjektText(ByVal ObjektID As Object, ByVal sMyString As String)
-    Public Delegate Sub TS(ByVal TimerID As Object, ByVal bEnable As Boolean)
-    Public Delegate Sub StrText(ByVal ObjectID As Object, ByVal bEnable As Boolean)
-    Public Delegate Sub ValueText(ByVal ObjectID As Object, ByVal bEnable As Boolean)
-    Public Delegate Sub bWertSchreiben(ByVal ObjektID As Object, ByVal bEnable As Boolean)
-    Public Delegate Sub sWertSchreiben(ByVal ObjektID As Object, ByVal sString As String)
-#End Region
 
 #Region "TimerVariablen"
 
-    Structure timers
+    Structure MyTimers
         Public Starttimer As Boolean
         Public ProgrammAbbruchStarten As Boolean
         Public MsgBoxUpdate As Boolean

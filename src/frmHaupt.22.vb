@@ -4,22 +4,11 @@ Option Explicit On
 Imports System.Math
 Imports System.Threading
 
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmHaupt
     Inherits System.Windows.Forms.Form
 
 #Region "Deklaration von Konstanten, Variablen und Objekte"
 
-    '
-    'Diese Konstante stellt die Zeit dar in Milisekunden, wo die erste
-    'Bildschirm nach dem Klick beim letzten OiButton geschlossen wird.
-    Private Const SchliessenZeit As Integer = 1500
-    ''' <summary>
-    ''' Under Option Strict Off the Integer 1 is widened to Boolean, so this constant is True. Any
-    ''' nonzero value gives True and only 0 gives False. With Option Strict On this line would not
-    ''' compile.
-    ''' </summary>
-    Private Const Entwicklungsoberflaeche As Boolean = 1
 
     'Den Objektwert vom Startbildschirm wird als Übergabeparameter
     'im Hauptbildschirm gespeichert.
@@ -68,19 +57,6 @@ Partial Public Class frmHaupt
     ''' passed to it without conversion.
     ''' </summary>
     Dim myhWnd As Integer, myBtn1 As Integer, myBtn2 As Integer, myBtn3 As Integer, myBtn4 As Integer
-    ''' <summary>
-    ''' Win32 button message. A button that receives it handles it as a mouse click, including the
-    ''' click notification to its owning dialog. It is Public, so other classes can pass it to
-    ''' SendDlgItemMessage.
-    ''' </summary>
-    Public Const BM_CLICK As Integer = &HF5
-    ''' <summary>
-    ''' Declare makes this a Shared method of the form, bound to the ANSI export of user32. It sends
-    ''' wMsg to the child control with ID nIDDlgItem inside dialog hDlg and returns that control's
-    ''' result for the message. With BM_CLICK the button behaves as if the user had clicked it, so
-    ''' the dialog runs its normal click handling.
-    ''' </summary>
-    Public Declare Function SendDlgItemMessage Lib "user32" Alias "SendDlgItemMessageA" (ByVal hDlg As Integer, ByVal nIDDlgItem As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
     '**** Neue Zusätze *********
     '
     'Definition der Strings und die Form von der PCDMISMsgBox
@@ -94,6 +70,14 @@ Partial Public Class frmHaupt
     'Hier wird die Klasse, die für Mehrfachmarkierung
     'in der ListBox benutzt wird.
     'temp Palettenprogramm
+
+    Dim ListenTyp As String = ""
+    Dim BCProgrammStartGestartet As Boolean = False
+    Dim ForTestReleased As New List(Of Boolean)
+    Dim PCDMISErrorMsgBoxText As String = ""
+    Dim MsgBoxType As String = ""
+    Dim PCDMISMsgBoxText As String = ""
+    Dim CFGDateiname As String = ""
 
 #End Region
 

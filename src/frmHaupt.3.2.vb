@@ -131,13 +131,13 @@ Partial Public Class frmHaupt
                     ' With an empty path, GetObject attaches to a running instance registered as
                     ' PCDLRN.Application. If that fails, the message below suggests running as
                     ' administrator.
-                    PCD_App = GetObject(, "PCDLRN.Application")
+                    PCD.App = GetObject(, "PCDLRN.Application")
                 Catch ex As Exception
                     MsgBox("The application must be started as administrator, set please the property, ""Run as administrator""!", vbSystemModal + vbInformation, "PC-DMIS is not started")
                     Me.Close()
                 End Try
 
-                PCD_Parts = PCD_App.PartPrograms
+                PCD.Parts = PCD.App.PartPrograms
             Else
 
                 MsgBox("PC-DMIS has to be started!", vbSystemModal + vbInformation, "PC-DMIS is not started")
@@ -147,12 +147,12 @@ Partial Public Class frmHaupt
             ' PCDMISVersion is filled only when the dongle exists; the 7.x and 8 branches below
             ' build the language folder from it.
             If PCDMISDongleExistiert Then
-                PCDMISVersion = PCD_App.VersionString.ToString
+                PCDMISVersion = PCD.App.VersionString.ToString
             End If
             Dim PCDMISMajorVersion, PCDMISMinorVersion As Integer
 
-            PCDMISMajorVersion = PCD_App.MajorVersion.ToString
-            PCDMISMinorVersion = PCD_App.MinorVersion.ToString
+            PCDMISMajorVersion = PCD.App.MajorVersion.ToString
+            PCDMISMinorVersion = PCD.App.MinorVersion.ToString
 
 
             'FolderPCDMISSpracheEinstellungen - Pfad mit dem gewünschten Layout nach PC-DMIS Version
@@ -287,7 +287,7 @@ Partial Public Class frmHaupt
             ProgrammPfadBestandsteileErmitteln()
 
             If PCDMISDongleExistiert Then
-                PCD_App.Visible = Not APPSetting.PCDMIS_Unsichtbar
+                PCD.App.Visible = Not APPSetting.PCDMIS_Unsichtbar
             End If
             APPSetting.RemotePanelEnabled = False
             ' An empty settings password unlocks editing and row deletion. Otherwise Freigabe
@@ -301,10 +301,10 @@ Partial Public Class frmHaupt
 
             ' Visibility follows PCDMIS_Unsichtbar here whether or not the dongle exists, and the
             ' close-at-end checkbox below depends on that state.
-            PCD_App.Visible = Not APPSetting.PCDMIS_Unsichtbar
+            PCD.App.Visible = Not APPSetting.PCDMIS_Unsichtbar
 
             'ProgrammAmEndeSchliessen
-            Select Case PCD_App.Visible
+            Select Case PCD.App.Visible
                 ' While PC-DMIS is hidden and SaveCloseProgramOptionEverytime is set, the checkbox
                 ' is forced on and the stored choice is ignored.
                 Case False
@@ -322,7 +322,7 @@ Partial Public Class frmHaupt
             cbx_VariableCurRunImPPAktuallisieren.Checked = APPSetting.VariableCurRunImPPAktuallisieren
             cbx_KommentarVariableAktuallisieren.Checked = APPSetting.KommentarVariableAktuallisieren
             ' An empty or unknown Lauftyp falls back to the single-run tab.
-            Select Case Lauftyp
+            Select Case APPSetting.Lauftyp
                 Case "Einfachlauf"
                     RegisterKarten.SelectedIndex = 0
                     Register_0()
@@ -466,15 +466,15 @@ Partial Public Class frmHaupt
                                                     If ID = 0 Then
                                                         Select Case Listen(ID).Type
                                                             Case "SIN"
-                                                                Lauftyp = "Einfachlauf"
+                                                                APPSetting.Lauftyp = "Einfachlauf"
                                                                 RegisterKarten.SelectedIndex = 0
                                                                 Register_0()
                                                             Case "SIM"
-                                                                Lauftyp = "Mehrfachlauf"
+                                                                APPSetting.Lauftyp = "Mehrfachlauf"
                                                                 RegisterKarten.SelectedIndex = 1
                                                                 Register_1()
                                                             Case "SIP"
-                                                                Lauftyp = "Palettenlauf"
+                                                                APPSetting.Lauftyp = "Palettenlauf"
                                                                 RegisterKarten.SelectedIndex = 2
                                                                 Register_2()
                                                         End Select
@@ -598,13 +598,13 @@ Partial Public Class frmHaupt
             End With
 
             'Für Log Position Bericht
-            If PCD_App.RegistryValueExists("Option", "RecallAlignUserSearchDirectory") Then
-                PfadExterneWKS = PCD_App.GetRegistryString("Option", "RecallAlignUserSearchDirectory", "")
+            If PCD.App.RegistryValueExists("Option", "RecallAlignUserSearchDirectory") Then
+                PfadExterneWKS = PCD.App.GetRegistryString("Option", "RecallAlignUserSearchDirectory", "")
                 ' The registry path gets a trailing backslash; the fallback PCD_App.Path is used
                 ' as it stands.
                 If Strings.Right(PfadExterneWKS, 1) <> "\" Then PfadExterneWKS = PfadExterneWKS & "\"
             Else
-                PfadExterneWKS = PCD_App.Path
+                PfadExterneWKS = PCD.App.Path
             End If
 
             WKSlisteAktualisieren()
@@ -669,7 +669,7 @@ Partial Public Class frmHaupt
 
             End With
 
-            With AnzeigeStartPosition.ct
+            With AnzeigeStartPosition.fx
                 .Left = grb_VariablenTabelle.Left
                 .Top = grb_VariablenTabelle.Top
             End With

@@ -196,29 +196,6 @@ Partial Public Class frmHaupt
 
 #End Region
 
-#Region " Beenden"
-
-    Private Sub frm_Haupt_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        Try
-
-            APPSchliessen()
-
-        Catch ex As Exception
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
-        End Try
-    End Sub
-
-    Private Sub Beenden_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenMenu.Click
-        Try
-
-
-            APPSchliessen()
-        Catch ex As Exception
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
-        End Try
-    End Sub
-
-#End Region
 
 #Region " Programm starten"
 
@@ -347,104 +324,6 @@ Partial Public Class frmHaupt
 
 #End Region
 
-#Region "Tooltip"
-
-    Private Sub RegisterKarten_Selected(ByVal sender As Object, ByVal e As System.Windows.Forms.TabControlEventArgs) Handles RegisterKarten.Selected
-
-        Try
-
-            ' During a measurement the tabs stay on the tab of the running Lauftyp: 0 Einfachlauf,
-            ' 1 Mehrfachlauf, 2 Palettenlauf.
-            If WirdGemessen = True Then
-
-                Select Case Lauftyp
-
-                    Case "Einfachlauf"
-                        Select Case RegisterKarten.SelectedIndex
-                            Case 1, 2
-                                RegisterKarten.SelectTab(0)
-                        End Select
-
-                    Case "Mehrfachlauf"
-
-                        Select Case RegisterKarten.SelectedIndex
-                            Case 0, 2
-                                RegisterKarten.SelectTab(1)
-                        End Select
-
-                    Case "Palettenlauf"
-                        Select Case RegisterKarten.SelectedIndex
-                            Case 0, 1
-                                RegisterKarten.SelectTab(2)
-                        End Select
-
-                End Select
-
-            Else
-                ConfigPalletNotVisible()
-            End If
-
-            myToolTip.Show(Nothing, butConfigPallet)
-
-        Catch ex As Exception
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
-        End Try
-
-    End Sub
-
-#End Region
-
-#Region "Gridgröße anpassen - Register wechseln"
-
-    Private Sub RegisterMenu_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RegisterKarten.SelectedIndexChanged
-
-        Try
-
-            ' Events raised before APP_Open is set are ignored, so form setup does not resize
-            ' grids or change the status bar.
-            If APPSetting.APP_Open = True Then
-                Select Case RegisterKarten.SelectedIndex
-                    Case 0
-                        Register_0()
-                    Case 1
-                        Register_1()
-
-                    Case 2
-                        Register_2()
-
-                    ' Tab 3 stays open only with the remote panel enabled or while measuring.
-                    ' Otherwise the tab of the current Lauftyp is selected, which raises this
-                    ' event again for that tab.
-                    Case 3
-                        If APPSetting.RemotePanelEnabled = False Then
-                            If WirdGemessen = False Then
-                                Select Case Lauftyp
-                                    Case "Einfachlauf"
-                                        RegisterKarten.SelectTab(0)
-                                    Case "Mehrfachlauf"
-                                        RegisterKarten.SelectTab(1)
-                                    Case "Palettenlauf"
-                                        RegisterKarten.SelectTab(2)
-                                End Select
-                            End If
-                        End If
-
-                End Select
-                GridBreiteSetzen()
-
-
-                If WirdGemessen = False Then StatusText.Text = WartenAufMessauftrag
-                StatusText.BackColor = BackColor
-                tooStatus.BackColor = BackColor
-
-            End If
-
-        Catch ex As Exception
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
-        End Try
-    End Sub
-
-#End Region
 
 #Region " Programm starten"
 

@@ -510,25 +510,4 @@ Partial Public Class frmHaupt
             DebugdateiSchreibenUndSchliessen(ex.StackTrace)
         End Try
     End Sub
-    ''' <summary>
-    ''' Counterpart of AktuelleWerteUebernahme. Numbers are formatted with the current culture, so
-    ''' they convert back only under the same culture. The alignment combo box is read there but not
-    ''' set here.
-    ''' </summary>
-    Public Sub WerteFuerPalettenlaufSetzen()
-        Try
-            Lbl_SpannplatzRichtung.Text = APPSetting.SpannplatzRichtung
-            Lbl_ReihenRichtung.Text = APPSetting.ReihenRichtung
-            tbx_SpannplatzRichtungAnzahlDerVersaetze.Text = APPSetting.SpannplatzRichtungAnzahlDerVersaetze
-            tbx_ReihenRichtungAnzahlDerVersaetze.Text = APPSetting.ReihenRichtungAnzahlDerVersaetze
-            tbx_SpannplatzRichtungOffset.Text = APPSetting.SpannplatzRichtungOffset
-            tbx_ReihenRichtungOffset.Text = APPSetting.ReihenRichtungOffset
-            tbx_StartOffsetX.Text = APPSetting.StartOffsetX
-            tbx_StartOffsetY.Text = APPSetting.StartOffsetY
-            tbx_StartOffsetZ.Text = APPSetting.StartOffsetZ
-            tbx_AktuellerLauf.Text = APPSetting.AktuellerLaufPalette
-        Catch ex As Exception
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
-        End Try
-    End Sub
 End Class

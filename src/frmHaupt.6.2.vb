@@ -10,65 +10,6 @@ Imports SW = System.Windows.Forms
 Partial Public Class frmHaupt
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Section and key names must match those in LetzteEingabenPalettenlaufEinstellungenLaden, or
-    ''' saved values will not be read back.
-    ''' </summary>
-    Private Sub LetzteEingabenPalettenlaufEinstellungenSpeichern(ByVal curFilename)
-        Try
-            IniWrite("File settings pallet", "Fixture direction", APPSetting.SpannplatzRichtung, curFilename)
-            IniWrite("File settings pallet", "Row direction", APPSetting.ReihenRichtung, curFilename)
-            IniWrite("File settings pallet", "Fixture direction counter", APPSetting.SpannplatzRichtungAnzahlDerVersaetze, curFilename)
-            IniWrite("File settings pallet", "Row direction counter", APPSetting.ReihenRichtungAnzahlDerVersaetze, curFilename)
-            IniWrite("File settings pallet", "Offset fixture direction", APPSetting.SpannplatzRichtungOffset, curFilename)
-            IniWrite("File settings pallet", "Offset fixture row direction", APPSetting.ReihenRichtungOffset, curFilename)
-            IniWrite("File settings pallet", "Start offset X", APPSetting.StartOffsetX, curFilename)
-            IniWrite("File settings pallet", "Start offset Y", APPSetting.StartOffsetY, curFilename)
-            IniWrite("File settings pallet", "Start offset Z", APPSetting.StartOffsetZ, curFilename)
-            IniWrite("File settings pallet", "ID fixture Alignment file", WKSFileFuerPalettenVersatz, curFilename)
-        Catch ex As Exception
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
-        End Try
-    End Sub
-    Private Sub LetzteEingabenPalettenlaufEinstellungenLaden(ByVal curFilename)
-        Try
-            APPSetting.SpannplatzRichtung = IniRead("File settings pallet", "Fixture direction", APPSetting.SpannplatzRichtung, curFilename)
-            APPSetting.ReihenRichtung = IniRead("File settings pallet", "Row direction", APPSetting.ReihenRichtung, curFilename)
-            APPSetting.SpannplatzRichtungAnzahlDerVersaetze = IniRead("File settings pallet", "Fixture direction counter", APPSetting.SpannplatzRichtungAnzahlDerVersaetze, curFilename)
-            APPSetting.ReihenRichtungAnzahlDerVersaetze = IniRead("File settings pallet", "Row direction counter", APPSetting.ReihenRichtungAnzahlDerVersaetze, curFilename)
-            APPSetting.SpannplatzRichtungOffset = IniRead("File settings pallet", "Offset fixture direction", APPSetting.SpannplatzRichtungOffset, curFilename)
-            APPSetting.ReihenRichtungOffset = IniRead("File settings pallet", "Offset fixture row direction", APPSetting.ReihenRichtungOffset, curFilename)
-            APPSetting.StartOffsetX = IniRead("File settings pallet", "Start offset X", APPSetting.StartOffsetX, curFilename)
-            APPSetting.StartOffsetY = IniRead("File settings pallet", "Start offset Y", APPSetting.StartOffsetY, curFilename)
-            APPSetting.StartOffsetZ = IniRead("File settings pallet", "Start offset Z", APPSetting.StartOffsetZ, curFilename)
-            ' Every value falls back to its current setting when the key is missing, so a missing
-            ' or partial .val file leaves the settings unchanged.
-            WKSFileFuerPalettenVersatz = IniRead("File settings pallet", "ID fixture Alignment file", WKSFuerPalettenVersatz, curFilename)
-            WKSFuerPalettenVersatz = AusrichtungIDAusDatei(WKSFileFuerPalettenVersatz)
-            ' An empty alignment ID selects the first list entry and skips the file name match.
-            Select Case WKSFuerPalettenVersatz
-                Case ""
-                    cbx_ListeDerExtAusrichtungen.SelectedIndex = 0
-                    Exit Sub
-            End Select
-            Select Case WKSFileFuerPalettenVersatz
-                Case "", Nothing
-                    cbx_ListeDerExtAusrichtungen.SelectedIndex = 0
-                    Exit Sub
-                Case Else
-                    ' The file name is matched case-insensitively. If nothing matches, the current
-                    ' selection stays as it is.
-                    For index = 0 To cbx_ListeDerExtAusrichtungen.Items.Count - 1
-                        If cbx_ListeDerExtAusrichtungen.Items(index).ToString.ToLower = WKSFileFuerPalettenVersatz.ToLower Then
-                            cbx_ListeDerExtAusrichtungen.SelectedIndex = index
-                            Exit For
-                        End If
-                    Next
-            End Select
-        Catch ex As Exception
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
-        End Try
-    End Sub
 
     Private Sub PalettenprogrammStart()
         Try
@@ -233,7 +174,7 @@ Partial Public Class frmHaupt
                 .Visible = Count > 0
                 ' The variable table moves left into the area table's place when that table is
                 ' hidden.
-                If grb_BereicheTabelle.Visible Then .Left = AnzeigeStartPosition.ct.Left Else .Left = AnzeigeStartPosition.Variablen.Left
+                If grb_BereicheTabelle.Visible Then .Left = AnzeigeStartPosition.fx.Left Else .Left = AnzeigeStartPosition.Variablen.Left
             End With
             If Count <> 0 Then
                 With dgvMessauftragPalettenlaufVariablenShow

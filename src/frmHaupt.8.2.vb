@@ -14,35 +14,6 @@ Partial Public Class frmHaupt
 
 #Region "Datagrid Veränderungen - Laufende Nummer"
 
-    Private Sub dgvMessauftragEinzell_RowsRemoved(sender As Object, e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles dgvMessauftragEinzell.RowsRemoved
-        Try
-            ' Renumbering is skipped while the application closes or a list is loading, and also
-            ' when settings are password-protected and no release is given.
-            If APP_WirdGeschlossen = False And ListeWirdGeladen = False Then
-                If Freigabe = True Or APPSetting.EinstellungenPasswort = "" Then
-                    GeladeneListeGeaendert = True
-                    AktualisierenLaufendeNummer(dgvMessauftragEinzell)
-                End If
-            End If
-        Catch ex As Exception
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
-        End Try
-    End Sub
-
-    Private Sub dgvMessauftragEinzell_RowsAdded(sender As Object, e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles dgvMessauftragEinzell.RowsAdded
-        Try
-            If APP_WirdGeschlossen = False And ListeWirdGeladen = False Then
-                If Freigabe = True Or APPSetting.EinstellungenPasswort = "" Then
-                    ' Added rows mark the list as changed only once APP_Open is set. Removed rows
-                    ' always mark it.
-                    If APPSetting.APP_Open = True Then GeladeneListeGeaendert = True
-                    AktualisierenLaufendeNummer(dgvMessauftragEinzell)
-                End If
-            End If
-        Catch ex As Exception
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
-        End Try
-    End Sub
 
 #End Region
 
@@ -59,15 +30,15 @@ Partial Public Class frmHaupt
             ' program raises no further events into this form.
             PCD_Events = Nothing
             Pcd_EventsMaschine = Nothing
-            If IsNothing(PCD_Part) = False Then
+            If IsNothing(PCD.Part) = False Then
                 ' Whatever the application's visibility was before the Close call, it is shown for
                 ' that call and then set back to its earlier visibility.
-                Dim APPVisibility As Boolean = PCD_App.Visible
-                If APPVisibility = False Then PCD_App.Visible = True
-                PCD_Part.Close()
+                Dim APPVisibility As Boolean = PCD.App.Visible
+                If APPVisibility = False Then PCD.App.Visible = True
+                PCD.Part.Close()
                 Thread.Sleep(200)
-                PCD_App.Visible = APPVisibility
-                PCD_Part = Nothing
+                PCD.App.Visible = APPVisibility
+                PCD.Part = Nothing
             End If
             ' Zeit_ProgrammEnde is in milliseconds. The UI thread is blocked for that time.
             Thread.Sleep(APPSetting.Zeit_ProgrammEnde)
@@ -76,8 +47,8 @@ Partial Public Class frmHaupt
             ProgrammVerzeichnis = ""
             PP_Geöffnet = False
             Me.WindowState = APPSetting.curAPP_WindowState
-            WirdGemessen = False
-            StatusText.Text = MessauftragWurdeUntebrochen
+            APPSetting.WirdGemessen = False
+            StatusText.Text = MessauftragWurdeUnterbrochen
             StatusText.BackColor = Color.LightCoral
             tooStatus.BackColor = Color.LightCoral
             If Me.InvokeRequired Then
@@ -100,7 +71,7 @@ Partial Public Class frmHaupt
         End Try
     End Sub
 
-    Private Sub PCD_Events_OnEndExecution(ByVal PartProg As PCDLRN.PartProgram, ByVal TerminationType As Integer)
+    Private Sub PCD_Events_OnEndExecution(ByVal PartProg As PCDLRN.PartProgram, ByVal TerminationType As Integer) Handles PCD_Events.OnEndExecution
         Try
             ' Runs for every end of execution. Only 1 (finished) and 2 (cancelled) set
             ' PartTerminationType and start a follow-up timer. Any other value leaves it at -1,
@@ -262,7 +233,7 @@ Partial Public Class frmHaupt
                     ' this runs.
                     FileOpen(1, APPSetting.FolderForErgebnisKonverterInfos & "LastRunFile.dat", OpenMode.Output)
                     PrintLine(1, "New Part")
-                    PrintLine(1, "Name=" & PCD_Part.PartName & " (" & Languege.Einstellungen(44) & ")")
+                    PrintLine(1, "Name=" & PCD.Part.PartName & " (" & Languege.Einstellungen(44) & ")")
                     PrintLine(1, "OOT=" & "0")
                     PrintLine(1, "OK=" & "0")
                     PrintLine(1, "Critical=" & "0")
@@ -279,7 +250,7 @@ Partial Public Class frmHaupt
                         Case True
                             FileOpen(1, APPSetting.FolderForErgebnisKonverterInfos & "LastRunFile.dat", OpenMode.Append)
                             PrintLine(1, "New Part")
-                            PrintLine(1, "Name=" & PCD_Part.PartName & " (" & Languege.Einstellungen(44) & ")")
+                            PrintLine(1, "Name=" & PCD.Part.PartName & " (" & Languege.Einstellungen(44) & ")")
                             PrintLine(1, "OOT=" & "0")
                             PrintLine(1, "OK=" & "0")
                             PrintLine(1, "Critical=" & "0")
@@ -315,15 +286,15 @@ Partial Public Class frmHaupt
                 Case False
                     ' The OOT count is read while the part is still open. If PCD_Part is Nothing,
                     ' the count from the previous run is kept and used for the colouring below.
-                    If IsNothing(PCD_Part) = False Then AnzahlDerOOTMerkmale = PCD_Part.OldBasic.GetDimOutTol()
+                    If IsNothing(PCD.Part) = False Then AnzahlDerOOTMerkmale = PCD.Part.OldBasic.GetDimOutTol()
                 Case Ok
-                    If IsNothing(PCD_Part) = False Then
-                        AnzahlDerOOTMerkmale = PCD_Part.OldBasic.GetDimOutTol()
-                        Dim APPVisibility As Boolean = PCD_App.Visible
-                        If APPVisibility = False Then PCD_App.Visible = True
-                        PCD_Part.Close()
+                    If IsNothing(PCD.Part) = False Then
+                        AnzahlDerOOTMerkmale = PCD.Part.OldBasic.GetDimOutTol()
+                        Dim APPVisibility As Boolean = PCD.App.Visible
+                        If APPVisibility = False Then PCD.App.Visible = True
+                        PCD.Part.Close()
                         Thread.Sleep(200)
-                        PCD_App.Visible = APPVisibility
+                        PCD.App.Visible = APPVisibility
                     End If
                     Thread.Sleep(APPSetting.Zeit_ProgrammEnde)
                     PP_Geöffnet = False
@@ -349,7 +320,7 @@ Partial Public Class frmHaupt
                     StatusText.BackColor = Color.LightGreen
                     tooStatus.BackColor = Color.LightGreen
                 Case 2
-                    StatusText.Text = MessauftragWurdeUntebrochen
+                    StatusText.Text = MessauftragWurdeUnterbrochen
                     StatusText.BackColor = Color.LightCoral
                     tooStatus.BackColor = Color.LightCoral
             End Select
@@ -404,20 +375,20 @@ Partial Public Class frmHaupt
             If APPSetting.KurzberichtAnzeigen = True And PartTerminationType = 1 Then AnzeigeVorbereiten()
             ' WirdGemessen False means no program is open yet. That tick only sets the flag and
             ' moves on to the next run, without closing or deleting anything.
-            If WirdGemessen = True Then
+            If APPSetting.WirdGemessen = True Then
                 If APPSetting.ProgrammkopieAnlegen = True Then ProgrammkopieSpeichern()
-                If IsNothing(PCD_Part) = False Then
-                    AnzahlDerOOTMerkmale = PCD_Part.OldBasic.GetDimOutTol()
-                    Dim APPVisibility As Boolean = PCD_App.Visible
-                    If APPVisibility = False Then PCD_App.Visible = True
-                    PCD_Part.Close()
+                If IsNothing(PCD.Part) = False Then
+                    AnzahlDerOOTMerkmale = PCD.Part.OldBasic.GetDimOutTol()
+                    Dim APPVisibility As Boolean = PCD.App.Visible
+                    If APPVisibility = False Then PCD.App.Visible = True
+                    PCD.Part.Close()
                     Thread.Sleep(200)
-                    PCD_App.Visible = APPVisibility
-                    PCD_Part = Nothing
+                    PCD.App.Visible = APPVisibility
+                    PCD.Part = Nothing
                 End If
                 Thread.Sleep(APPSetting.Zeit_ProgrammEnde)
                 DeletePartProgramAndFiles()
-                If Lauftyp = "Mehrfachlauf" Then
+                If APPSetting.Lauftyp = "Mehrfachlauf" Then
                     'ProgrammVerzeichnis umändern
                     Try
                         ' This strips the last four characters and appends the run index. With
@@ -431,7 +402,7 @@ Partial Public Class frmHaupt
                 ProgrammVerzeichnis = ""
                 HauptleisteAnzeige()
             Else
-                WirdGemessen = True
+                APPSetting.WirdGemessen = True
             End If
             ' The index is advanced before the comparison. Once it reaches AnzahlProgramme, the
             ' completion branch runs instead of starting the next measurement.
@@ -450,7 +421,7 @@ Partial Public Class frmHaupt
                 tooStatus.BackColor = Color.LightGreen
                 LaufStatusFarbeEinschalten()
                 BereicheNachMessungFreigeben()
-                WirdGemessen = False
+                APPSetting.WirdGemessen = False
                 MessauftragLaeuft = False
                 If APPSetting.AufBarCodeFokusSetzen = True Then
                     BCAktivieren()
@@ -464,5 +435,204 @@ Partial Public Class frmHaupt
     End Sub
 
 #End Region
+
+    ''' <summary>
+    ''' Starts tracking for this run. IsAfterOnStartEvent is set only here, and the execution
+    ''' handlers ignore commands until it is set.
+    ''' </summary>
+    Private Sub PCD_Events_OnStartExecution(ByVal PartProg As PCDLRN.PartProgram) Handles PCD_Events.OnStartExecution
+
+        Try
+            IsAfterOnStartEvent = True
+
+            AnzahlDerAuswertungenInEKDatei = CounnerOutputs()
+
+            Select Case APPSetting.Lauftyp
+                Case "Mehrfachlauf"
+                    ' Each button has its own Try so a failure on one does not skip the other.
+                    ' Einfachlauf disables no buttons.
+                    Try
+                        If but_MessungStarten.Enabled = True Then but_MessungStarten.Enabled = False
+                    Catch ex As Exception
+
+                    End Try
+                    Try
+                        If but_PPHinzu.Enabled = True Then but_PPHinzu.Enabled = False
+                    Catch ex As Exception
+
+                    End Try
+
+                Case "Palettenlauf"
+                    Try
+                        If but_Palettenprogramm_Start.Enabled = True Then but_Palettenprogramm_Start.Enabled = False
+                    Catch ex As Exception
+
+                    End Try
+                    Try
+                        If but_Palettenprogramm_Auswahl.Enabled = True Then but_Palettenprogramm_Auswahl.Enabled = False
+                    Catch ex As Exception
+
+                    End Try
+            End Select
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Before a marked form, report, custom or legacy hyper command runs, this window is minimised
+    ''' and the measuring software is shown. The previous state is saved in OnOpenForm so
+    ''' OnObjectExecuted can restore it.
+    ''' </summary>
+    Private Sub PCD_Events_OnObjectAboutToExecute(ByVal PartProg As PCDLRN.PartProgram, ByVal Cmmd As PCDLRN.Command) Handles PCD_Events.OnObjectAboutToExecute
+        Try
+            If IsAfterOnStartEvent = True Then
+                If (Cmmd.Type = PCDLRN.OBTYPE.HYPER_FORM) Or (Cmmd.Type = PCDLRN.OBTYPE.HYPER_REPORT) Or (Cmmd.Type = PCDLRN.OBTYPE.HYPER_CUSTOM) Or (Cmmd.Type = PCDLRN.OBTYPE.HYPER_LEGACY) Then
+                    If Cmmd.Marked = True Then
+                        With OnOpenForm
+                            .PCD_Visible = PCD.App.Visible
+                            .OI_WindowState = Me.WindowState
+                            .FormIsOpen = True
+                        End With
+
+                        ' Measuring-software events can arrive off the UI thread, and window
+                        ' changes must run on the thread that owns the form.
+                        If Me.InvokeRequired Then
+                            Me.Invoke(New Threading.ThreadStart(
+                                      Sub()
+                                          Me.WindowState = System.Windows.Forms.FormWindowState.Minimized
+                                          PCD.App.Visible = True
+
+                                      End Sub))
+                        Else
+                            Me.WindowState = System.Windows.Forms.FormWindowState.Minimized
+                            PCD.App.Visible = True
+                        End If
+                    End If
+                End If
+            End If
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
+        End Try
+    End Sub
+
+    Private Sub PCD_Events_OnObjectExecuted(ByVal PartProg As PCDLRN.PartProgram, ByVal Cmmd As PCDLRN.Command) Handles PCD_Events.OnObjectExecuted
+        Try
+            If IsAfterOnStartEvent = True Then
+                'Zählt die Zeilen ding
+                StepCounter += 1
+                PCD.Cmd = Cmmd
+                '-------------------------------------------------------------------------------
+                ' ### Ermitteln der Anzahl laeufen
+                '-------------------------------------------------------------------------------
+                If PCD.Cmd.Type = PCDLRN.OBTYPE.LOOP_START Then
+                    LoopStatus = "LoopLaeuft"
+                    StartLoop = StepCounter
+
+                    ' START_NUM minus one, so a loop from 1 to 10 gives LoopAnfangBei 0.
+                    LoopAnfangBei = PCD.Cmd.GetText(PCDLRN.ENUM_FIELD_TYPES.START_NUM, 0) - 1
+                    Dim i As Integer
+                    ' Probes SKIP_NUM entries until one comes back empty, so i ends as the number
+                    ' of skipped values. With START 1, END 10 and two skips, AnzahlDerLaeufe is 10
+                    ' - 0 - 2 = 8.
+                    For i = 1 To 10000000
+                        If PCD.Cmd.GetText(PCDLRN.ENUM_FIELD_TYPES.SKIP_NUM, i) = "" Then
+                            i -= 1
+                            Exit For
+                        End If
+                    Next
+                    AnzahlDerLaeufe = PCD.Cmd.GetText(PCDLRN.ENUM_FIELD_TYPES.END_NUM, 0) - LoopAnfangBei - i
+                End If
+                If PCD.Cmd.Type = PCDLRN.OBTYPE.LOOP_END Then
+
+                    StartLaufLoop += 1
+                    ' Only the first LOOP_END records the length of one pass, measured as the
+                    ' commands executed since LOOP_START.
+                    If StartLaufLoop = 1 Then AnzahlLoopSteps = StepCounter - StartLoop
+
+                    '---------------------------------------------------------------------------
+                    If StartLaufLoop / 2 = AnzahlDerLaeufe Then
+                        LoopStatus = "LoopBeendet"
+                        AnzahlLoopSteps = 0
+                        AnzahlDerLaeufe = 0
+                        StartLoop = 0
+                        StartLaufLoop = 0
+                        LoopAnfangBei = 0
+                    End If
+                    ' Half a pass is taken back per LOOP_END, so two events remove one whole pass
+                    ' and the progress counter does not grow with repetitions. On the final event
+                    ' AnzahlLoopSteps has just been reset to 0, so nothing is subtracted then.
+                    StepCounter -= (AnzahlLoopSteps / 2)
+                End If
+
+
+
+                'Fortschrittsbalken wird Updated
+                Fortschritt = StepCounter
+
+                If Me.InvokeRequired Then
+                    Me.Invoke(New Threading.ThreadStart(
+                                  Sub()
+                                      Try
+                                          ' A value outside the bar's Minimum..Maximum raises
+                                          ' ArgumentOutOfRangeException. It is swallowed, so the
+                                          ' bar keeps its last value.
+                                          PP_Fortschritt.Value = Fortschritt
+
+                                      Catch ex As Exception
+
+                                      End Try
+
+                                  End Sub))
+                Else
+                    Try
+                        PP_Fortschritt.Value = Fortschritt
+
+                    Catch ex As Exception
+
+                    End Try
+                End If
+                '------------------------------------------------------------------------------
+                'Stoppt den Timer
+                If Cmmd.Type = PCDLRN.OBTYPE.GET_PROBE_DATA Then
+                    If Me.InvokeRequired Then
+                        Me.Invoke(New Threading.ThreadStart(
+                                  Sub()
+                                      TimerTasteranzeigeMonitor.Stop()
+
+                                  End Sub))
+                    Else
+                        TimerTasteranzeigeMonitor.Stop()
+                    End If
+                End If
+
+                ' Restores the state saved by OnObjectAboutToExecute for the same marked command,
+                ' then clears OnOpenForm.
+                If (Cmmd.Type = PCDLRN.OBTYPE.HYPER_FORM) Or (Cmmd.Type = PCDLRN.OBTYPE.HYPER_REPORT) Or (Cmmd.Type = PCDLRN.OBTYPE.HYPER_CUSTOM) Or (Cmmd.Type = PCDLRN.OBTYPE.HYPER_LEGACY) Then
+                    If Cmmd.Marked = True Then
+
+
+                        If Me.InvokeRequired Then
+                            Me.Invoke(New Threading.ThreadStart(
+                                      Sub()
+                                          Me.WindowState = OnOpenForm.OI_WindowState
+                                          PCD.App.Visible = OnOpenForm.PCD_Visible
+                                          OnOpenForm = Nothing
+
+                                      End Sub))
+                        Else
+                            Me.WindowState = OnOpenForm.OI_WindowState
+                            PCD.App.Visible = OnOpenForm.PCD_Visible
+                            OnOpenForm = Nothing
+                        End If
+
+                    End If
+                End If
+
+            End If
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
+        End Try
+    End Sub
 
 End Class

@@ -248,41 +248,6 @@ Partial Public Class frmHaupt
 		End Try
 	End Sub
 
-	Public Sub LogProrammSchreiben(ByVal curInfo As String)
-
-		Dim LogZeile As String
-
-		Try
-			If APPSetting.LogDateiSchreiben = True Then
-				Dim Benutzer As String = StringErgaenzen(BenutzerName, 20)
-
-				LogZeile = ""
-
-				Select Case StartArt
-					Case "Manual-Filestart"
-						' The spaces after StartArt depend on its length. "Manual-Filestart" plus
-						' 2 spaces and "Barcode Reader" plus 4 both give 18 characters. An unknown
-						' StartArt writes an empty line.
-						LogZeile = Today & "  " & TimeOfDay & "  " & StartArt & "  " & Benutzer & curInfo & " (" & PCDMISVersion & ")"
-					Case "Barcode Reader"
-						LogZeile = Today & "  " & TimeOfDay & "  " & StartArt & "    " & Benutzer & curInfo & " (" & PCDMISVersion & ")"
-					Case "Manual-Singles"
-						LogZeile = Today & "  " & TimeOfDay & "  " & StartArt & "    " & Benutzer & curInfo & " (" & PCDMISVersion & ")"
-					Case "Manual-Multiple"
-						LogZeile = Today & "  " & TimeOfDay & "  " & StartArt & "   " & Benutzer & curInfo & " (" & PCDMISVersion & ")"
-					Case "Manual-Pallet"
-						LogZeile = Today & "  " & TimeOfDay & "  " & StartArt & "   " & Benutzer & curInfo & " (" & PCDMISVersion & ")"
-				End Select
-
-				' File number 1 is opened for append and closed right after each line.
-				FileOpen(1, (APPSetting.FolderAlleUserEinstellungen & "PP.log"), OpenMode.Append)
-				PrintLine(1, LogZeile)
-				FileClose(1)
-			End If
-		Catch ex As Exception
-			DebugdateiSchreibenUndSchliessen(ex.StackTrace)
-		End Try
-	End Sub
 
 	Private Sub ProgrammLaenge()
 		Try

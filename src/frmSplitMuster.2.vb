@@ -60,19 +60,19 @@ Public Class frmSplitMuster
             ' Texts 50 to 60 of the settings language list label this dialog; their order must
             ' match the assignments below.
             With Languege
-                Me.Text = .Einstellungen.Item(50)
-                rbtNachTrennzeichenTrennen.Text = .Einstellungen.Item(51)
-                rbtAbschnitteNachLaengeDefinieren.Text = .Einstellungen.Item(52)
-                lblTrennzeichen.Text = .Einstellungen.Item(53)
-                lblVariablenAnzahl.Text = .Einstellungen.Item(54)
+                Me.Text = .Einstellungen(50)
+                rbtNachTrennzeichenTrennen.Text = .Einstellungen(51)
+                rbtAbschnitteNachLaengeDefinieren.Text = .Einstellungen(52)
+                lblTrennzeichen.Text = .Einstellungen(53)
+                lblVariablenAnzahl.Text = .Einstellungen(54)
                 With dgvVariablenAnzahl
-                    .Columns("VariableID").HeaderText = Languege.Einstellungen.Item(55)
-                    .Columns("VariableNumber").HeaderText = Languege.Einstellungen.Item(56)
-                    .Columns("BarcodeAbschnittsLaenge").HeaderText = Languege.Einstellungen.Item(57)
-                    .Columns("BarcodeAbschnittStart").HeaderText = Languege.Einstellungen.Item(58)
+                    .Columns("VariableID").HeaderText = Languege.Einstellungen(55)
+                    .Columns("VariableNumber").HeaderText = Languege.Einstellungen(56)
+                    .Columns("BarcodeAbschnittsLaenge").HeaderText = Languege.Einstellungen(57)
+                    .Columns("BarcodeAbschnittStart").HeaderText = Languege.Einstellungen(58)
                 End With
-                butUebernehmen.Text = .Einstellungen.Item(59)
-                butAbbrechen.Text = .Einstellungen.Item(60)
+                butUebernehmen.Text = .Einstellungen(59)
+                butAbbrechen.Text = .Einstellungen(60)
             End With
             ' Any other MusterType leaves the designer default, separator mode, checked.
             Select Case BarcodeSplitParameter.MusterType

@@ -301,7 +301,7 @@ Module mdlAddOnsAccessPoints
                         Next
 
                     Case "After received data from barcode reader for the text box"
-                        Dim Temp_OnCreateOfTheOperatorInterface_Run_Start_Program As New PCDOIAddOnAfter_ReceivedDataFromBarCodeReaderByTextbox.AddOnsClass
+                        Dim Temp_OnCreateOfTheOperatorInterface_Run_Start_Program As New PCDOIAddOn_AfterReceivedDataFromBarCodeReaderByTextbox.AddOnsClass
 
                         Dim xliste As String() = Split(UseAddOns_ListOfUsedMethod, "|")
 

@@ -316,6 +316,12 @@ Module mdlGlobaleVariablen
 
     Public MSGBOXCommentsApplicationInformations As Engine_PCDLRN.License.MSGBoxComments_ApplicationInformations
 
+    'Gelesene Lizenz (beim Start gesetzt, in Startanzeige und Sprache angezeigt)
+    Public LicenseValid As Engine_PCDLRN.License.LicenseInfos
+
+    'Grund des Lesens der Variablen: Anlegen oder Uebernehmen
+    Public LesenUm As String
+
     ''' <summary>
     ''' This suspends the calling thread. On the Windows Forms thread, the window processes no
     ''' messages and does not repaint for that time.

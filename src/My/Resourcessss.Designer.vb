@@ -1,5 +1,0 @@
-Namespace My
-
-    Friend Class Resourcessss
-    End Class
-End Namespace
