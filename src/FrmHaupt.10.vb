@@ -459,7 +459,7 @@ Partial Public Class FrmHaupt
         ChangeCheckedClampings(chk.Checked)
     End Sub
 
-    Private Sub BtSelectAllPlaces_Click(sender As Object, e As EventArgs)
+    Private Sub BtSelectAllPlaces_Click(sender As Object, e As EventArgs) Handles BtSelectAllPlaces.Click
         ' The handler is detached so that setting Checked does not run ChangeCheckedClampings. The
         ' explicit call below then runs it exactly once. AddHandler leaves the handler attached
         ' afterwards, even if it was not attached before.
@@ -470,7 +470,7 @@ Partial Public Class FrmHaupt
         ChangeCheckedClampings(True)
     End Sub
 
-    Private Sub BtDeselectAllPlaces_Click(sender As Object, e As EventArgs)
+    Private Sub BtDeselectAllPlaces_Click(sender As Object, e As EventArgs) Handles BtDeselectAllPlaces.Click
         RemoveHandler ChkAllPlaces.CheckedChanged, AddressOf ChkAllPlaces_CheckedChanged
         ChkAllPlaces.Checked = False
         AddHandler ChkAllPlaces.CheckedChanged, AddressOf ChkAllPlaces_CheckedChanged

@@ -397,4 +397,263 @@ Partial Public Class FrmHaupt
         End Try
     End Sub
 
+#Region "Ereignisse der Steuerelemente des Hauptfensters"
+
+    ''' <summary>
+    ''' Startet die Messung des zuletzt vorbereiteten Programms noch einmal. AddOns erhalten den
+    ''' Menüpunkt in ihrer Steuerelementliste und lösen ihn über PerformClick aus.
+    ''' </summary>
+    Private Sub MenuStartMessungErneut_Click(sender As Object, e As EventArgs) Handles MenuStartMessungErneut.Click
+        Try
+            MessungVorbereiten()
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Ein Klick auf die Barcode-Lampe in der Menüleiste setzt den Cursor in das Barcodefeld,
+    ''' wenn mit Barcode gestartet wird.
+    ''' </summary>
+    Private Sub MenueBarcodeFileReadingActivate_MouseDown(sender As Object, e As MouseEventArgs) Handles MenueBarcodeFileReadingActivate.MouseDown
+        Try
+            If e.Button = MouseButtons.Left AndAlso APPSetting.StartMitBarCodeActiv Then tbxBarkodeStart.Focus()
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Die Reiter werden selbst gezeichnet (DrawMode OwnerDrawFixed), in den Farben der Anwendung.
+    ''' </summary>
+    Private Sub RegisterKarten_DrawItem(sender As Object, e As DrawItemEventArgs) Handles RegisterKarten.DrawItem
+        Try
+            Dim tabfarbe As Boolean = TabControllFormat(sender, e)
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Während einer Messung bleiben nur die Registerkarte des laufenden Lauftyps (0 Einfachlauf,
+    ''' 1 Mehrfachlauf, 2 Palettenlauf) und das RemotePanel (3) wählbar. Ohne Messung ist das
+    ''' RemotePanel nur wählbar, wenn es in den Einstellungen freigegeben ist.
+    ''' </summary>
+    Private Sub RegisterKarten_Selecting(sender As Object, e As TabControlCancelEventArgs) Handles RegisterKarten.Selecting
+        Try
+            If APPSetting.WirdGemessen Then
+                If e.TabPageIndex = 3 Then Exit Sub
+                Select Case APPSetting.Lauftyp
+                    Case "Einfachlauf"
+                        e.Cancel = e.TabPageIndex <> 0
+                    Case "Mehrfachlauf"
+                        e.Cancel = e.TabPageIndex <> 1
+                    Case "Palettenlauf"
+                        e.Cancel = e.TabPageIndex <> 2
+                End Select
+            Else
+                If e.TabPageIndex = 3 AndAlso Not APPSetting.RemotePanelEnabled Then e.Cancel = True
+            End If
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Mit jedem neuen Status (wartet, läuft, beendet) wird der Start-Knopf des Palettenlaufs in der
+    ''' Statusleiste neu bewertet.
+    ''' </summary>
+    Private Sub StatusText_TextChanged(sender As Object, e As EventArgs) Handles StatusText.TextChanged
+        Try
+            butStartPalletRun.Visible = ShowPlayButton()
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Der Start-Knopf der Statusleiste startet den gewählten Palettenlauf wie
+    ''' but_Palettenprogramm_Start.
+    ''' </summary>
+    Private Sub ButStartPalletRun_Click(sender As Object, e As EventArgs) Handles butStartPalletRun.Click
+        Try
+            But_Palettenprogramm_Start_Click(sender, e)
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+
+#Region "System.Timers (Elapsed läuft auf einem Thread-Pool-Thread, Steuerelemente nur über Invoke)"
+
+    ''' <summary>
+    ''' Zeigt den Meldungstext des Messprogramms (PcdMsgText) im RemotePanel an; ein leerer Text
+    ''' blendet die Meldung aus.
+    ''' </summary>
+    Private Sub TimerPcdMessage_Elapsed(sender As Object, e As System.Timers.ElapsedEventArgs) Handles TimerPcdMessage.Elapsed
+        Try
+            TimerPcdMessage.Stop()
+            Invoke(Sub()
+                       LblPcdMsg.Text = PcdMsgText
+                       PanPcdMsg.Visible = PcdMsgText <> ""
+                   End Sub)
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Quittiert eine Meldung, die automatisch weiterlaufen soll, mit dem Weiter-Knopf des
+    ''' Ausführungsdialogs (BM_CLICK an myBtnContinue).
+    ''' </summary>
+    Private Sub TimerPcdAutoContinueMsg_Elapsed(sender As Object, e As System.Timers.ElapsedEventArgs) Handles TimerPcdAutoContinueMsg.Elapsed
+        Try
+            TimerPcdAutoContinueMsg.Stop()
+            If PcdAutoContinueMsg Then
+                PcdAutoContinueMsg = False
+                SendDlgItemMessage(pcdMsgBoxHWnd, myBtnContinue, BM_CLICK, 0, 0)
+            End If
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Blendet die Restzeit im RemotePanel ein, solange gemessen wird.
+    ''' </summary>
+    Private Sub TimerShowLblTimeRemaining_Elapsed(sender As Object, e As System.Timers.ElapsedEventArgs) Handles TimerShowLblTimeRemaining.Elapsed
+        Try
+            TimerShowLblTimeRemaining.Stop()
+            Invoke(Sub() LblTimeRemaining.Visible = APPSetting.WirdGemessen)
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Liest den Ausführungsdialog (pcdMsgBoxHWnd): sein Titel wird als Meldung angezeigt, und nur
+    ''' die Knöpfe, die der Dialog hat (GetDlgItem &lt;&gt; 0), bleiben im RemotePanel sichtbar.
+    ''' </summary>
+    Private Sub TimerGrabPcdExecuteWindow_Elapsed(sender As Object, e As System.Timers.ElapsedEventArgs) Handles TimerGrabPcdExecuteWindow.Elapsed
+        Try
+            TimerGrabPcdExecuteWindow.Stop()
+            If pcdMsgBoxHWnd = 0 Then Exit Sub
+
+            Dim Laenge As Long = GetWindowTextLength(pcdMsgBoxHWnd)
+            Dim Puffer As New String(" "c, CInt(Laenge) + 1)
+            Dim Anzahl As Long = GetWindowText(pcdMsgBoxHWnd, Puffer, Laenge + 1)
+            PcdMsgText = Puffer.Substring(0, CInt(Anzahl))
+
+            Invoke(Sub()
+                       butCancel.Visible = GetDlgItem(pcdMsgBoxHWnd, myBtnCancel) <> 0
+                       butContinue.Visible = GetDlgItem(pcdMsgBoxHWnd, myBtnContinue) <> 0
+                       butStop.Visible = GetDlgItem(pcdMsgBoxHWnd, myBtnStop) <> 0
+                       butEraseHit.Visible = GetDlgItem(pcdMsgBoxHWnd, myBtnEraseHit) <> 0
+                   End Sub)
+            TimerPcdMessage.Start()
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Verbindet die Maschinen-Ereignisse (Pcd_EventsMaschine) mit der Maschine des geöffneten
+    ''' Messprogramms, sobald es bereitsteht.
+    ''' </summary>
+    Private Sub TimerActivateMachineEvents_Elapsed(sender As Object, e As System.Timers.ElapsedEventArgs) Handles TimerActivateMachineEvents.Elapsed
+        Try
+            TimerActivateMachineEvents.Stop()
+            If IsNothing(Pcd_EventsMaschine) AndAlso PCD.Part IsNot Nothing Then
+                Pcd_EventsMaschine = PCD.Part.ActiveMachine
+            End If
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+
+#End Region
+
+#Region "RemotePanel: die Beschriftung folgt ihrem Knopf"
+
+    Private Sub ButCancel_VisibleChanged(sender As Object, e As EventArgs) Handles butCancel.VisibleChanged
+        LblCancel.Visible = butCancel.Visible
+    End Sub
+
+    Private Sub ButEraseHit_VisibleChanged(sender As Object, e As EventArgs) Handles butEraseHit.VisibleChanged
+        LblEraseHit.Visible = butEraseHit.Visible
+    End Sub
+
+    Private Sub ButStop_VisibleChanged(sender As Object, e As EventArgs) Handles butStop.VisibleChanged
+        LblStop.Visible = butStop.Visible
+    End Sub
+
+    Private Sub ButPause_VisibleChanged(sender As Object, e As EventArgs) Handles butPause.VisibleChanged
+        LblPause.Visible = butPause.Visible
+    End Sub
+
+    ''' <summary>
+    ''' Jeder Klick schaltet die Pause des Palettenlaufs um; TimerLaufFreigabePalettenlauf liest das
+    ''' Flag beim nächsten Platz. Das Bild zeigt, was der nächste Klick bewirkt.
+    ''' </summary>
+    Private Sub ButPause_Click(sender As Object, e As EventArgs) Handles butPause.Click
+        Try
+            myToolTip.Show(Nothing, butPause, 10, -10)
+            APPSetting.MessungImPalettenlaufAngehalten = Not APPSetting.MessungImPalettenlaufAngehalten
+            If APPSetting.MessungImPalettenlaufAngehalten Then
+                butPause.BackgroundImage = My.Resources.Weiter
+            Else
+                butPause.BackgroundImage = My.Resources.Anhalten
+            End If
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Tooltip-Text 44 während der Lauf weitergeht, 43 während er angehalten ist.
+    ''' </summary>
+    Private Sub ButPause_MouseHover(sender As Object, e As EventArgs) Handles butPause.MouseHover
+        Try
+            If APPSetting.MessungImPalettenlaufAngehalten Then
+                myToolTip.Show(Languege.Registerkarten(43), butPause, 10, -10)
+            Else
+                myToolTip.Show(Languege.Registerkarten(44), butPause, 10, -10)
+            End If
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+
+    Private Sub ButPause_MouseLeave(sender As Object, e As EventArgs) Handles butPause.MouseLeave
+        Try
+            myToolTip.Show(Nothing, butPause, 10, -10)
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+
+#End Region
+
+#Region "Barcodefeld in der Menüleiste"
+
+    ''' <summary>
+    ''' Die Barcode-Lampe wird nur zusammen mit dem Barcodefeld angeboten.
+    ''' </summary>
+    Private Sub TbxBarkodeStart_VisibleChanged(sender As Object, e As EventArgs) Handles tbxBarkodeStart.VisibleChanged
+        MenueBarcodeFileReadingActivate.Available = tbxBarkodeStart.Available
+    End Sub
+
+#End Region
+
+    ''' <summary>
+    ''' Verlässt die Maus ein Eingabefeld des Palettenlaufs, werden die Werte übernommen.
+    ''' </summary>
+    Private Sub PalettenlaufParameter_MouseLeave(sender As Object, e As EventArgs) Handles tbx_ReihenRichtungAnzahlDerVersaetze.MouseLeave,
+        tbx_ReihenRichtungOffset.MouseLeave, tbx_SpannplatzRichtungAnzahlDerVersaetze.MouseLeave, tbx_SpannplatzRichtungOffset.MouseLeave,
+        tbx_StartOffsetX.MouseLeave, tbx_StartOffsetY.MouseLeave, tbx_StartOffsetZ.MouseLeave
+        AktuelleWerteUebernahme()
+    End Sub
+
+#End Region
+
+
 End Class

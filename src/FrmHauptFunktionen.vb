@@ -109,7 +109,7 @@ Partial Public Class FrmHaupt
                         ' ------------------------
                         ' Create a temporary part program if PCDMIS is running
                         ' ------------------------
-                        If ProzesGestartet("PCDLRN") Then
+                        If ProcessGeoeffnet("PCDLRN") Then
 
                             ' Attaches to the PC-DMIS instance that is already running, found by
                             ' its COM class name, instead of starting a new one.
@@ -171,7 +171,7 @@ Partial Public Class FrmHaupt
                         Else
                             ' If PC-DMIS is not running, the user is informed and nothing is
                             ' moved.
-                            InfoPCDMISMussGestartetWerden()
+                            InfoPCDMISNichtAktiv()
                             Return False
                         End If
 

@@ -238,7 +238,7 @@ Partial Public Class frmHaupt
 
                             If PalettenLaufErstesProgramm = True Then
 
-                                butMessungImPalettenlaufAnhaltenFreigeben.Visible = True
+                                butPause.Visible = True
 
                             End If
 

@@ -510,7 +510,7 @@ Partial Public Class FrmHaupt
 		End Try
 	End Sub
 
-	Private Sub MnuManual_Click(sender As Object, e As EventArgs)
+	Private Sub MnuManual_Click(sender As Object, e As EventArgs) Handles MnuManual.Click
 		OpenManual()
 	End Sub
 

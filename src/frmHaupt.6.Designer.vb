@@ -62,6 +62,8 @@ Partial Public Class frmHaupt
         Me.tooStatus = New System.Windows.Forms.StatusStrip()
         Me.ToolStripStatusLabel1 = New System.Windows.Forms.ToolStripStatusLabel()
         Me.StatusText = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.Platzhalter = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.butStartPalletRun = New System.Windows.Forms.ToolStripStatusLabel()
         Me.Ordnerauswahl = New System.Windows.Forms.FolderBrowserDialog()
         Me.RegisterKarten = New System.Windows.Forms.TabControl()
         Me.EinzelllaufRegister = New System.Windows.Forms.TabPage()
@@ -139,6 +141,7 @@ Partial Public Class frmHaupt
         Me.tbx_SpannplatzRichtungOffset = New System.Windows.Forms.TextBox()
         Me.tbx_ReihenRichtungAnzahlDerVersaetze = New System.Windows.Forms.TextBox()
         Me.tbx_SpannplatzRichtungAnzahlDerVersaetze = New System.Windows.Forms.TextBox()
+        Me.PanStartOffsets = New System.Windows.Forms.Panel()
         Me.grb_StartOffsets = New System.Windows.Forms.GroupBox()
         Me.Lbl_StartOffsetZ = New System.Windows.Forms.Label()
         Me.tbx_StartOffsetZ = New System.Windows.Forms.TextBox()
@@ -156,8 +159,21 @@ Partial Public Class frmHaupt
         Me.PictureBox3 = New System.Windows.Forms.PictureBox()
         Me.but_Palettenprogramm_Start = New System.Windows.Forms.Button()
         Me.pic_Teil = New System.Windows.Forms.PictureBox()
+        Me.ChkAllPlaces = New System.Windows.Forms.CheckBox()
+        Me.BtSelectAllPlaces = New System.Windows.Forms.Button()
+        Me.BtDeselectAllPlaces = New System.Windows.Forms.Button()
         Me.RemotePanelRegister = New System.Windows.Forms.TabPage()
-        Me.butMessungImPalettenlaufAnhaltenFreigeben = New System.Windows.Forms.Button()
+        Me.LblTimeRemaining = New System.Windows.Forms.Label()
+        Me.LblCurrentPlace = New System.Windows.Forms.Label()
+        Me.PanPcdMsg = New System.Windows.Forms.Panel()
+        Me.LblPcdMsg = New System.Windows.Forms.Label()
+        Me.TlpExecutionDialog = New System.Windows.Forms.TableLayoutPanel()
+        Me.butPause = New System.Windows.Forms.Button()
+        Me.LblEraseHit = New System.Windows.Forms.Label()
+        Me.LblContinue = New System.Windows.Forms.Label()
+        Me.LblStop = New System.Windows.Forms.Label()
+        Me.LblCancel = New System.Windows.Forms.Label()
+        Me.LblPause = New System.Windows.Forms.Label()
         Me.tbxMeinKommentar = New System.Windows.Forms.TextBox()
         Me.lblPCDMISMessageBox = New System.Windows.Forms.Label()
         Me.butCancel = New System.Windows.Forms.Button()
@@ -165,7 +181,7 @@ Partial Public Class frmHaupt
         Me.butStop = New System.Windows.Forms.Button()
         Me.butEraseHit = New System.Windows.Forms.Button()
         Me.PictureBoxLogo = New System.Windows.Forms.PictureBox()
-        Me.PP_Fortschritt = New System.Windows.Forms.ProgressBar()
+        Me.PP_Fortschritt = New ProgressBarWithCaption()
         Me.TimerStarttimer = New System.Windows.Forms.Timer(Me.components)
         Me.PPAuswahl = New System.Windows.Forms.Timer(Me.components)
         Me.TimerBCMessung = New System.Windows.Forms.Timer(Me.components)
@@ -186,6 +202,7 @@ Partial Public Class frmHaupt
         Me.taskmenu = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.myToolTip = New System.Windows.Forms.ToolTip(Me.components)
         Me.ToolTip = New System.Windows.Forms.ToolTip(Me.components)
+        Me.ToolTipPallet = New System.Windows.Forms.ToolTip(Me.components)
         Me.TimerMsgBoxUpdate = New System.Windows.Forms.Timer(Me.components)
         Me.DataGridViewImageColumn1 = New System.Windows.Forms.DataGridViewImageColumn()
         Me.DataGridViewImageColumn2 = New System.Windows.Forms.DataGridViewImageColumn()
@@ -196,6 +213,7 @@ Partial Public Class frmHaupt
         Me.MenuLeiste = New System.Windows.Forms.MenuStrip()
         Me.DateiMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.ProgrammStartenMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuStartMessungErneut = New System.Windows.Forms.ToolStripMenuItem()
         Me.ProgrammSchließenMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.KonfigurierenMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.SpracheMenu = New System.Windows.Forms.ToolStripMenuItem()
@@ -204,6 +222,7 @@ Partial Public Class frmHaupt
         Me.MenuFranzoesisch = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuNiederlaendisch = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuPolnisch = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuSpanisch = New System.Windows.Forms.ToolStripMenuItem()
         Me.BeendenMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.ListeMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.NeuMenue = New System.Windows.Forms.ToolStripMenuItem()
@@ -229,6 +248,10 @@ Partial Public Class frmHaupt
         Me.InfoMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.LizenzinfoMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.InfoUeberMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MnuManual = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MnuFlash = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenueBarcodeFileReadingActivate = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tbxBarkodeStart = New System.Windows.Forms.ToolStripTextBox()
         Me.TimerEventsStarter = New System.Windows.Forms.Timer(Me.components)
         Me.TimerSetFilter = New System.Windows.Forms.Timer(Me.components)
         Me.TimerCopyBarcodeFromFile = New System.Windows.Forms.Timer(Me.components)
@@ -239,6 +262,11 @@ Partial Public Class frmHaupt
         Me.AsyncWorker = New System.ComponentModel.BackgroundWorker()
         Me.TimerAfterPCDMISStart = New System.Windows.Forms.Timer(Me.components)
         Me.TimerCloseProcess = New System.Windows.Forms.Timer(Me.components)
+        Me.TimerPcdMessage = New System.Timers.Timer()
+        Me.TimerPcdAutoContinueMsg = New System.Timers.Timer()
+        Me.TimerShowLblTimeRemaining = New System.Timers.Timer()
+        Me.TimerGrabPcdExecuteWindow = New System.Timers.Timer()
+        Me.TimerActivateMachineEvents = New System.Timers.Timer()
         Me.tooStatus.SuspendLayout()
         Me.RegisterKarten.SuspendLayout()
         Me.EinzelllaufRegister.SuspendLayout()
@@ -259,14 +287,22 @@ Partial Public Class frmHaupt
         Me.grb_VariablenTabelle.SuspendLayout()
         CType(Me.dgvMessauftragPalettenlaufVariablenShow, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.grb_PalettenLaufParameter.SuspendLayout()
+        Me.PanStartOffsets.SuspendLayout()
         Me.grb_StartOffsets.SuspendLayout()
         Me.grb_BereicheTabelle.SuspendLayout()
         CType(Me.dgvMessauftragPalettenlaufBereiche, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PictureBox3, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.pic_Teil, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.RemotePanelRegister.SuspendLayout()
+        Me.PanPcdMsg.SuspendLayout()
+        Me.TlpExecutionDialog.SuspendLayout()
         CType(Me.PictureBoxLogo, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.MenuLeiste.SuspendLayout()
+        CType(Me.TimerPcdMessage, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.TimerPcdAutoContinueMsg, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.TimerShowLblTimeRemaining, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.TimerGrabPcdExecuteWindow, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.TimerActivateMachineEvents, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'DateiToolStripMenuItem
@@ -369,7 +405,7 @@ Partial Public Class frmHaupt
         '
         'tooStatus
         '
-        Me.tooStatus.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripStatusLabel1, Me.StatusText})
+        Me.tooStatus.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripStatusLabel1, Me.StatusText, Me.Platzhalter, Me.butStartPalletRun})
         Me.tooStatus.Location = New System.Drawing.Point(0, 688)
         Me.tooStatus.Name = "tooStatus"
         Me.tooStatus.Size = New System.Drawing.Size(1015, 38)
@@ -388,6 +424,21 @@ Partial Public Class frmHaupt
         Me.StatusText.Size = New System.Drawing.Size(39, 33)
         Me.StatusText.Text = "   "
         '
+        'Platzhalter
+        '
+        Me.Platzhalter.Name = "Platzhalter"
+        Me.Platzhalter.Size = New System.Drawing.Size(897, 33)
+        Me.Platzhalter.Spring = True
+        '
+        'butStartPalletRun
+        '
+        Me.butStartPalletRun.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.butStartPalletRun.Image = My.Resources.Resources.Play
+        Me.butStartPalletRun.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.butStartPalletRun.Name = "butStartPalletRun"
+        Me.butStartPalletRun.Size = New System.Drawing.Size(33, 33)
+        Me.butStartPalletRun.Visible = False
+        '
         'RegisterKarten
         '
         Me.RegisterKarten.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
@@ -397,6 +448,7 @@ Partial Public Class frmHaupt
         Me.RegisterKarten.Controls.Add(Me.MehrfacheLaufRegister)
         Me.RegisterKarten.Controls.Add(Me.PalettenLaufRegister)
         Me.RegisterKarten.Controls.Add(Me.RemotePanelRegister)
+        Me.RegisterKarten.DrawMode = System.Windows.Forms.TabDrawMode.OwnerDrawFixed
         Me.RegisterKarten.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.RegisterKarten.ImeMode = System.Windows.Forms.ImeMode.NoControl
         Me.RegisterKarten.ItemSize = New System.Drawing.Size(83, 21)
@@ -481,6 +533,7 @@ Partial Public Class frmHaupt
         Me.grb_BarcodeRegister.TabIndex = 12
         Me.grb_BarcodeRegister.TabStop = False
         Me.grb_BarcodeRegister.Text = "Mit Barcodeleser starten"
+        Me.grb_BarcodeRegister.Visible = False
         '
         'Anz_BarCoderStatus
         '
@@ -936,7 +989,7 @@ Partial Public Class frmHaupt
         Me.PalettenLaufRegister.Controls.Add(Me.lbl_PPBeschriftung)
         Me.PalettenLaufRegister.Controls.Add(Me.lbl_AusgewaehltesProgramm)
         Me.PalettenLaufRegister.Controls.Add(Me.grb_PalettenLaufParameter)
-        Me.PalettenLaufRegister.Controls.Add(Me.grb_StartOffsets)
+        Me.PalettenLaufRegister.Controls.Add(Me.PanStartOffsets)
         Me.PalettenLaufRegister.Controls.Add(Me.grb_BereicheTabelle)
         Me.PalettenLaufRegister.Controls.Add(Me.tbxBarkodeProgrammListePalettenlauf)
         Me.PalettenLaufRegister.Controls.Add(Me.but_Palettenprogramm_Auswahl)
@@ -944,6 +997,9 @@ Partial Public Class frmHaupt
         Me.PalettenLaufRegister.Controls.Add(Me.PictureBox3)
         Me.PalettenLaufRegister.Controls.Add(Me.but_Palettenprogramm_Start)
         Me.PalettenLaufRegister.Controls.Add(Me.pic_Teil)
+        Me.PalettenLaufRegister.Controls.Add(Me.ChkAllPlaces)
+        Me.PalettenLaufRegister.Controls.Add(Me.BtSelectAllPlaces)
+        Me.PalettenLaufRegister.Controls.Add(Me.BtDeselectAllPlaces)
         Me.PalettenLaufRegister.ImeMode = System.Windows.Forms.ImeMode.NoControl
         Me.PalettenLaufRegister.Location = New System.Drawing.Point(4, 25)
         Me.PalettenLaufRegister.Name = "PalettenLaufRegister"
@@ -1360,6 +1416,14 @@ Partial Public Class frmHaupt
         Me.tbx_SpannplatzRichtungAnzahlDerVersaetze.TabIndex = 24
         Me.tbx_SpannplatzRichtungAnzahlDerVersaetze.Text = "1"
         '
+        'PanStartOffsets
+        '
+        Me.PanStartOffsets.Controls.Add(Me.grb_StartOffsets)
+        Me.PanStartOffsets.Location = New System.Drawing.Point(6, 96)
+        Me.PanStartOffsets.Name = "PanStartOffsets"
+        Me.PanStartOffsets.Size = New System.Drawing.Size(229, 139)
+        Me.PanStartOffsets.TabIndex = 29
+        '
         'grb_StartOffsets
         '
         Me.grb_StartOffsets.Controls.Add(Me.Lbl_StartOffsetZ)
@@ -1368,8 +1432,9 @@ Partial Public Class frmHaupt
         Me.grb_StartOffsets.Controls.Add(Me.tbx_StartOffsetY)
         Me.grb_StartOffsets.Controls.Add(Me.Lbl_StartOffsetX)
         Me.grb_StartOffsets.Controls.Add(Me.tbx_StartOffsetX)
+        Me.grb_StartOffsets.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grb_StartOffsets.Enabled = False
-        Me.grb_StartOffsets.Location = New System.Drawing.Point(6, 96)
+        Me.grb_StartOffsets.Location = New System.Drawing.Point(0, 0)
         Me.grb_StartOffsets.Name = "grb_StartOffsets"
         Me.grb_StartOffsets.Size = New System.Drawing.Size(229, 139)
         Me.grb_StartOffsets.TabIndex = 29
@@ -1565,15 +1630,47 @@ Partial Public Class frmHaupt
         Me.pic_Teil.TabIndex = 28
         Me.pic_Teil.TabStop = False
         '
+        'ChkAllPlaces
+        '
+        Me.ChkAllPlaces.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.ChkAllPlaces.Checked = True
+        Me.ChkAllPlaces.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.ChkAllPlaces.Location = New System.Drawing.Point(532, 4)
+        Me.ChkAllPlaces.Name = "ChkAllPlaces"
+        Me.ChkAllPlaces.Size = New System.Drawing.Size(20, 20)
+        Me.ChkAllPlaces.TabIndex = 35
+        Me.ChkAllPlaces.UseVisualStyleBackColor = True
+        '
+        'BtSelectAllPlaces
+        '
+        Me.BtSelectAllPlaces.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.BtSelectAllPlaces.Enabled = False
+        Me.BtSelectAllPlaces.Location = New System.Drawing.Point(558, 2)
+        Me.BtSelectAllPlaces.Name = "BtSelectAllPlaces"
+        Me.BtSelectAllPlaces.Size = New System.Drawing.Size(207, 24)
+        Me.BtSelectAllPlaces.TabIndex = 36
+        Me.BtSelectAllPlaces.Text = "Alle Plätze wählen"
+        Me.BtSelectAllPlaces.UseVisualStyleBackColor = True
+        '
+        'BtDeselectAllPlaces
+        '
+        Me.BtDeselectAllPlaces.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.BtDeselectAllPlaces.Enabled = False
+        Me.BtDeselectAllPlaces.Location = New System.Drawing.Point(771, 2)
+        Me.BtDeselectAllPlaces.Name = "BtDeselectAllPlaces"
+        Me.BtDeselectAllPlaces.Size = New System.Drawing.Size(207, 24)
+        Me.BtDeselectAllPlaces.TabIndex = 37
+        Me.BtDeselectAllPlaces.Text = "Alle Plätze abwählen"
+        Me.BtDeselectAllPlaces.UseVisualStyleBackColor = True
+        '
         'RemotePanelRegister
         '
-        Me.RemotePanelRegister.Controls.Add(Me.butMessungImPalettenlaufAnhaltenFreigeben)
+        Me.RemotePanelRegister.Controls.Add(Me.TlpExecutionDialog)
+        Me.RemotePanelRegister.Controls.Add(Me.PanPcdMsg)
+        Me.RemotePanelRegister.Controls.Add(Me.LblCurrentPlace)
+        Me.RemotePanelRegister.Controls.Add(Me.LblTimeRemaining)
         Me.RemotePanelRegister.Controls.Add(Me.tbxMeinKommentar)
         Me.RemotePanelRegister.Controls.Add(Me.lblPCDMISMessageBox)
-        Me.RemotePanelRegister.Controls.Add(Me.butCancel)
-        Me.RemotePanelRegister.Controls.Add(Me.butContinue)
-        Me.RemotePanelRegister.Controls.Add(Me.butStop)
-        Me.RemotePanelRegister.Controls.Add(Me.butEraseHit)
         Me.RemotePanelRegister.Controls.Add(Me.PictureBoxLogo)
         Me.RemotePanelRegister.Location = New System.Drawing.Point(4, 25)
         Me.RemotePanelRegister.Name = "RemotePanelRegister"
@@ -1582,17 +1679,153 @@ Partial Public Class frmHaupt
         Me.RemotePanelRegister.Text = "RemotePanel"
         Me.RemotePanelRegister.UseVisualStyleBackColor = True
         '
-        'butMessungImPalettenlaufAnhaltenFreigeben
+        'LblTimeRemaining
         '
-        Me.butMessungImPalettenlaufAnhaltenFreigeben.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.butMessungImPalettenlaufAnhaltenFreigeben.BackgroundImage = My.Resources.Resources.Anhalten
-        Me.butMessungImPalettenlaufAnhaltenFreigeben.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.butMessungImPalettenlaufAnhaltenFreigeben.Location = New System.Drawing.Point(842, 408)
-        Me.butMessungImPalettenlaufAnhaltenFreigeben.Name = "butMessungImPalettenlaufAnhaltenFreigeben"
-        Me.butMessungImPalettenlaufAnhaltenFreigeben.Size = New System.Drawing.Size(140, 140)
-        Me.butMessungImPalettenlaufAnhaltenFreigeben.TabIndex = 20
-        Me.butMessungImPalettenlaufAnhaltenFreigeben.UseVisualStyleBackColor = True
-        Me.butMessungImPalettenlaufAnhaltenFreigeben.Visible = False
+        Me.LblTimeRemaining.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.LblTimeRemaining.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LblTimeRemaining.Location = New System.Drawing.Point(591, 3)
+        Me.LblTimeRemaining.Name = "LblTimeRemaining"
+        Me.LblTimeRemaining.Size = New System.Drawing.Size(391, 30)
+        Me.LblTimeRemaining.TabIndex = 21
+        Me.LblTimeRemaining.Text = "Restzeit"
+        Me.LblTimeRemaining.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.LblTimeRemaining.Visible = False
+        '
+        'LblCurrentPlace
+        '
+        Me.LblCurrentPlace.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.LblCurrentPlace.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LblCurrentPlace.Location = New System.Drawing.Point(591, 36)
+        Me.LblCurrentPlace.Name = "LblCurrentPlace"
+        Me.LblCurrentPlace.Size = New System.Drawing.Size(391, 30)
+        Me.LblCurrentPlace.TabIndex = 22
+        Me.LblCurrentPlace.Text = "Aktueller Platz"
+        Me.LblCurrentPlace.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'PanPcdMsg
+        '
+        Me.PanPcdMsg.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.PanPcdMsg.BackColor = System.Drawing.Color.Gainsboro
+        Me.PanPcdMsg.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.PanPcdMsg.Controls.Add(Me.LblPcdMsg)
+        Me.PanPcdMsg.Location = New System.Drawing.Point(3, 170)
+        Me.PanPcdMsg.Name = "PanPcdMsg"
+        Me.PanPcdMsg.Size = New System.Drawing.Size(979, 194)
+        Me.PanPcdMsg.TabIndex = 23
+        Me.PanPcdMsg.Visible = False
+        '
+        'LblPcdMsg
+        '
+        Me.LblPcdMsg.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.LblPcdMsg.Font = New System.Drawing.Font("Arial", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LblPcdMsg.Location = New System.Drawing.Point(0, 0)
+        Me.LblPcdMsg.Name = "LblPcdMsg"
+        Me.LblPcdMsg.Size = New System.Drawing.Size(977, 192)
+        Me.LblPcdMsg.TabIndex = 0
+        Me.LblPcdMsg.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'TlpExecutionDialog
+        '
+        Me.TlpExecutionDialog.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.TlpExecutionDialog.ColumnCount = 5
+        Me.TlpExecutionDialog.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 20.0!))
+        Me.TlpExecutionDialog.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 20.0!))
+        Me.TlpExecutionDialog.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 20.0!))
+        Me.TlpExecutionDialog.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 20.0!))
+        Me.TlpExecutionDialog.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 20.0!))
+        Me.TlpExecutionDialog.Controls.Add(Me.butEraseHit, 0, 0)
+        Me.TlpExecutionDialog.Controls.Add(Me.butContinue, 1, 0)
+        Me.TlpExecutionDialog.Controls.Add(Me.butStop, 2, 0)
+        Me.TlpExecutionDialog.Controls.Add(Me.butCancel, 3, 0)
+        Me.TlpExecutionDialog.Controls.Add(Me.butPause, 4, 0)
+        Me.TlpExecutionDialog.Controls.Add(Me.LblEraseHit, 0, 1)
+        Me.TlpExecutionDialog.Controls.Add(Me.LblContinue, 1, 1)
+        Me.TlpExecutionDialog.Controls.Add(Me.LblStop, 2, 1)
+        Me.TlpExecutionDialog.Controls.Add(Me.LblCancel, 3, 1)
+        Me.TlpExecutionDialog.Controls.Add(Me.LblPause, 4, 1)
+        Me.TlpExecutionDialog.Location = New System.Drawing.Point(3, 405)
+        Me.TlpExecutionDialog.Name = "TlpExecutionDialog"
+        Me.TlpExecutionDialog.RowCount = 2
+        Me.TlpExecutionDialog.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 126.0!))
+        Me.TlpExecutionDialog.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
+        Me.TlpExecutionDialog.Size = New System.Drawing.Size(979, 146)
+        Me.TlpExecutionDialog.TabIndex = 24
+        '
+        'butPause
+        '
+        Me.butPause.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.butPause.BackgroundImage = My.Resources.Resources.Anhalten
+        Me.butPause.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.butPause.Location = New System.Drawing.Point(823, 3)
+        Me.butPause.Name = "butPause"
+        Me.butPause.Size = New System.Drawing.Size(120, 120)
+        Me.butPause.TabIndex = 20
+        Me.butPause.UseVisualStyleBackColor = True
+        Me.butPause.Visible = False
+        '
+        'LblEraseHit
+        '
+        Me.LblEraseHit.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.LblEraseHit.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LblEraseHit.Margin = New System.Windows.Forms.Padding(0)
+        Me.LblEraseHit.Location = New System.Drawing.Point(0, 126)
+        Me.LblEraseHit.Name = "LblEraseHit"
+        Me.LblEraseHit.Size = New System.Drawing.Size(195, 20)
+        Me.LblEraseHit.TabIndex = 25
+        Me.LblEraseHit.Text = "Antastung löschen"
+        Me.LblEraseHit.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        '
+        'LblContinue
+        '
+        Me.LblContinue.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.LblContinue.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LblContinue.Margin = New System.Windows.Forms.Padding(0)
+        Me.LblContinue.Location = New System.Drawing.Point(195, 126)
+        Me.LblContinue.Name = "LblContinue"
+        Me.LblContinue.Size = New System.Drawing.Size(195, 20)
+        Me.LblContinue.TabIndex = 26
+        Me.LblContinue.Text = "Weiter"
+        Me.LblContinue.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        '
+        'LblStop
+        '
+        Me.LblStop.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.LblStop.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LblStop.Margin = New System.Windows.Forms.Padding(0)
+        Me.LblStop.Location = New System.Drawing.Point(390, 126)
+        Me.LblStop.Name = "LblStop"
+        Me.LblStop.Size = New System.Drawing.Size(195, 20)
+        Me.LblStop.TabIndex = 27
+        Me.LblStop.Text = "Stopp"
+        Me.LblStop.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        '
+        'LblCancel
+        '
+        Me.LblCancel.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.LblCancel.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LblCancel.Margin = New System.Windows.Forms.Padding(0)
+        Me.LblCancel.Location = New System.Drawing.Point(585, 126)
+        Me.LblCancel.Name = "LblCancel"
+        Me.LblCancel.Size = New System.Drawing.Size(195, 20)
+        Me.LblCancel.TabIndex = 28
+        Me.LblCancel.Text = "Abbrechen"
+        Me.LblCancel.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        '
+        'LblPause
+        '
+        Me.LblPause.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.LblPause.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LblPause.Margin = New System.Windows.Forms.Padding(0)
+        Me.LblPause.Location = New System.Drawing.Point(780, 126)
+        Me.LblPause.Name = "LblPause"
+        Me.LblPause.Size = New System.Drawing.Size(199, 20)
+        Me.LblPause.TabIndex = 29
+        Me.LblPause.Text = "Pause"
+        Me.LblPause.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.LblPause.Visible = False
         '
         'tbxMeinKommentar
         '
@@ -1620,45 +1853,45 @@ Partial Public Class frmHaupt
         '
         'butCancel
         '
-        Me.butCancel.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.butCancel.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.butCancel.BackgroundImage = My.Resources.Resources.Cancel
         Me.butCancel.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.butCancel.Location = New System.Drawing.Point(552, 408)
+        Me.butCancel.Location = New System.Drawing.Point(628, 3)
         Me.butCancel.Name = "butCancel"
-        Me.butCancel.Size = New System.Drawing.Size(140, 140)
+        Me.butCancel.Size = New System.Drawing.Size(120, 120)
         Me.butCancel.TabIndex = 7
         Me.butCancel.UseVisualStyleBackColor = True
         '
         'butContinue
         '
-        Me.butContinue.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.butContinue.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.butContinue.BackgroundImage = My.Resources.Resources.Play1
         Me.butContinue.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.butContinue.Location = New System.Drawing.Point(260, 408)
+        Me.butContinue.Location = New System.Drawing.Point(237, 3)
         Me.butContinue.Name = "butContinue"
-        Me.butContinue.Size = New System.Drawing.Size(140, 140)
+        Me.butContinue.Size = New System.Drawing.Size(120, 120)
         Me.butContinue.TabIndex = 6
         Me.butContinue.UseVisualStyleBackColor = True
         '
         'butStop
         '
-        Me.butStop.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.butStop.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.butStop.BackgroundImage = CType(resources.GetObject("butStop.BackgroundImage"), System.Drawing.Image)
         Me.butStop.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.butStop.Location = New System.Drawing.Point(406, 408)
+        Me.butStop.Location = New System.Drawing.Point(432, 3)
         Me.butStop.Name = "butStop"
-        Me.butStop.Size = New System.Drawing.Size(140, 140)
+        Me.butStop.Size = New System.Drawing.Size(120, 120)
         Me.butStop.TabIndex = 8
         Me.butStop.UseVisualStyleBackColor = True
         '
         'butEraseHit
         '
-        Me.butEraseHit.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.butEraseHit.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.butEraseHit.BackgroundImage = My.Resources.Resources.StepBack
         Me.butEraseHit.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.butEraseHit.Location = New System.Drawing.Point(3, 408)
+        Me.butEraseHit.Location = New System.Drawing.Point(40, 3)
         Me.butEraseHit.Name = "butEraseHit"
-        Me.butEraseHit.Size = New System.Drawing.Size(140, 140)
+        Me.butEraseHit.Size = New System.Drawing.Size(120, 120)
         Me.butEraseHit.TabIndex = 9
         Me.butEraseHit.UseVisualStyleBackColor = True
         '
@@ -1718,6 +1951,10 @@ Partial Public Class frmHaupt
         Me.taskmenu.Name = "taskmenu"
         Me.taskmenu.Size = New System.Drawing.Size(61, 4)
         '
+        'ToolTipPallet
+        '
+        Me.ToolTipPallet.IsBalloon = True
+        '
         'DataGridViewImageColumn1
         '
         DataGridViewCellStyle33.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
@@ -1764,7 +2001,7 @@ Partial Public Class frmHaupt
         Me.MenuLeiste.BackgroundImage = My.Resources.Resources.LeisteFarben1
         Me.MenuLeiste.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         Me.MenuLeiste.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.MenuLeiste.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DateiMenu, Me.ListeMenu, Me.MessauftragMenu, Me.ExtrasMenu, Me.InfoMenu})
+        Me.MenuLeiste.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DateiMenu, Me.ListeMenu, Me.MessauftragMenu, Me.ExtrasMenu, Me.InfoMenu, Me.MenueBarcodeFileReadingActivate, Me.tbxBarkodeStart})
         Me.MenuLeiste.Location = New System.Drawing.Point(0, 5)
         Me.MenuLeiste.Name = "MenuLeiste"
         Me.MenuLeiste.Size = New System.Drawing.Size(1015, 24)
@@ -1773,7 +2010,7 @@ Partial Public Class frmHaupt
         '
         'DateiMenu
         '
-        Me.DateiMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ProgrammStartenMenu, Me.ProgrammSchließenMenu, Me.KonfigurierenMenu, Me.SpracheMenu, Me.BeendenMenu})
+        Me.DateiMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ProgrammStartenMenu, Me.MenuStartMessungErneut, Me.ProgrammSchließenMenu, Me.KonfigurierenMenu, Me.SpracheMenu, Me.BeendenMenu})
         Me.DateiMenu.Name = "DateiMenu"
         Me.DateiMenu.Size = New System.Drawing.Size(53, 20)
         Me.DateiMenu.Text = "Datei"
@@ -1784,6 +2021,13 @@ Partial Public Class frmHaupt
         Me.ProgrammStartenMenu.Name = "ProgrammStartenMenu"
         Me.ProgrammStartenMenu.Size = New System.Drawing.Size(308, 22)
         Me.ProgrammStartenMenu.Text = "Programm starten"
+        '
+        'MenuStartMessungErneut
+        '
+        Me.MenuStartMessungErneut.Image = My.Resources.Resources.Play1
+        Me.MenuStartMessungErneut.Name = "MenuStartMessungErneut"
+        Me.MenuStartMessungErneut.Size = New System.Drawing.Size(308, 22)
+        Me.MenuStartMessungErneut.Text = "Messung erneut starten"
         '
         'ProgrammSchließenMenu
         '
@@ -1802,7 +2046,7 @@ Partial Public Class frmHaupt
         '
         'SpracheMenu
         '
-        Me.SpracheMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuDeutsch, Me.MenuEnglisch, Me.MenuFranzoesisch, Me.MenuNiederlaendisch, Me.MenuPolnisch})
+        Me.SpracheMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuDeutsch, Me.MenuEnglisch, Me.MenuFranzoesisch, Me.MenuNiederlaendisch, Me.MenuPolnisch, Me.MenuSpanisch})
         Me.SpracheMenu.Name = "SpracheMenu"
         Me.SpracheMenu.Size = New System.Drawing.Size(308, 22)
         Me.SpracheMenu.Text = "Sprache"
@@ -1841,6 +2085,12 @@ Partial Public Class frmHaupt
         Me.MenuPolnisch.Name = "MenuPolnisch"
         Me.MenuPolnisch.Size = New System.Drawing.Size(179, 22)
         Me.MenuPolnisch.Text = "Polnisch"
+        '
+        'MenuSpanisch
+        '
+        Me.MenuSpanisch.Name = "MenuSpanisch"
+        Me.MenuSpanisch.Size = New System.Drawing.Size(179, 22)
+        Me.MenuSpanisch.Text = "Spanisch"
         '
         'BeendenMenu
         '
@@ -2009,7 +2259,7 @@ Partial Public Class frmHaupt
         '
         'InfoMenu
         '
-        Me.InfoMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.LizenzinfoMenu, Me.InfoUeberMenu})
+        Me.InfoMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MnuManual, Me.MnuFlash, Me.LizenzinfoMenu, Me.InfoUeberMenu})
         Me.InfoMenu.Name = "InfoMenu"
         Me.InfoMenu.Size = New System.Drawing.Size(44, 20)
         Me.InfoMenu.Text = "Info"
@@ -2027,6 +2277,38 @@ Partial Public Class frmHaupt
         Me.InfoUeberMenu.Name = "InfoUeberMenu"
         Me.InfoUeberMenu.Size = New System.Drawing.Size(206, 22)
         Me.InfoUeberMenu.Text = "Info über PCDMIS OI"
+        '
+        'MnuManual
+        '
+        Me.MnuManual.Image = My.Resources.Resources.Info1
+        Me.MnuManual.Name = "MnuManual"
+        Me.MnuManual.Size = New System.Drawing.Size(206, 22)
+        Me.MnuManual.Text = "Handbuch"
+        '
+        'MnuFlash
+        '
+        Me.MnuFlash.Name = "MnuFlash"
+        Me.MnuFlash.Size = New System.Drawing.Size(206, 22)
+        Me.MnuFlash.Text = "Flash"
+        Me.MnuFlash.Visible = False
+        '
+        'MenueBarcodeFileReadingActivate
+        '
+        Me.MenueBarcodeFileReadingActivate.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.MenueBarcodeFileReadingActivate.BackColor = System.Drawing.Color.Red
+        Me.MenueBarcodeFileReadingActivate.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.MenueBarcodeFileReadingActivate.DoubleClickEnabled = True
+        Me.MenueBarcodeFileReadingActivate.Image = My.Resources.Resources.Barcode
+        Me.MenueBarcodeFileReadingActivate.Name = "MenueBarcodeFileReadingActivate"
+        Me.MenueBarcodeFileReadingActivate.Size = New System.Drawing.Size(28, 20)
+        Me.MenueBarcodeFileReadingActivate.Text = "Barcode"
+        '
+        'tbxBarkodeStart
+        '
+        Me.tbxBarkodeStart.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.tbxBarkodeStart.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.tbxBarkodeStart.Name = "tbxBarkodeStart"
+        Me.tbxBarkodeStart.Size = New System.Drawing.Size(250, 20)
         '
         'TimerEventsStarter
         '
@@ -2060,6 +2342,26 @@ Partial Public Class frmHaupt
         'TimerCloseProcess
         '
         Me.TimerCloseProcess.Interval = 1000
+        '
+        'TimerPcdMessage
+        '
+        Me.TimerPcdMessage.Interval = 500.0R
+        '
+        'TimerPcdAutoContinueMsg
+        '
+        Me.TimerPcdAutoContinueMsg.Interval = 3000.0R
+        '
+        'TimerShowLblTimeRemaining
+        '
+        Me.TimerShowLblTimeRemaining.Interval = 1000.0R
+        '
+        'TimerGrabPcdExecuteWindow
+        '
+        Me.TimerGrabPcdExecuteWindow.Interval = 500.0R
+        '
+        'TimerActivateMachineEvents
+        '
+        Me.TimerActivateMachineEvents.Interval = 1000.0R
         '
         'frmHaupt
         '
@@ -2106,6 +2408,7 @@ Partial Public Class frmHaupt
         CType(Me.dgvMessauftragPalettenlaufVariablenShow, System.ComponentModel.ISupportInitialize).EndInit()
         Me.grb_PalettenLaufParameter.ResumeLayout(False)
         Me.grb_PalettenLaufParameter.PerformLayout()
+        Me.PanStartOffsets.ResumeLayout(False)
         Me.grb_StartOffsets.ResumeLayout(False)
         Me.grb_StartOffsets.PerformLayout()
         Me.grb_BereicheTabelle.ResumeLayout(False)
@@ -2114,9 +2417,16 @@ Partial Public Class frmHaupt
         CType(Me.pic_Teil, System.ComponentModel.ISupportInitialize).EndInit()
         Me.RemotePanelRegister.ResumeLayout(False)
         Me.RemotePanelRegister.PerformLayout()
+        Me.PanPcdMsg.ResumeLayout(False)
+        Me.TlpExecutionDialog.ResumeLayout(False)
         CType(Me.PictureBoxLogo, System.ComponentModel.ISupportInitialize).EndInit()
         Me.MenuLeiste.ResumeLayout(False)
         Me.MenuLeiste.PerformLayout()
+        CType(Me.TimerPcdMessage, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TimerPcdAutoContinueMsg, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TimerShowLblTimeRemaining, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TimerGrabPcdExecuteWindow, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TimerActivateMachineEvents, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

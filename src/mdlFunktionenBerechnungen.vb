@@ -5,40 +5,28 @@ Imports System.Reflection
 ''' Allgemeine Funktionen: Debugdatei, cfg-Datei lesen, Fenster schließen, DataGridView Farben und
 ''' Bilder in Zellen, Größen für Fenster und Bilder.
 ''' </summary>
-Module mdlFunktionenBerechnungen
+Partial Module mdlFunktionenBerechnungen
 
 #Region "Debugdatei"
 
     ''' <summary>
-    ''' Die Debugdatei, solange sie zwischen zwei Aufrufen offen bleibt (Schliessen = False).
-    ''' </summary>
-    Private Debugdatei As StreamWriter
-
-    ''' <summary>
     ''' Schreibt Text (meist ex.StackTrace) mit Datum und Uhrzeit als Eintrag in die Debugdatei
-    ''' LogFileName, aber nur im DebugMode (Startargument /debug, LOG oder LOGGING). Schreiben = False
-    ''' schreibt nichts. Schliessen = True schließt die Datei danach; mit False bleibt sie für den
-    ''' nächsten Eintrag offen. Jeder Eintrag wird sofort in die Datei geschrieben (Flush).
-    ''' Ohne LogFileName wird nichts geschrieben. Fehler beim Schreiben werden verschluckt, damit
-    ''' ein Fehler in der Fehlerbehandlung den Aufrufer nicht unterbricht.
+    ''' LogFileName (OperatorInterface.log, beim Start in MoveAllUserSettingsFolder festgelegt),
+    ''' aber nur im DebugMode (Startargument /debug, LOG oder LOGGING). Schreiben = False schreibt
+    ''' nichts. Die Datei wird für jeden Eintrag geöffnet und gleich wieder geschlossen, auch bei
+    ''' Schliessen = False: WriteLogFile schreibt in dieselbe Datei, und eine offen gehaltene Datei
+    ''' würde dessen Einträge sperren. Ohne LogFileName wird nichts geschrieben. Fehler beim
+    ''' Schreiben werden verschluckt, damit ein Fehler in der Fehlerbehandlung den Aufrufer nicht
+    ''' unterbricht.
     ''' </summary>
     Public Sub DebugdateiSchreibenUndSchliessen(ByVal Text As String, Optional ByVal Schreiben As Boolean = True, Optional ByVal Schliessen As Boolean = True)
         Try
             If DebugMode AndAlso Schreiben AndAlso Not String.IsNullOrEmpty(LogFileName) Then
-                If Debugdatei Is Nothing Then
-                    ' Andere Stellen (WriteLogFile) schreiben in dieselbe Datei, darum geteilter Zugriff.
-                    Dim Datei As New FileStream(LogFileName, FileMode.Append, FileAccess.Write, FileShare.ReadWrite)
-                    Debugdatei = New StreamWriter(Datei)
-                End If
-                Debugdatei.WriteLine(Now.ToString("yyyy-MM-dd HH:mm:ss") & "  " & Text)
-                Debugdatei.Flush()
-            End If
-            If Schliessen AndAlso Debugdatei IsNot Nothing Then
-                Debugdatei.Close()
-                Debugdatei = Nothing
+                Using Debugdatei As New StreamWriter(New FileStream(LogFileName, FileMode.Append, FileAccess.Write, FileShare.ReadWrite))
+                    Debugdatei.WriteLine(Now.ToString("yyyy-MM-dd HH:mm:ss") & "  " & Text)
+                End Using
             End If
         Catch
-            Debugdatei = Nothing
         End Try
     End Sub
 

@@ -1632,9 +1632,9 @@ Module mdlPalettenLauf
                         .Rows.Item(Zeilennummer).DefaultCellStyle.ForeColor = TextFarbe
 
                         ' A missing picture file falls back to Start.jpg from APPAdresse.
-                        If IO.File.Exists(Split(Zeile, ";").Item(3)) Then
+                        If IO.File.Exists(Split(Zeile, ";")(3)) Then
                             Dim Picture As DataGridViewImageCell = CType(.Item("Grafik_Liste", Zeilennummer), DataGridViewImageCell)
-                            Picture.Value = PicResizeByWidth(Split(Zeile, ";").Item(3).ToString, 200)
+                            Picture.Value = PicResizeByWidth(Split(Zeile, ";")(3).ToString, 200)
                             .Rows.Item(Zeilennummer).Cells("BildPfad_Liste").Value = Split(Zeile, ";")(3)
                         Else
                             .Rows.Item(Zeilennummer).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse & ("Start.jpg".ToString))
