@@ -131,7 +131,7 @@ Partial Public Class frmHaupt
                     ' With an empty path, GetObject attaches to a running instance registered as
                     ' PCDLRN.Application. If that fails, the message below suggests running as
                     ' administrator.
-                    PCD.App = GetObject(, "PCDLRN.Application")
+                    PCD.App = GetObject("", "PCDLRN.Application")
                 Catch ex As Exception
                     MsgBox("The application must be started as administrator, set please the property, ""Run as administrator""!", vbSystemModal + vbInformation, "PC-DMIS is not started")
                     Me.Close()

@@ -326,7 +326,7 @@ Module mdlGlobaleVariablen
     ''' This suspends the calling thread. On the Windows Forms thread, the window processes no
     ''' messages and does not repaint for that time.
     ''' </summary>
-    Public Declare Sub Sleep Lib "kernel32" Alias "Sleep" (ByVal dwMilliseconds As Long)
+    ' Sleep comes from kernel32 (here the stand-in in stubs/Kernel32.vb).
 
 #Region "NEW"
 

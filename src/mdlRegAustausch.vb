@@ -6,8 +6,7 @@ Imports System.Text
 Partial Module mdlRegAustausch
     Public SubKey As String
     Private dp As String
-    Private Declare Function GetPrivateProfileStringA Lib "kernel32.dll" (ByVal lpAppName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As StringBuilder, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
-    Private Declare Function WritePrivateProfileStringA Lib "kernel32.dll" (ByVal lpSection As String, ByVal lpSetting As String, ByVal lpValue As String, ByVal lpFileName As String) As Integer
+    ' GetPrivateProfileStringA and WritePrivateProfileStringA come from kernel32 (here the stand-in in stubs/Kernel32.vb).
     Private ReadOnly NameInidatei As String = Application.ProductName.ToString() & ".ini"
 
     Public Sub EinstellungenLesen()

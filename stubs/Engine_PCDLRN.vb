@@ -74,6 +74,10 @@ Namespace Engine_PCDLRN
         ''' Der Schalter der Aufrufer ändert beim Platzhalter nichts.
         ''' </summary>
         Public Function StartPCDMISProces(OrdnerBenutzereinstellungen As String, Sichtbar As Boolean, Version As String, Schalter As Boolean) As PCDLRN.Application
+            ' Der Host-Prozess (PCDLRN.exe, siehe Host.vb) wird gestartet, wenn keiner läuft.
+            If Process.GetProcessesByName("PCDLRN").Length = 0 Then
+                Process.Start("mono", """" & GetType(PCDLRN.Application).Assembly.Location & """")
+            End If
             Dim App As PCDLRN.Application = CType(CreateObject("PCDLRN.Application"), PCDLRN.Application)
             App.Visible = Sichtbar
             SaveSetting(Ablage, AblageAbschnitt, AblageSchluessel, CStr(App.VersionString))
