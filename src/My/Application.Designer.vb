@@ -1,4 +1,4 @@
-' Start of the program (MyType WindowsForms): My.Application runs FrmHaupt as its main form.
+' Start of the program (MyType WindowsForms): My.Application shows Splash and runs FrmHaupt as its main form.
 Namespace My
 
     Partial Friend Class MyApplication
@@ -12,6 +12,10 @@ Namespace My
 
         Protected Overrides Sub OnCreateMainForm()
             Me.MainForm = Global.PCDMIS_OI.FrmHaupt
+        End Sub
+
+        Protected Overrides Sub OnCreateSplashScreen()
+            Me.SplashScreen = Global.PCDMIS_OI.Splash
         End Sub
     End Class
 End Namespace
