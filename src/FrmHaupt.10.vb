@@ -3,6 +3,18 @@ Imports Engine
 Partial Public Class FrmHaupt
     Inherits System.Windows.Forms.Form
 
+    ''' <summary>
+    ''' Die Verzögerung nach dem Einscannen ist abgelaufen: einmal starten, was zum Barcode gehört.
+    ''' </summary>
+    Private Sub BCProgrammStart_Tick(sender As Object, e As EventArgs) Handles TimerBCProgrammStart.Tick
+        Try
+            TimerBCProgrammStart.Enabled = False
+            ProgramStartViaBarcode()
+        Catch ex As Exception
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+        End Try
+    End Sub
+
     Private Sub ProgramStartViaBarcode()
         Try
             If AlleProgrammeGeschlossen() Then

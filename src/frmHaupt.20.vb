@@ -738,13 +738,13 @@ Partial Public Class frmHaupt
                 ' AnzBarCoderStatusBlink is True, so Select Case takes the first Case whose
                 ' condition holds. This swaps YellowGreen and Orange, and any other color stays
                 ' unchanged.
-                Case (Anz_BarCoderStatus.BackColor = Color.YellowGreen)
+                Case (MenueBarcodeFileReadingActivate.BackColor = Color.YellowGreen)
 
-                    Anz_BarCoderStatus.BackColor = Color.Orange
+                    MenueBarcodeFileReadingActivate.BackColor = Color.Orange
 
-                Case (Anz_BarCoderStatus.BackColor = Color.Orange)
+                Case (MenueBarcodeFileReadingActivate.BackColor = Color.Orange)
 
-                    Anz_BarCoderStatus.BackColor = Color.YellowGreen
+                    MenueBarcodeFileReadingActivate.BackColor = Color.YellowGreen
 
             End Select
             '************************************************************************************************************
@@ -911,7 +911,7 @@ Partial Public Class frmHaupt
                                 TimerMonitoringBarcodeFileExists.Start()
 
                             End If
-                            Anz_BarCoderStatus.BackColor = Color.Orange
+                            MenueBarcodeFileReadingActivate.BackColor = Color.Orange
 
                         ' AnzBarCoderStatusBlink is True, so this is the case where monitoring is
                         ' already running. It is stopped and the display stays YellowGreen.
@@ -933,7 +933,7 @@ Partial Public Class frmHaupt
                                 TimerMonitoringBarcodeFileExists.Stop()
 
                             End If
-                            Anz_BarCoderStatus.BackColor = Color.YellowGreen
+                            MenueBarcodeFileReadingActivate.BackColor = Color.YellowGreen
 
                     End Select
 

@@ -392,9 +392,9 @@ Partial Public Class frmHaupt
             End If
 
             If APPSetting.StartMitBarCodeActiv = True Then
-                Anz_BarCoderStatus.BackColor = Color.GreenYellow
+                MenueBarcodeFileReadingActivate.BackColor = Color.GreenYellow
             Else
-                Anz_BarCoderStatus.BackColor = Color.Red
+                MenueBarcodeFileReadingActivate.BackColor = Color.Red
             End If
 
             BarcodeAktivieren()

@@ -685,4 +685,267 @@ Partial Public Class frmHaupt
         End Try
     End Sub
 
+    ' --- aus frmHaupt.16.vb ---
+    Private Sub BCProgrammStart_Tick(sender As Object, e As EventArgs) Handles TimerBCProgrammStart.Tick
+
+        Dim blnOK As Boolean = True
+
+        Try
+            ' Disabled first so one scan triggers at most one start. If programs are still open,
+            ' the method exits and the timer stays off.
+            TimerBCProgrammStart.Enabled = False
+
+            If AlleProgrammeGeschlossen() = False Then Exit Sub
+
+            ' Cleared so that the check further down can tell whether the barcode matched a row.
+            ProgrammVerzeichnis = ""
+
+            StartArt = "Barcode Reader"
+
+            Select Case RegisterKarten.TabPages(RegisterKarten.SelectedIndex).Text
+                Case Languege.Registerkarten(1)
+
+                    For intSchleifendurchlauf = 0 To dgvMessauftragEinzell.RowCount - 1
+                        dgvMessauftragEinzell.Rows(intSchleifendurchlauf).DefaultCellStyle.BackColor = Color.White
+                    Next
+
+                    Dim BC_ReaderMuster As String = MyStartBarcodeString()
+
+
+                    Select Case APPSetting.NachEinscannenImmerEinProgrammStartenEinfachlauf '22_02_2016
+                        Case False
+                            ' Both an empty and a Nothing barcode take the Case False branch.
+                            Select Case Not IsNothing(BC_ReaderMuster) And BC_ReaderMuster <> ""
+
+                                Case blnOK
+                                    ' The last grid row is not searched. The first matching
+                                    ' barcode wins.
+                                    For intLaufvariableFuerMesspositionAuswahl = 0 To dgvMessauftragEinzell.RowCount - 2
+
+
+                                        If dgvMessauftragEinzell.Rows(intLaufvariableFuerMesspositionAuswahl).Cells(
+                                                "Barcode_Einzell").Value = BC_ReaderMuster Then
+
+                                            ProgrammVerzeichnis =
+                                                CStr(
+                                                     dgvMessauftragEinzell.Rows(intLaufvariableFuerMesspositionAuswahl).Cells("Pfad_Einzell").Value _
+                                                     & dgvMessauftragEinzell.Rows(intLaufvariableFuerMesspositionAuswahl).Cells("Programm_Einzell").Value)
+
+                                            tbxBarkodeStart.Text = ""
+
+                                            PPIn = intLaufvariableFuerMesspositionAuswahl
+
+                                            StartRowSingleType = PPIn     '# 06.03.2015 #
+
+
+                                            Exit For
+
+                                        End If
+                                    Next
+                                    If dgvMessauftragEinzell.Rows(PPIn).DefaultCellStyle.ForeColor = APPSetting.FarbeGesperrt Then '10.02.2015
+                                        InfoProgrammWurdeGesperrt()
+                                        tbxBarkodeStart.Text = ""
+                                        If APPSetting.StartMitBarCodeActiv Then tbxBarkodeStart.Focus()
+                                        Exit Sub        '# 07-03-2014 #'
+                                    End If
+
+                                    If ProgrammVerzeichnis = "" Then
+                                        InfoProgrammFuerBarCodeNichtEingerichtet()
+                                        tbxBarkodeStart.Text = ""
+                                        If APPSetting.StartMitBarCodeActiv Then tbxBarkodeStart.Focus()
+                                        Exit Sub        '# 07-03-2014 #'
+                                    End If
+
+                                    If APPSetting.BildBeiBCAnzeigen And APPSetting.AnzeigeDauerBarcodeStart >= 0 Then
+
+                                        APPSetting.curAPP_WindowState = CInt(WindowState)
+
+                                        If Not (dgvMessauftragEinzell.Rows(PPIn).Cells(
+                                            "Programm_Einzell").Value = "") Then
+
+                                            intX = PPIn
+
+                                            frmBildanzeige.Show()
+                                        End If
+                                    Else 'BildAnzeige False ==>Keine Anzeige des zugeordneten Bildes auf Formular Listensteurung
+                                        ' The flag is set before preparing, so BCAktivieren stops
+                                        ' grabbing focus during the measurement.
+                                        APPSetting.WirdGemessen = True
+
+                                        MessungVorbereiten()
+                                    End If
+
+                                Case False
+
+                                    ' An empty box is cleared silently, and only a non-empty
+                                    ' unknown scan reports an error.
+                                    If Not tbxBarkodeStart.Text = "" Then InfoProgrammFuerBarCodeNichtEingerichtet()
+                                    tbxBarkodeStart.Text = ""
+
+                            End Select
+
+
+                        Case True
+
+                            ' In this mode the scanned content is ignored, and any scan starts the
+                            ' configured program if its file exists.
+                            If IO.File.Exists(APPSetting.StartProgrammNameEinfachlauf) Then
+                                APPSetting.WirdGemessen = True
+                                tbxBarkodeStart.Text = ""
+                                ProgrammVerzeichnis = APPSetting.StartProgrammNameEinfachlauf
+                                APPSetting.curAPP_WindowState = CInt(WindowState)
+                                Call MessungVorbereiten()
+                            Else
+                                tbxBarkodeStart.Text = ""
+                                InfoDateiWurdeGeloescht(APPSetting.StartProgrammNameEinfachlauf)
+                            End If
+                    End Select
+
+                Case Languege.Registerkarten(2)
+                    If rbt_AnsichtListen.Checked And tbxBarkodeListenListe.Text <> "" Then
+                        ' Skipped while the list box is being reset, so a reset does not start a
+                        ' run.
+                        If ListeBoxWirdResetet = False Then
+                            If MitBCListeWurdeGeladen() = True Then                     '06.03.2016
+
+                                ' More than one row is required, and the run only starts here when
+                                ' the no-confirmation setting is not True.
+                                If dgvMessauftragMehrfachlauf.RowCount > 1 Then '13.Oktober 2013
+                                    If Not APPSetting.BestaetigungBeiPPStartMitBCOhneBestaetigungMehrfachlauf = True _
+                                        Then
+                                        MehrfachlaufMessungStart()
+                                    End If
+                                End If
+                            End If
+                        End If
+                    Else
+                        ' Any text scanned outside the list view is discarded.
+                        tbxBarkodeListenListe.Text = ""
+                    End If
+
+
+                Case Languege.Registerkarten(17)
+
+                    Dim BC_ReaderMuster As String = MyStartBarcodeString()
+
+                    Select Case APPSetting.NachEinscannenImmerEinProgrammStartenPalettenlauf
+                        Case False
+                            Select Case Not IsNothing(BC_ReaderMuster) And BC_ReaderMuster <> ""
+
+                                Case blnOK
+                                    ' As in single mode, the last row is skipped and the first
+                                    ' matching barcode wins. The matched path is also shown in the
+                                    ' label.
+                                    For intLaufvariableFuerMesspositionAuswahl = 0 To dgvMessauftragListenPalettenlauf.RowCount - 2
+                                        If dgvMessauftragListenPalettenlauf.Rows(
+                                            intLaufvariableFuerMesspositionAuswahl).Cells("Barcode_Liste").Value =
+                                           BC_ReaderMuster Then
+
+                                            ProgrammVerzeichnis =
+                                                CStr(
+                                                     dgvMessauftragListenPalettenlauf.Rows(intLaufvariableFuerMesspositionAuswahl).Cells(
+                                                         "Pfad_Liste").Value _
+                                                     & dgvMessauftragListenPalettenlauf.Rows(intLaufvariableFuerMesspositionAuswahl).Cells(
+                                                         "Programm_Liste").Value)
+
+                                            tbxBarkodeProgrammListePalettenlauf.Text = ""
+
+                                            lbl_AusgewaehltesProgramm.Text = ProgrammVerzeichnis
+
+                                            PPIn = intLaufvariableFuerMesspositionAuswahl
+
+                                            StartRowSingleType = PPIn     '# 06.03.2015 #
+
+                                            Exit For
+                                        End If
+                                    Next
+                                    If dgvMessauftragListenPalettenlauf.Rows(PPIn).DefaultCellStyle.ForeColor =
+                                       APPSetting.FarbeGesperrt Then '10.02.2015
+                                        InfoProgrammWurdeGesperrt()
+                                        tbxBarkodeProgrammListePalettenlauf.Text = ""
+                                        If APPSetting.StartMitBarCodeActiv Then _
+                                           tbxBarkodeProgrammListePalettenlauf.Focus()
+                                        Exit Sub        '# 07-03-2014 #'
+                                    End If
+
+                                    If ProgrammVerzeichnis = "" Then
+                                        InfoProgrammFuerBarCodeNichtEingerichtet()
+                                        tbxBarkodeProgrammListePalettenlauf.Text = ""
+                                        If APPSetting.StartMitBarCodeActiv Then tbxBarkodeStart.Focus()
+                                        Exit Sub        '# 07-03-2014 #'
+                                    End If
+
+                                    With GesetzteParameterAmMessauftragStartPalettenlauf
+                                        ' CInt throws on a non-numeric start place or part count.
+                                        ' The catch then logs it and the run does not start.
+                                        .StartPlatz = CInt(tbx_AktuellerLauf.Text)
+                                        .AnzahlDerTeile = CInt(tbx_AnzahlDerTeile.Text)
+                                    End With
+
+                                    Call ProgrammFuerPaletteAuswahl(ProgrammVerzeichnis)
+
+                                    If APPSetting.BildBeiBCAnzeigen And APPSetting.AnzeigeDauerBarcodeStart >= 0 Then
+
+                                        APPSetting.curAPP_WindowState = CInt(WindowState)
+
+                                        If Not (dgvMessauftragListenPalettenlauf.Rows(PPIn).Cells(
+                                            "Programm_Liste").Value = "") Then
+
+                                            intX = PPIn
+
+                                            frmBildanzeige.Show()
+                                        End If
+                                    Else 'BildAnzeige False ==>Keine Anzeige des zugeordneten Bildes auf Formular Listensteurung
+                                        ' The program grid and fixture view are hidden and the
+                                        ' settings view is selected before the pallet run starts.
+                                        dgvMessauftragListenPalettenlauf.Visible = False
+                                        rbtAnsichtProgrammeinstellungen.Checked = True
+                                        dgvFictureAssignment.Visible = False
+                                        PalettenlaufStart()
+
+                                    End If
+
+                                Case False
+
+                                    If Not tbxBarkodeProgrammListePalettenlauf.Text = "" Then _
+                                        InfoProgrammFuerBarCodeNichtEingerichtet()
+
+                                    tbxBarkodeProgrammListePalettenlauf.Text = ""
+
+                                    If APPSetting.StartMitBarCodeActiv Then tbxBarkodeStart.Focus()
+
+                            End Select
+
+                        Case True
+                            ' The existence check covers StartProgrammNamePalettenlauf, while the
+                            ' program started is the path last shown in lbl_AusgewaehltesProgramm.
+                            Select Case IO.File.Exists(APPSetting.StartProgrammNamePalettenlauf)
+                                Case False
+                                    tbxBarkodeProgrammListePalettenlauf.Text = ""
+                                    InfoDateiWurdeGeloescht(APPSetting.StartProgrammNamePalettenlauf)
+
+                                Case blnOK
+
+                                    ProgrammVerzeichnis = lbl_AusgewaehltesProgramm.Text
+                                    dgvMessauftragListenPalettenlauf.Visible = False
+                                    rbtAnsichtProgrammeinstellungen.Checked = True
+                                    dgvFictureAssignment.Visible = False
+                                    PalettenlaufStart()
+
+
+                                    tbxBarkodeProgrammListePalettenlauf.Text = ""
+                            End Select
+
+
+                    End Select
+
+            End Select
+
+        Catch ex As Exception
+            ' Exceptions are only logged with their stack trace. The scan box keeps its text and
+            ' the start timer stays disabled.
+            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
+        End Try
+    End Sub
+
 End Class

@@ -1,0 +1,141 @@
+Imports System.Reflection
+Imports PCDMIS_OI
+
+Public Class AbbruchUndRemotePanelTests
+
+    ''' <summary>Schreibt ein Messprogramm für den Host-Platzhalter in den Einstellungsordner.</summary>
+    Private Shared Function Programm(Name As String, ParamArray Zeilen() As String) As String
+        Dim Datei As String = APPSetting.FolderAlleUserEinstellungen & Name
+        File.WriteAllLines(Datei, Zeilen)
+        Return Datei
+    End Function
+
+    ''' <summary>Bereitet einen Einzellauf vor und startet ihn, wie ProgrammEinzellStarten es tut.</summary>
+    Private Shared Sub EinzellaufStarten(Haupt As FrmHaupt, Datei As String)
+        APPSetting.Lauftyp = "Einfachlauf"
+        APPSetting.WirdGemessen = True
+        APPSetting.ShutDownCounter = 100
+        ProgrammVerzeichnis = Datei
+        Haupt.MessungVorbereiten()
+    End Sub
+
+    ''' <summary>
+    ''' Ein Klick auf einen Knopf des Hauptfensters: es wird nie gezeigt (sein Load endet an der
+    ''' Lizenzprüfung), deshalb hilft PerformClick nicht; OnClick löst das Click-Ereignis aus.
+    ''' </summary>
+    Private Shared Sub Klicken(Knopf As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Knopf, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' Das Hauptfenster gilt als erzeugt: Show() (FrmBeimPPAbbruch zeigt es beim Schließen wieder)
+    ''' löst dann sein Load nicht aus, das an der Lizenzprüfung endet (Mono: Control.is_created).
+    ''' </summary>
+    Private Shared Sub OhneLoad(Haupt As FrmHaupt)
+        GetType(Control).GetField("is_created", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Haupt, True)
+    End Sub
+
+    ''' <summary>Die eigene Sichtbarkeit eines Steuerelements (ohne die seiner nie gezeigten Eltern; Mono).</summary>
+    Private Shared Function Sichtbar(c As Control) As Boolean
+        Return CBool(GetType(Control).GetField("is_visible", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(c))
+    End Function
+
+    <Fact>
+    Public Sub RemotePanelSpiegeltMeldungUndKommentarDialogDesHosts()
+        ImUiThread(Sub()
+                       Dim Haupt = Starten()
+                       EinzellaufStarten(Haupt, Programm("Teil.prg", "COMMENT/OPER,Teil einlegen", "COMMENT/INPUT,Seriennummer?", "ASSIGN/V1=1"))
+                       Dim Teil As PCDLRN.PartProgram = PCD.Part
+
+                       ' Meldung mit OK/Abbrechen: Text im RemotePanel, nur Weiter und Abbrechen bleiben.
+                       Assert.True(WartenBis(Function() Haupt.lblPCDMISMessageBox.Text = "Teil.prg     Teil einlegen", 10), Haupt.lblPCDMISMessageBox.Text)
+                       Assert.Equal({True, True, False, False}, {Sichtbar(Haupt.butContinue), Sichtbar(Haupt.butCancel), Sichtbar(Haupt.butStop), Sichtbar(Haupt.butEraseHit)})
+
+                       ' Weiter drückt OK; der Eingabedialog folgt, der Fortschritt steht auf dem ersten Befehl.
+                       Klicken(Haupt.butContinue)
+                       Assert.True(WartenBis(Function() Haupt.lblPCDMISMessageBox.Text = "Seriennummer?", 10), Haupt.lblPCDMISMessageBox.Text)
+                       Assert.True(Sichtbar(Haupt.tbxMeinKommentar))
+                       Assert.Equal(1, Haupt.PP_Fortschritt.Value)
+                       Assert.Equal(3, Haupt.PP_Fortschritt.Maximum)
+
+                       ' Der Text im Kommentarfeld geht mit Weiter als Antwort an den Host.
+                       Haupt.tbxMeinKommentar.Text = "SN-4711"
+                       Klicken(Haupt.butContinue)
+                       Assert.Equal("SN-4711", Teil.Commands.Item(2).CommentCommand.Input)
+                       Assert.False(Sichtbar(Haupt.tbxMeinKommentar))
+                   End Sub)
+    End Sub
+    <Fact>
+    Public Sub AbbrechenImEinzellaufSchliesstDasProgrammUndMeldetDieUnterbrechung()
+        ImUiThread(Sub()
+                       Dim Haupt = Starten()
+                       EinzellaufStarten(Haupt, Programm("Teil.prg", "COMMENT/INPUT,Seriennummer?", "ASSIGN/V1=1"))
+                       Assert.True(WartenBis(Function() Sichtbar(Haupt.tbxMeinKommentar), 10))
+
+                       Klicken(Haupt.butCancel)
+                       Assert.True(WartenBis(Function() Haupt.StatusText.Text = MessauftragWurdeUnterbrochen, 10), Haupt.StatusText.Text)
+                       Assert.Equal(0, PCD.Parts.Count)
+                       Assert.False(APPSetting.WirdGemessen)
+                   End Sub)
+    End Sub
+
+    ''' <summary>Startet einen Platz des Palettenlaufs wie TimerLaufFreigabePalettenlauf_Tick und bricht ihn im Eingabedialog ab.</summary>
+    Private Shared Function PalettenplatzAbbrechen(Haupt As FrmHaupt) As FrmBeimPPAbbruch
+        OhneLoad(Haupt)
+        APPSetting.Lauftyp = "Palettenlauf"
+        APPSetting.WirdGemessen = True
+        APPSetting.AktuellerLaufPalette = 3
+        ProgrammVerzeichnis = Programm("Palette.prg", "COMMENT/INPUT,Platz 3", "ASSIGN/V1=1")
+        PCD.Part = PCD.Parts.Open(ProgrammVerzeichnis, "CMM1")
+        Haupt.ProgrammStart()
+        Assert.True(WartenBis(Function() Sichtbar(Haupt.tbxMeinKommentar), 10))
+        Klicken(Haupt.butCancel)
+        Assert.True(WartenBis(Function() Application.OpenForms.OfType(Of FrmBeimPPAbbruch).Any(), 10))
+        Return Application.OpenForms.OfType(Of FrmBeimPPAbbruch).First()
+    End Function
+
+    <Fact>
+    Public Sub AbbruchImPalettenlaufBietetNeustartNaechstesUndAbbruchAn()
+        ImUiThread(Sub()
+                       Dim Haupt = Starten()
+                       PalletPlaces = New List(Of Integer) From {3, 5}
+                       Dim Abbruch = PalettenplatzAbbrechen(Haupt)
+                       Assert.Equal({True, True, True}, {Abbruch.but_NeuStarten.Enabled, Abbruch.but_NaechstesPPAusfuehren.Enabled, Abbruch.but_MessungAbbrechen.Enabled})
+                       Assert.True(Abbruch.but_MessungAbbrechen.Checked)
+
+                       ' OK mit "Abbrechen": der Palettenlauf endet, keine Plätze mehr.
+                       Abbruch.OK_Button.PerformClick()
+                       Assert.True(WartenBis(Function() Haupt.StatusText.Text = MessauftragWurdeUnterbrochen, 10), Haupt.StatusText.Text)
+                       Assert.Null(PalletPlaces)
+                       Assert.False(APPSetting.WirdGemessen)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NaechsterPlatzSperrtDenAbgebrochenenPlatz()
+        ImUiThread(Sub()
+                       Dim Haupt = Starten()
+                       APPSetting.AbortOptionsPallet.Abort = False
+                       PalletPlaces = New List(Of Integer) From {3, 5}
+                       Dim Abbruch = PalettenplatzAbbrechen(Haupt)
+                       ' Ohne Abbruch in den Einstellungen ist "Nächstes" vorgewählt.
+                       Assert.False(Abbruch.but_MessungAbbrechen.Enabled)
+                       Assert.True(Abbruch.but_NaechstesPPAusfuehren.Checked)
+
+                       Abbruch.OK_Button.PerformClick()
+                       Assert.Equal({5}, PalletPlaces)
+                       Assert.Equal("False", IniRead("ReleaseStatus", "3", "", APPSetting.FolderAlleUserEinstellungen & "ForTestReleasedList.ini"))
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NaechstesGibtEsNurBeiMehrAlsEinemPlatz()
+        ImUiThread(Sub()
+                       Dim Haupt = Starten()
+                       PalletPlaces = New List(Of Integer) From {3, -1}
+                       Dim Abbruch = PalettenplatzAbbrechen(Haupt)
+                       Assert.False(Abbruch.but_NaechstesPPAusfuehren.Enabled)
+                       Abbruch.Close()
+                   End Sub)
+    End Sub
+End Class
