@@ -379,13 +379,13 @@ Partial Public Class FrmHaupt
     Private Sub GetPalletPlaces()
         Try
             ' Missing keys count as 1 row, 1 column and released, so places without a status entry
-            ' are added. Places are numbered 1 to rows x columns. An exception ends the loop and
-            ' keeps the places added so far.
+            ' are added. Only the places of this run (StartSpannplatz to AnzahlProgramme, at most
+            ' rows x columns) are taken. An exception ends the loop and keeps the places added so far.
             Dim Rows As Integer = IniRead("Settings", "RowCount", "1", APPSetting.FolderAlleUserEinstellungen & "ForTestReleasedList.ini")
             Dim Cols As Integer = IniRead("Settings", "ColumnCount", "1", APPSetting.FolderAlleUserEinstellungen & "ForTestReleasedList.ini")
             Dim Places As Integer = Rows * Cols
 
-            For i As Integer = 1 To Places
+            For i As Integer = StartSpannplatz To Math.Min(Places, AnzahlProgramme)
                 Dim Status As String = IniRead("ReleaseStatus", i, True, APPSetting.FolderAlleUserEinstellungen & "ForTestReleasedList.ini")
                 If CBool(Status) Then
                     PalletPlaces.Add(i)

@@ -582,6 +582,11 @@ Partial Public Class FrmHaupt
             AnzahlProgramme = StartSpannplatz + AnzahlDerTeile - 1
             DefinierteAnzahlDerProgramme = AnzahlProgramme
 
+            ' The released places of this run, in order; TimerProzesseGeschlossenPalettenlauf takes
+            ' the next place from the head of this list.
+            PalletPlaces = New List(Of Integer)
+            GetPalletPlaces()
+
             APPSetting.ProgrammQuelle = lbl_AusgewaehltesProgramm.Text
 
             ' The checkbox selection list is emptied before the current pallet values are saved.

@@ -383,6 +383,10 @@ Partial Public Class FrmHaupt
                         '=================================================================================================================================================
                     End If
                     If APPSetting.ProgrammkopieAnlegen Then ProgrammkopieSpeichern()
+                    ' The measured place leaves the head of PalletPlaces. Without a further place it
+                    ' was the last one of the job.
+                    If PalletPlaces?.Count > 0 AndAlso PalletPlaces(0) = APPSetting.AktuellerLaufPalette Then PalletPlaces.RemoveAt(0)
+                    If PalletPlaces Is Nothing OrElse PalletPlaces.Count = 0 OrElse PalletPlaces(0) = -1 Then AnzahlProgramme = APPSetting.AktuellerLaufPalette
                     '##################################################
                     ProgrammVerzeichnis = ""
                     AktuelleWerteUebernahme()

@@ -1,7 +1,6 @@
 ''' <summary>
 ''' Extras › Sicherheit. Fragt das Einstellungspasswort ab und setzt bei richtiger Eingabe die
-''' Freigabe, die Einstellungen und das Löschen von Zeilen erlaubt. Ist die Freigabe beim Öffnen
-''' schon gesetzt (das Menü zeigt dann das Schloss zum Sperren), wird ohne Abfrage gesperrt.
+''' Freigabe, die Einstellungen und das Löschen von Zeilen erlaubt.
 ''' Das Hauptfenster wird vom Aufrufer versteckt und beim Schließen wieder angezeigt.
 ''' </summary>
 Public Class frmPasswort
@@ -28,14 +27,7 @@ Public Class frmPasswort
 
     Private Sub FrmPasswort_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         Try
-            ' Bestehende Freigabe: Sperren braucht kein Passwort.
-            If Freigabe = True Then
-                Freigabe = False
-                FreigabeUebernehmen()
-                Me.Close()
-            Else
-                tbx_Passwort.Focus()
-            End If
+            tbx_Passwort.Focus()
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
         End Try

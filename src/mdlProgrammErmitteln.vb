@@ -10,7 +10,8 @@ Partial Module mdlProgrammErmitteln
     ''' <summary>
     ''' Einfach- und Mehrfachlauf: liest zum geöffneten Programm die Variablen und Bereiche aus der
     ''' passenden .cfg-Datei (neben dem geöffneten Programm, sonst neben der Quelle) und die zuletzt
-    ''' gesetzten Werte aus der .val-Datei der Quelle. Ohne .cfg sind keine Variablen und Bereiche
+    ''' gesetzten Werte aus der .val-Datei der Quelle (beim Messen im Mehrfachlauf aus der Kopie der
+    ''' Zeile). Ohne .cfg sind keine Variablen und Bereiche
     ''' deklariert, ohne .val gibt es keine gesetzten Werte.
     ''' </summary>
     ''' <param name="Programm">Das geöffnete Programm (z. B. die lokale Kopie).</param>
@@ -29,6 +30,9 @@ Partial Module mdlProgrammErmitteln
 
             Dim ValDatei As String = ""
             If Not String.IsNullOrEmpty(Quelle) Then ValDatei = Path.ChangeExtension(Quelle, ".val")
+            ' Beim Messen im Mehrfachlauf gelten die Eingaben dieser Zeile: die Kopie <Programm>_<Lauf>.val,
+            ' die der Variablendialog beim Anlegen schreibt (und das Laufende wieder löscht).
+            If LesenUm = "Uebernehmen" AndAlso APPSetting.Lauftyp = "Mehrfachlauf" Then ValDatei = Strings.Left(Programm, Programm.Length - 4) & "_" & AktuellerLauf & ".val"
 
             If ValDatei <> "" AndAlso File.Exists(ValDatei) Then
                 ValDateiLesen(ValDatei, APPSetting.Lauftyp)

@@ -66,6 +66,20 @@ Public Class AbbruchUndRemotePanelTests
                    End Sub)
     End Sub
     <Fact>
+    Public Sub StopBeantwortetEineJaNeinFrageDesHostsMitNein()
+        ImUiThread(Sub()
+                       Dim Haupt = Starten()
+                       EinzellaufStarten(Haupt, Programm("Teil.prg", "COMMENT/YESNO,Nacharbeit?", "ASSIGN/V1=1"))
+                       Dim Teil As PCDLRN.PartProgram = PCD.Part
+                       Assert.True(WartenBis(Function() Haupt.lblPCDMISMessageBox.Text.EndsWith("Nacharbeit?"), 10), Haupt.lblPCDMISMessageBox.Text)
+                       Assert.Equal({True, False, True}, {Sichtbar(Haupt.butContinue), Sichtbar(Haupt.butCancel), Sichtbar(Haupt.butStop)})
+
+                       Klicken(Haupt.butStop)
+                       Assert.Equal("NO", Teil.Commands.Item(1).CommentCommand.Input)
+                   End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AbbrechenImEinzellaufSchliesstDasProgrammUndMeldetDieUnterbrechung()
         ImUiThread(Sub()
                        Dim Haupt = Starten()
@@ -137,5 +151,41 @@ Public Class AbbruchUndRemotePanelTests
                        Assert.False(Abbruch.but_NaechstesPPAusfuehren.Enabled)
                        Abbruch.Close()
                    End Sub)
+    End Sub
+    ''' <summary>Ids der laufenden Host-Prozesse (Platzhalter, Prozessname PCDLRN).</summary>
+    Private Shared Function HostProzesse() As List(Of Integer)
+        Return Process.GetProcessesByName("PCDLRN").Select(Function(p) p.Id).ToList()
+    End Function
+
+    <Fact>
+    Public Sub NachShutDownCounterProgrammenWirdDerHostNeuGestartetUndDerLaufGehtWeiter()
+        ' ClosePCDMISProces beendet jeden Host-Prozess: nur laufen lassen, wenn keiner fremd läuft.
+        Assert.True(WartenBis(Function() HostProzesse().Count = 0, 30), "Ein fremder Host-Prozess läuft")
+        Dim Beginn As Date = Now
+        Try
+            ImUiThread(Sub()
+                           Dim Haupt = Starten()
+                           Dim AlterHost = PCD.App
+                           APPSetting.WaitTimeOnStartPCDMIS = 1
+                           APPSetting.PartProgramStartCounter = 2
+                           APPSetting.Lauftyp = "Einfachlauf"
+                           APPSetting.WirdGemessen = True
+                           APPSetting.ShutDownCounter = 2
+                           ProgrammVerzeichnis = Programm("Teil.prg", "COMMENT/OPER,Nach dem Neustart")
+                           Haupt.MessungVorbereiten()
+
+                           ' Der dritte Lauf startet den Host neu; danach läuft das Programm im neuen Host.
+                           Assert.True(WartenBis(Function() Haupt.lblPCDMISMessageBox.Text.EndsWith("Nach dem Neustart"), 30), Haupt.lblPCDMISMessageBox.Text)
+                           Assert.NotSame(AlterHost, PCD.App)
+                           Assert.Equal(1, APPSetting.PartProgramStartCounter)
+                           Assert.True(WartenBis(Function() HostProzesse().Count > 0, 20), "Kein Host-Prozess gestartet")
+                       End Sub)
+        Finally
+            ' Nur die Host-Prozesse beenden, die dieser Test gestartet hat (vorher lief keiner).
+            For Each Id As Integer In HostProzesse()
+                Dim Host As Process = Process.GetProcessById(Id)
+                If Host.StartTime >= Beginn Then Host.Kill()
+            Next
+        End Try
     End Sub
 End Class

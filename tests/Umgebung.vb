@@ -1,5 +1,6 @@
 ' What start-up sets before a job runs (FrmHaupt's Load ends at the licence check, so the tests set it
 ' themselves), and a UI thread with a message loop for the forms and timers.
+Imports System.Reflection
 Imports System.Threading
 Imports PCDMIS_OI
 
@@ -14,6 +15,10 @@ Public Module Umgebung
                                 Catch ex As Exception
                                     Fehler = ex
                                 Finally
+                                    ' The host stand-in has one event object for the whole process: this thread's main
+                                    ' window stops listening, or the next test's run would Invoke into this dead thread.
+                                    Dim Haupt As FrmHaupt = Global.PCDMIS_OI.My.MyProject.Forms.m_FrmHaupt
+                                    If Haupt IsNot Nothing Then GetType(FrmHaupt).GetProperty("PCD_Events", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Haupt, Nothing)
                                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                         f.Dispose()
                                     Next
@@ -51,6 +56,34 @@ Public Module Umgebung
         SpracheLaden()
         Return Haupt
     End Function
+
+    ''' <summary>Answers the next modal dialog the code opens (call it before the code, on the UI thread):
+    ''' a file dialog gets the file name(s) and its Open/Save button, a folder dialog the folder and OK,
+    ''' a message box is closed. Reaches into Mono's dialog forms, so it works only under Mono.</summary>
+    Public Sub DialogBeantworten(ParamArray Antworten() As String)
+        Dim NP As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim T As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler T.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If f.GetType().Name = "MessageBoxForm" Then
+                                       T.Dispose() : f.Close() : Exit For
+                                   ElseIf f.GetType().Name = "DialogForm" Then
+                                       T.Dispose()
+                                       Dim Dialog As Object = f.GetType().GetField("owner", NP).GetValue(f)
+                                       If TypeOf Dialog Is FileDialog Then
+                                           CType(GetType(FileDialog).GetField("fileNameComboBox", NP).GetValue(Dialog), ComboBox).Text =
+                                               If(Antworten.Length = 1, Antworten(0), String.Join(" ", Antworten.Select(Function(a) ChrW(34) & a & ChrW(34))))
+                                           GetType(FileDialog).GetMethod("OnClickOpenSaveButton", NP).Invoke(Dialog, {Nothing, EventArgs.Empty})
+                                       Else
+                                           GetType(FolderBrowserDialog).GetField("selectedPath", NP).SetValue(Dialog, Antworten(0))
+                                           GetType(FolderBrowserDialog).GetMethod("OnClickOKButton", NP).Invoke(Dialog, {Nothing, EventArgs.Empty})
+                                       End If
+                                       Exit For
+                                   End If
+                               Next
+                           End Sub
+        T.Start()
+    End Sub
 
     ''' <summary>Lets the message loop run until the condition holds (timers, Invoke); False after the time.</summary>
     Public Function WartenBis(Bedingung As Func(Of Boolean), Optional Sekunden As Integer = 20) As Boolean
