@@ -591,7 +591,7 @@ Partial Public Class frmHaupt
         Me.dgvMessauftragEinzell.ReadOnly = True
         Me.dgvMessauftragEinzell.RowHeadersWidth = 40
         Me.dgvMessauftragEinzell.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
-        Me.dgvMessauftragEinzell.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.dgvMessauftragEinzell.RowsDefaultCellStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.dgvMessauftragEinzell.RowTemplate.Height = 100
         Me.dgvMessauftragEinzell.RowTemplate.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
         Me.dgvMessauftragEinzell.Size = New System.Drawing.Size(973, 466)
@@ -707,7 +707,7 @@ Partial Public Class frmHaupt
         Me.dgvMessauftragListen.ReadOnly = True
         Me.dgvMessauftragListen.RowHeadersWidth = 40
         Me.dgvMessauftragListen.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
-        Me.dgvMessauftragListen.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.dgvMessauftragListen.RowsDefaultCellStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.dgvMessauftragListen.RowTemplate.Height = 100
         Me.dgvMessauftragListen.RowTemplate.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
         Me.dgvMessauftragListen.Size = New System.Drawing.Size(496, 496)
@@ -807,7 +807,7 @@ Partial Public Class frmHaupt
         Me.dgvMessauftragMehrfachlauf.Name = "dgvMessauftragMehrfachlauf"
         Me.dgvMessauftragMehrfachlauf.ReadOnly = True
         Me.dgvMessauftragMehrfachlauf.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
-        Me.dgvMessauftragMehrfachlauf.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.dgvMessauftragMehrfachlauf.RowsDefaultCellStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.dgvMessauftragMehrfachlauf.Size = New System.Drawing.Size(471, 416)
         Me.dgvMessauftragMehrfachlauf.TabIndex = 3
         '
@@ -1062,7 +1062,7 @@ Partial Public Class frmHaupt
         Me.dgvMessauftragListenPalettenlauf.ReadOnly = True
         Me.dgvMessauftragListenPalettenlauf.RowHeadersWidth = 40
         Me.dgvMessauftragListenPalettenlauf.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
-        Me.dgvMessauftragListenPalettenlauf.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.dgvMessauftragListenPalettenlauf.RowsDefaultCellStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.dgvMessauftragListenPalettenlauf.RowTemplate.Height = 100
         Me.dgvMessauftragListenPalettenlauf.RowTemplate.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
         Me.dgvMessauftragListenPalettenlauf.Size = New System.Drawing.Size(33, 39)

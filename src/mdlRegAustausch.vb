@@ -55,6 +55,11 @@ Partial Module mdlRegAustausch
                 If Not Directory.Exists(PfadBildEinzelllauf) Then PfadBildEinzelllauf = .FolderAlleUserEinstellungen
                 If Not Directory.Exists(.ProgrammkopiePfad) Then .ProgrammkopiePfad = .FolderAlleUserEinstellungen
                 If Not Directory.Exists(.FolderAlleEinstellungen) Then .FolderAlleEinstellungen = .FolderAlleUserEinstellungen
+
+                ' Free and locked list rows have fixed colours (not stored), the same the
+                ' command-line load sets; Color.Empty for both would make locking a no-op.
+                .FarbeFrei = Color.Black
+                .FarbeGesperrt = Color.LightBlue
             End With
 
             If DebugMode = True Then WriteLogFile("{31} " & New System.Diagnostics.StackTrace().GetFrame(0).GetMethod().Name & ": Read from Registry = done")

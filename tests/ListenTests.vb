@@ -13,7 +13,7 @@ Public Class ListenTests
         GridMessauftragEinzellFormatierung()
         GridMessauftragFormatierung()
         GridMessauftragListeFormatierung()
-        GetType(Form).GetField("is_loaded", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Haupt, True)
+        GetType(Control).GetField("is_created", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Haupt, True)
         Haupt.Show()
         Return Haupt
     End Function
@@ -131,6 +131,7 @@ Public Class ListenTests
                        File.WriteAllText(Ordner & "PP/B.PRG", "")
                        File.WriteAllLines(Ordner & "Auftrag.QMA", {"1;X.PRG;C:\PP\;1"})
                        AblaufDateiOeffnen(Ordner & "Auftrag.QMA")
+                       Haupt.RegisterKarten.SelectedIndex = 1
                        DialogBeantworten(Ordner & "PP\A.PRG", Ordner & "PP\B.PRG")
                        Haupt.but_PPHinzu.PerformClick()
                        Assert.Equal({"X.PRG", "B.PRG", "A.PRG", Nothing}, Zellen(Haupt.dgvMessauftragMehrfachlauf, "Programm_Mehrfach"))

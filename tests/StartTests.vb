@@ -7,20 +7,13 @@ Public Class StartTests
     <Fact>
     Public Sub ProgrammEndetBeiDerLizenzpruefung()
         Dim Ordner As String = Path.GetDirectoryName(GetType(FrmHaupt).Assembly.Location)
-        Dim HostsVorher = Process.GetProcessesByName("PCDLRN").Select(Function(p) p.Id).ToList()
-        Process.Start("mono", """" & Path.Combine(Ordner, "PCDLRN.exe") & """").WaitForExit()
+        HostProzessStarten()
         SaveSetting("PCDMIS-OI", "Status", "Ready", "unbekannt")
-        Try
-            Dim Programm = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Ordner, "PCDMISOI.exe") & """") With {.UseShellExecute = False})
-            Assert.True(Programm.WaitForExit(120000), "the program did not end at its licence check")
-            Assert.Equal(Ordner, GetSetting("PCDMIS-OI", "Startup", "Path"))
-            ' Load set the flag to False before the start settings; the licence check ended the program
-            ' before the end of the start settings sets it to True.
-            Assert.Equal("False", GetSetting("PCDMIS-OI", "Status", "Ready"))
-        Finally
-            For Each Host In Process.GetProcessesByName("PCDLRN").Where(Function(p) Not HostsVorher.Contains(p.Id))
-                Host.Kill()
-            Next
-        End Try
+        Dim Programm = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Ordner, "PCDMISOI.exe") & """") With {.UseShellExecute = False})
+        Assert.True(Programm.WaitForExit(120000), "the program did not end at its licence check")
+        Assert.Equal(Ordner, GetSetting("PCDMIS-OI", "Startup", "Path"))
+        ' Load set the flag to False before the start settings; the licence check ended the program
+        ' before the end of the start settings sets it to True.
+        Assert.Equal("False", GetSetting("PCDMIS-OI", "Status", "Ready"))
     End Sub
 End Class

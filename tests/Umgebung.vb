@@ -48,6 +48,7 @@ Public Module Umgebung
         EinstellungenLesen()
         APPSetting.FolderAlleUserEinstellungen = Ordner
         APPSetting.FolderAlleEinstellungen = Ordner
+        HostProzessStarten()
         PCD.App = New PCDLRN.Application()
         PCD.Parts = PCD.App.PartPrograms
         Dim Haupt As FrmHaupt = Global.PCDMIS_OI.My.MyProject.Forms.FrmHaupt
@@ -56,6 +57,23 @@ Public Module Umgebung
         SpracheLaden()
         Return Haupt
     End Function
+
+    Private HostsVorher As List(Of Integer)
+
+    ''' <summary>The host program runs before the operator interface (as a user starts it): the stand-in
+    ''' process PCDLRN is started once, and what this test run started is ended with it.</summary>
+    Public Sub HostProzessStarten()
+        If Process.GetProcessesByName("PCDLRN").Length > 0 Then Return
+        If HostsVorher Is Nothing Then
+            HostsVorher = Process.GetProcessesByName("PCDLRN").Select(Function(p) p.Id).ToList()
+            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub()
+                                                                For Each Host In Process.GetProcessesByName("PCDLRN").Where(Function(p) Not HostsVorher.Contains(p.Id))
+                                                                    Host.Kill()
+                                                                Next
+                                                            End Sub
+        End If
+        Process.Start("mono", """" & Path.Combine(Path.GetDirectoryName(GetType(FrmHaupt).Assembly.Location), "PCDLRN.exe") & """").WaitForExit()
+    End Sub
 
     ''' <summary>Answers the next modal dialog the code opens (call it before the code, on the UI thread):
     ''' a file dialog gets the file name(s) and its Open/Save button, a folder dialog the folder and OK,
