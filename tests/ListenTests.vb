@@ -6,7 +6,7 @@ Imports PCDMIS_OI
 Public Class ListenTests
 
     ''' <summary>What start-up sets for the lists (StarteinstellungenHauptForm): the grids' columns named,
-    ''' the main window shown without its Load (which ends at the licence check; Mono: Form.is_loaded).</summary>
+    ''' the main window shown without its Load (which ends at the licence check; Mono: Control.is_created).</summary>
     Private Shared Function Vorbereiten() As FrmHaupt
         Dim Haupt = Starten()
         Haupt.dgvMessauftragMehrfachlauf.DefaultCellStyle.ForeColor = APPSetting.FarbeMessen
