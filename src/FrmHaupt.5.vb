@@ -70,7 +70,7 @@ Partial Public Class FrmHaupt
         End Try
     End Sub
 
-    Private Sub Grt_MessauftragPalettenlaufBereiche_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub Grt_MessauftragPalettenlaufBereiche_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvMessauftragPalettenlaufBereiche.CellClick
         Try
             With dgvMessauftragPalettenlaufBereiche
                 ' Only column index 1 is editable. A click on any other column makes the whole
