@@ -166,6 +166,7 @@ Public Class AbbruchUndRemotePanelTests
             ImUiThread(Sub()
                            Dim Haupt = Starten()
                            Dim AlterHost = PCD.App
+                           DebugMode = True : LogFileName = "/tmp/abbruch.log"
                            APPSetting.WaitTimeOnStartPCDMIS = 1
                            APPSetting.PartProgramStartCounter = 2
                            APPSetting.Lauftyp = "Einfachlauf"
@@ -175,7 +176,7 @@ Public Class AbbruchUndRemotePanelTests
                            Haupt.MessungVorbereiten()
 
                            ' Der dritte Lauf startet den Host neu; danach läuft das Programm im neuen Host.
-                           Assert.True(WartenBis(Function() Haupt.lblPCDMISMessageBox.Text.EndsWith("Nach dem Neustart"), 30), Haupt.lblPCDMISMessageBox.Text)
+                           Assert.True(WartenBis(Function() Haupt.lblPCDMISMessageBox.Text.EndsWith("Nach dem Neustart"), 30), Haupt.lblPCDMISMessageBox.Text & " neu=" & (PCD.App IsNot AlterHost) & " n=" & APPSetting.PartProgramStartCounter & " tc=" & Haupt.TimerCloseProcess.Enabled & " ta=" & Haupt.TimerAfterPCDMISStart.Enabled & " st=" & Haupt.StatusText.Text & " part=" & (PCD.Part IsNot Nothing) & " wg=" & APPSetting.WirdGemessen & " hosts=" & HostProzesse().Count & " lt=" & APPSetting.Lauftyp & " busy=" & Haupt.AsyncWorker.IsBusy)
                            Assert.NotSame(AlterHost, PCD.App)
                            Assert.Equal(1, APPSetting.PartProgramStartCounter)
                            Assert.True(WartenBis(Function() HostProzesse().Count > 0, 20), "Kein Host-Prozess gestartet")

@@ -46,6 +46,9 @@ Public Module Umgebung
         APPSetting.FolderAlleUserEinstellungen = Ordner
         APPSetting.FolderAlleEinstellungen = Ordner
         EinstellungenLesen()
+        ' No run is going on at start-up (a test before may have left one unfinished).
+        MessauftragLaeuft = False
+        APPSetting.WirdGemessen = False
         APPSetting.FolderAlleUserEinstellungen = Ordner
         APPSetting.FolderAlleEinstellungen = Ordner
         HostProzessStarten()
