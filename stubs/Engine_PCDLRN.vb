@@ -5,7 +5,8 @@
 '                    benutzte Host-Version. Der Host ist der Platzhalter in PCDLRN.vb, erreicht mit
 '                    CreateObject("PCDLRN.Application").
 '   License        - Lizenzprüfung. Der Platzhalter verweigert IMMER: ReadLicenseOrLicenseRequestFile
-'                    liefert Valid = False, gleich welche Datei, welcher Schlüssel, welche Einstellung.
+'                    meldet, dass keine Lizenzdatei vorliegt, und liefert Valid = False, gleich welche
+'                    Datei, welcher Schlüssel, welche Einstellung.
 '                    Show... zeigen die Angaben in einer einfachen MessageBox.
 ' Das erste Argument der Aufrufe (der Ordner der Benutzereinstellungen) braucht der Platzhalter nicht.
 Imports System.Diagnostics
@@ -228,9 +229,11 @@ Namespace Engine_PCDLRN
         End Class
 
         ''' <summary>
-        ''' Der Platzhalter verweigert immer: das Ergebnis hat Valid = False. Es wird keine Datei gelesen.
+        ''' Der Platzhalter verweigert immer: er meldet, dass keine Lizenzdatei vorliegt (mit dem Text
+        ''' des Aufrufers), und das Ergebnis hat Valid = False. Es wird keine Datei gelesen.
         ''' </summary>
         Public Function ReadLicenseOrLicenseRequestFile(Infos As MSGBoxComments_ApplicationInformations) As LicenseInfos
+            MessageBox.Show(Infos.CommentItIsNotALicenseFile, Infos.CommentTitle, MessageBoxButtons.OK, MessageBoxIcon.Stop)
             Return New LicenseInfos With {.Valid = False}
         End Function
 
@@ -239,7 +242,7 @@ Namespace Engine_PCDLRN
         ''' ist (beim Platzhalter nie).
         ''' </summary>
         Public Function ShowLicenseInformations(Infos As MSGBoxComments_ApplicationInformations) As Boolean
-            Dim Lizenz As LicenseInfos = ReadLicenseOrLicenseRequestFile(Infos)
+            Dim Lizenz As New LicenseInfos With {.Valid = False}
             Dim Text As String = "License file: " & Infos.LicenseOrLicenseRequestFile & vbCrLf &
                                  "Valid: " & If(Lizenz.Valid, "Yes", "No") & vbCrLf &
                                  "Customer: " & Lizenz.CustomerName & vbCrLf &
@@ -256,7 +259,7 @@ Namespace Engine_PCDLRN
         ''' Zeigt die Angaben zum Programm in einer MessageBox.
         ''' </summary>
         Public Function ShowApplicationInfos(Infos As MSGBoxComments_ApplicationInformations) As Boolean
-            Dim Lizenz As LicenseInfos = ReadLicenseOrLicenseRequestFile(Infos)
+            Dim Lizenz As New LicenseInfos With {.Valid = False}
             Dim Text As String = Infos.CommentTitle & vbCrLf &
                                  "Major version: " & Infos.ApplicationMajorVersion & vbCrLf &
                                  "CPU: " & Infos.LanguageStrings.InfoUeberUsedCPU & vbCrLf &

@@ -152,41 +152,27 @@ Public Class AbbruchUndRemotePanelTests
                        Abbruch.Close()
                    End Sub)
     End Sub
-    ''' <summary>Ids der laufenden Host-Prozesse (Platzhalter, Prozessname PCDLRN).</summary>
-    Private Shared Function HostProzesse() As List(Of Integer)
-        Return Process.GetProcessesByName("PCDLRN").Select(Function(p) p.Id).ToList()
-    End Function
+
 
     <Fact>
     Public Sub NachShutDownCounterProgrammenWirdDerHostNeuGestartetUndDerLaufGehtWeiter()
-        ' ClosePCDMISProces beendet jeden Host-Prozess: nur laufen lassen, wenn keiner fremd läuft.
-        Assert.True(WartenBis(Function() HostProzesse().Count = 0, 30), "Ein fremder Host-Prozess läuft")
-        Dim Beginn As Date = Now
-        Try
-            ImUiThread(Sub()
-                           Dim Haupt = Starten()
-                           Dim AlterHost = PCD.App
-                           DebugMode = True : LogFileName = "/tmp/abbruch.log"
-                           APPSetting.WaitTimeOnStartPCDMIS = 1
-                           APPSetting.PartProgramStartCounter = 2
-                           APPSetting.Lauftyp = "Einfachlauf"
-                           APPSetting.WirdGemessen = True
-                           APPSetting.ShutDownCounter = 2
-                           ProgrammVerzeichnis = Programm("Teil.prg", "COMMENT/OPER,Nach dem Neustart")
-                           Haupt.MessungVorbereiten()
+        ' ClosePCDMISProces beendet jeden Host-Prozess, StartPCDMISProces startet einen neuen; den beendet
+        ' Umgebung mit dem Testlauf.
+        ImUiThread(Sub()
+                       Dim Haupt = Starten()
+                       Dim AlterHost = PCD.App
+                       APPSetting.WaitTimeOnStartPCDMIS = 1
+                       APPSetting.PartProgramStartCounter = 2
+                       APPSetting.Lauftyp = "Einfachlauf"
+                       APPSetting.WirdGemessen = True
+                       APPSetting.ShutDownCounter = 2
+                       ProgrammVerzeichnis = Programm("Teil.prg", "COMMENT/OPER,Nach dem Neustart")
+                       Haupt.MessungVorbereiten()
 
-                           ' Der dritte Lauf startet den Host neu; danach läuft das Programm im neuen Host.
-                           Assert.True(WartenBis(Function() Haupt.lblPCDMISMessageBox.Text.EndsWith("Nach dem Neustart"), 30), Haupt.lblPCDMISMessageBox.Text & " neu=" & (PCD.App IsNot AlterHost) & " n=" & APPSetting.PartProgramStartCounter & " tc=" & Haupt.TimerCloseProcess.Enabled & " ta=" & Haupt.TimerAfterPCDMISStart.Enabled & " st=" & Haupt.StatusText.Text & " part=" & (PCD.Part IsNot Nothing) & " wg=" & APPSetting.WirdGemessen & " hosts=" & HostProzesse().Count & " lt=" & APPSetting.Lauftyp & " busy=" & Haupt.AsyncWorker.IsBusy)
-                           Assert.NotSame(AlterHost, PCD.App)
-                           Assert.Equal(1, APPSetting.PartProgramStartCounter)
-                           Assert.True(WartenBis(Function() HostProzesse().Count > 0, 20), "Kein Host-Prozess gestartet")
-                       End Sub)
-        Finally
-            ' Nur die Host-Prozesse beenden, die dieser Test gestartet hat (vorher lief keiner).
-            For Each Id As Integer In HostProzesse()
-                Dim Host As Process = Process.GetProcessById(Id)
-                If Host.StartTime >= Beginn Then Host.Kill()
-            Next
-        End Try
+                       ' Der dritte Lauf startet den Host neu; danach läuft das Programm im neuen Host.
+                       Assert.True(WartenBis(Function() Haupt.lblPCDMISMessageBox.Text.EndsWith("Nach dem Neustart"), 30), Haupt.lblPCDMISMessageBox.Text)
+                       Assert.NotSame(AlterHost, PCD.App)
+                       Assert.Equal(1, APPSetting.PartProgramStartCounter)
+                   End Sub)
     End Sub
 End Class

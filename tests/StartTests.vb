@@ -2,18 +2,32 @@ Imports PCDMIS_OI
 
 Public Class StartTests
 
-    ''' <summary>Started as a user starts it, with the host running: New and Load run, the settings and
-    ''' the language are set up, and the program ends by itself at its licence check (always refused).</summary>
+    ''' <summary>Started as a user starts it, with the host running: New and Load run, the settings and the
+    ''' language are set up, and the program stops at its licence check, which refuses with its message
+    ''' (after OK, End ends the program; the test ends it itself).</summary>
     <Fact>
-    Public Sub ProgrammEndetBeiDerLizenzpruefung()
+    Public Sub ProgrammStopptBeiDerLizenzpruefung()
         Dim Ordner As String = Path.GetDirectoryName(GetType(FrmHaupt).Assembly.Location)
         HostProzessStarten()
         SaveSetting("PCDMIS-OI", "Status", "Ready", "unbekannt")
         Dim Programm = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Ordner, "PCDMISOI.exe") & """") With {.UseShellExecute = False})
-        Assert.True(Programm.WaitForExit(120000), "the program did not end at its licence check")
-        Assert.Equal(Ordner, GetSetting("PCDMIS-OI", "Startup", "Path"))
-        ' Load set the flag to False before the start settings; the licence check ended the program
-        ' before the end of the start settings sets it to True.
-        Assert.Equal("False", GetSetting("PCDMIS-OI", "Status", "Ready"))
+        Try
+            ' The licence message is the window titled with the program's name.
+            Assert.True(WartenBis(Function() Fenstertitel().Contains("""PCDMISOI"""), 120), "no licence message")
+            Assert.False(Programm.HasExited)
+            Assert.Equal(Ordner, GetSetting("PCDMIS-OI", "Startup", "Path"))
+            ' Load set the flag to False before the start settings; the end of the start settings, behind
+            ' the licence check, would set it to True.
+            Assert.Equal("False", GetSetting("PCDMIS-OI", "Status", "Ready"))
+        Finally
+            If Not Programm.HasExited Then Programm.Kill()
+        End Try
     End Sub
+
+    Private Shared Function Fenstertitel() As String
+        Dim Liste = Process.Start(New ProcessStartInfo("xwininfo", "-root -tree") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim Text As String = Liste.StandardOutput.ReadToEnd()
+        Liste.WaitForExit()
+        Return Text
+    End Function
 End Class
