@@ -27,14 +27,6 @@ Public Class AbbruchUndRemotePanelTests
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Knopf, {EventArgs.Empty})
     End Sub
 
-    ''' <summary>
-    ''' Das Hauptfenster gilt als erzeugt: Show() (FrmBeimPPAbbruch zeigt es beim Schließen wieder)
-    ''' löst dann sein Load nicht aus, das an der Lizenzprüfung endet (Mono: Control.is_created).
-    ''' </summary>
-    Private Shared Sub OhneLoad(Haupt As FrmHaupt)
-        GetType(Control).GetField("is_created", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Haupt, True)
-    End Sub
-
     ''' <summary>Die eigene Sichtbarkeit eines Steuerelements (ohne die seiner nie gezeigten Eltern; Mono).</summary>
     Private Shared Function Sichtbar(c As Control) As Boolean
         Return CBool(GetType(Control).GetField("is_visible", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(c))

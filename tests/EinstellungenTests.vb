@@ -4,13 +4,6 @@ Imports PCDMIS_OI
 
 Public Class EinstellungenTests
 
-    ''' <summary>Das Hauptfenster gilt als geladen: Show() (beim Schließen der Dialoge) löst dann sein Load
-    ''' nicht aus, das an der Lizenzprüfung endet (Mono: Control.is_created).</summary>
-    Private Shared Function OhneLoad(Haupt As FrmHaupt) As FrmHaupt
-        GetType(Control).GetField("is_created", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Haupt, True)
-        Return Haupt
-    End Function
-
     ''' <summary>Öffnet die Einstellungen über das Menü (wie nach dem Start ohne Passwort: freigegeben).</summary>
     Private Function EinstellungenOeffnen(Haupt As FrmHaupt) As FrmEinstellungen
         Freigabe = True

@@ -12,7 +12,7 @@ Public Class EinzelUndMehrfachlaufTests
     ''' </summary>
     Private Shared Function Vorbereiten() As FrmHaupt
         Dim Haupt = Starten()
-        GetType(Control).GetField("is_created", NP).SetValue(Haupt, True)
+        OhneLoad(Haupt)
         GridMessauftragEinzellFormatierung()
         GridMessauftragFormatierung()
         APPSetting.ShutDownCounter = 100

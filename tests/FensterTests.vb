@@ -8,13 +8,6 @@ Public Class FensterTests
 
     Private Const NP As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
-    ''' <summary>Das Hauptfenster gilt als erzeugt: Show() (beim Schließen der Fenster) löst dann sein Load
-    ''' nicht aus, das an der Lizenzprüfung endet (Mono: Control.is_created).</summary>
-    Private Shared Function OhneLoad(Haupt As FrmHaupt) As FrmHaupt
-        GetType(Control).GetField("is_created", NP).SetValue(Haupt, True)
-        Return Haupt
-    End Function
-
     ''' <summary>Klick auf ein Bild (eine PictureBox hat kein PerformClick).</summary>
     Private Shared Sub Klicken(Element As Control)
         GetType(Control).GetMethod("OnClick", NP).Invoke(Element, {EventArgs.Empty})

@@ -27,13 +27,6 @@ Public Class KonfigurationUndVariablenTests
         Dialog.ShowDialog()
     End Sub
 
-    ''' <summary>FrmHaupt.Show() (the dialogs show the main window again on closing) then does not run its
-    ''' Load, which ends at the licence check (Mono: Control.is_created).</summary>
-    Private Shared Function OhneLoad(Haupt As FrmHaupt) As FrmHaupt
-        GetType(Control).GetField("is_created", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Haupt, True)
-        Return Haupt
-    End Function
-
     ''' <summary>Lines of a file written by the program (INI form), without empty lines.</summary>
     Private Shared Function Zeilen(Datei As String) As String()
         Return File.ReadAllLines(Datei).Where(Function(z) z.Trim() <> "").ToArray()

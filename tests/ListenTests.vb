@@ -13,7 +13,7 @@ Public Class ListenTests
         GridMessauftragEinzellFormatierung()
         GridMessauftragFormatierung()
         GridMessauftragListeFormatierung()
-        GetType(Control).GetField("is_created", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Haupt, True)
+        OhneLoad(Haupt)
         Haupt.Show()
         Return Haupt
     End Function

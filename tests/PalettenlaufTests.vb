@@ -42,11 +42,6 @@ Public Class PalettenlaufTests
         Return IniRead("ReleaseStatus", CStr(Platz), "fehlt", APPSetting.FolderAlleUserEinstellungen & "ForTestReleasedList.ini")
     End Function
 
-    ''' <summary>Das Hauptfenster gilt als erzeugt, damit Show() sein Load (Lizenzprüfung) nicht auslöst (Mono).</summary>
-    Private Shared Sub OhneLoad(Haupt As FrmHaupt)
-        GetType(Control).GetField("is_created", NP).SetValue(Haupt, True)
-    End Sub
-
     ''' <summary>Klick auf ein Steuerelement des nie gezeigten Hauptfensters (PerformClick verlangt Sichtbarkeit).</summary>
     Private Shared Sub Klicken(Element As Control)
         GetType(Control).GetMethod("OnClick", NP).Invoke(Element, {EventArgs.Empty})

@@ -61,6 +61,13 @@ Public Module Umgebung
         Return Haupt
     End Function
 
+    ''' <summary>The main window counts as created: Show() (the dialogs and the end of a run show it again) then
+    ''' does not run its Load, which ends at the licence check (Mono: Control.is_created).</summary>
+    Public Function OhneLoad(Haupt As FrmHaupt) As FrmHaupt
+        GetType(Control).GetField("is_created", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Haupt, True)
+        Return Haupt
+    End Function
+
     Private HostsVorher As List(Of Integer)
 
     ''' <summary>The host program runs before the operator interface (as a user starts it): the stand-in
