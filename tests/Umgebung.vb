@@ -54,6 +54,10 @@ Public Module Umgebung
         HostProzessStarten()
         PCD.App = New PCDLRN.Application()
         PCD.Parts = PCD.App.PartPrograms
+        ' The host has no part program open (one host for the whole test run).
+        PCD.Parts.CloseAll()
+        PCD.Part = Nothing
+        PP_Geöffnet = False
         Dim Haupt As FrmHaupt = Global.PCDMIS_OI.My.MyProject.Forms.FrmHaupt
         Dim h As IntPtr = Haupt.Handle
         Languege.curSprache = Sprache
