@@ -27,10 +27,6 @@ Public Class AbbruchUndRemotePanelTests
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Knopf, {EventArgs.Empty})
     End Sub
 
-    ''' <summary>Die eigene Sichtbarkeit eines Steuerelements (ohne die seiner nie gezeigten Eltern; Mono).</summary>
-    Private Shared Function Sichtbar(c As Control) As Boolean
-        Return CBool(GetType(Control).GetField("is_visible", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(c))
-    End Function
 
     <Fact>
     Public Sub RemotePanelSpiegeltMeldungUndKommentarDialogDesHosts()

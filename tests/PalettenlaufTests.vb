@@ -177,7 +177,7 @@ Public Class PalettenlaufTests
                        Dim Grid As DataGridView = Haupt.dgvFictureAssignment
 
                        Klicken(Haupt.butConfigPallet)
-                       Assert.True(Grid.Visible)
+                       Assert.True(Sichtbar(Grid))
                        Assert.Equal({2, 2}, {Grid.RowCount, Grid.ColumnCount})
                        Assert.Equal({"True", "True", "True", "True"}, {Freigabe(1), Freigabe(2), Freigabe(3), Freigabe(4)})
 
@@ -206,7 +206,7 @@ Public Class PalettenlaufTests
 
                        ' Ein zweiter Klick auf das Symbol blendet das Grid aus
                        Klicken(Haupt.butConfigPallet)
-                       Assert.False(Grid.Visible)
+                       Assert.False(Sichtbar(Grid))
                    End Sub)
     End Sub
 

@@ -19,6 +19,11 @@ Public Module Umgebung
                                     ' window stops listening, or the next test's run would Invoke into this dead thread.
                                     Dim Haupt As FrmHaupt = Global.PCDMIS_OI.My.MyProject.Forms.m_FrmHaupt
                                     If Haupt IsNot Nothing Then GetType(FrmHaupt).GetProperty("PCD_Events", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Haupt, Nothing)
+                                    ' Listeners a test added to the host's events go as well.
+                                    Dim Ereignisse As Object = New PCDLRN.Application().ApplicationEvents
+                                    For Each Feld In Ereignisse.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Where(Function(f) GetType([Delegate]).IsAssignableFrom(f.FieldType))
+                                        Feld.SetValue(Ereignisse, Nothing)
+                                    Next
                                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                         f.Dispose()
                                     Next
@@ -70,6 +75,11 @@ Public Module Umgebung
     Public Function OhneLoad(Haupt As FrmHaupt) As FrmHaupt
         GetType(Control).GetField("is_created", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Haupt, True)
         Return Haupt
+    End Function
+
+    ''' <summary>Die eigene Sichtbarkeit eines Steuerelements (ohne die seiner nie gezeigten Eltern; Mono).</summary>
+    Public Function Sichtbar(c As Control) As Boolean
+        Return CBool(GetType(Control).GetField("is_visible", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(c))
     End Function
 
     Private HostsVorher As List(Of Integer)
