@@ -176,6 +176,9 @@ Public Class PalettenlaufTests
                        Haupt.RegisterKarten.SelectedIndex = eTabindexPalettlauf.Listenansicht
                        Dim Grid As DataGridView = Haupt.dgvFictureAssignment
 
+                       ' The program choice may have shown the grid already (when the tab was shown): the symbol hides it
+                       If Sichtbar(Grid) Then Klicken(Haupt.butConfigPallet)
+                       Assert.False(Sichtbar(Grid))
                        Klicken(Haupt.butConfigPallet)
                        Assert.True(Sichtbar(Grid))
                        Assert.Equal({2, 2}, {Grid.RowCount, Grid.ColumnCount})
