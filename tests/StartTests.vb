@@ -8,7 +8,9 @@ Public Class StartTests
     <Fact>
     Public Sub ProgrammStopptBeiDerLizenzpruefung()
         Dim Ordner As String = Path.GetDirectoryName(GetType(FrmHaupt).Assembly.Location)
-        HostProzessStarten()
+        ' A host of its own, started first as a user would, and ended with the test.
+        Dim HostsVorher = Process.GetProcessesByName("PCDLRN").Select(Function(p) p.Id).ToList()
+        Process.Start("mono", """" & Path.Combine(Ordner, "PCDLRN.exe") & """").WaitForExit()
         SaveSetting("PCDMIS-OI", "Status", "Ready", "unbekannt")
         Dim Programm = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Ordner, "PCDMISOI.exe") & """") With {.UseShellExecute = False})
         Try
@@ -21,6 +23,9 @@ Public Class StartTests
             Assert.Equal("False", GetSetting("PCDMIS-OI", "Status", "Ready"))
         Finally
             If Not Programm.HasExited Then Programm.Kill()
+            For Each Host In Process.GetProcessesByName("PCDLRN").Where(Function(p) Not HostsVorher.Contains(p.Id))
+                Host.Kill()
+            Next
         End Try
     End Sub
 
