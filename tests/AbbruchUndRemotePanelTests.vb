@@ -19,14 +19,6 @@ Public Class AbbruchUndRemotePanelTests
         Haupt.MessungVorbereiten()
     End Sub
 
-    ''' <summary>
-    ''' Ein Klick auf einen Knopf des Hauptfensters: es wird nie gezeigt (sein Load endet an der
-    ''' Lizenzprüfung), deshalb hilft PerformClick nicht; OnClick löst das Click-Ereignis aus.
-    ''' </summary>
-    Private Shared Sub Klicken(Knopf As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Knopf, {EventArgs.Empty})
-    End Sub
-
 
     <Fact>
     Public Sub RemotePanelSpiegeltMeldungUndKommentarDialogDesHosts()

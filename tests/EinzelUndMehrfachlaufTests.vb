@@ -53,11 +53,6 @@ Public Class EinzelUndMehrfachlaufTests
         GetType(DataGridView).GetMethod("OnCellMouseClick", NP).Invoke(Haupt.dgvMessauftragEinzell, {Klick})
     End Sub
 
-    ''' <summary>Ein Klick auf einen Knopf des nie gezeigten Hauptfensters (PerformClick wirkt dort nicht).</summary>
-    Private Shared Sub Klicken(Knopf As Control)
-        GetType(Control).GetMethod("OnClick", NP).Invoke(Knopf, {EventArgs.Empty})
-    End Sub
-
     <Fact>
     Public Sub EinzellaufPerKlickMisstDasProgrammUndFaerbtDieZeile()
         ImUiThread(Sub()

@@ -8,11 +8,6 @@ Public Class FensterTests
 
     Private Const NP As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
-    ''' <summary>Klick auf ein Bild (eine PictureBox hat kein PerformClick).</summary>
-    Private Shared Sub Klicken(Element As Control)
-        GetType(Control).GetMethod("OnClick", NP).Invoke(Element, {EventArgs.Empty})
-    End Sub
-
     ''' <summary>Führt den Auslöser aus und gibt die Texte der MessageBox zurück, die er zeigt; sie wird
     ''' dabei geschlossen (Mono: MessageBoxForm).</summary>
     Private Shared Function Meldung(Ausloeser As Action) As String

@@ -233,7 +233,7 @@ Public Class KonfigurationUndVariablenTests
                        T.Start()
                        Dim Gestartet As New List(Of String)
                        AddHandler PCD.App.ApplicationEvents.OnStartExecution, Sub(Teil) Gestartet.Add(Zuweisungen(Teil).First())
-                       GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Haupt.but_MessungStarten, {EventArgs.Empty})
+                       Klicken(Haupt.but_MessungStarten)
                        Assert.True(WartenBis(Function() Gestartet.Count = 2 AndAlso Not MessauftragLaeuft, 30))
                        T.Dispose()
                        Assert.Equal({"CHARGE=""R1""", "CHARGE=""R2"""}, Gestartet)

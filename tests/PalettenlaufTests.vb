@@ -42,11 +42,6 @@ Public Class PalettenlaufTests
         Return IniRead("ReleaseStatus", CStr(Platz), "fehlt", APPSetting.FolderAlleUserEinstellungen & "ForTestReleasedList.ini")
     End Function
 
-    ''' <summary>Klick auf ein Steuerelement des nie gezeigten Hauptfensters (PerformClick verlangt Sichtbarkeit).</summary>
-    Private Shared Sub Klicken(Element As Control)
-        GetType(Control).GetMethod("OnClick", NP).Invoke(Element, {EventArgs.Empty})
-    End Sub
-
     ''' <summary>Linksklick in eine Zelle eines Grids (MouseDown und Click).</summary>
     Private Shared Sub ZelleKlicken(Grid As DataGridView, Zeile As Integer, Spalte As Integer)
         Dim e As New DataGridViewCellMouseEventArgs(Spalte, Zeile, 2, 2, New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0))

@@ -82,6 +82,12 @@ Public Module Umgebung
         Return CBool(GetType(Control).GetField("is_visible", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(c))
     End Function
 
+    ''' <summary>A click on a control of the never-shown main window (PerformClick needs it visible; a
+    ''' PictureBox has none): OnClick raises the Click event.</summary>
+    Public Sub Klicken(Element As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Element, {EventArgs.Empty})
+    End Sub
+
     Private HostsVorher As List(Of Integer)
 
     ''' <summary>The host program runs before the operator interface (as a user starts it): the stand-in
