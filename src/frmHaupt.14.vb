@@ -101,7 +101,11 @@ Partial Public Class frmHaupt
     End Sub
 
     Private Sub tbx_BarkodeStart_TextChanged(sender As Object, e As EventArgs) Handles tbxBarkodeStart.TextChanged
+        Static LetzterText As String
         Try
+            ' Mono raises TextChanged twice when the text is set, first with the old text: that is no change.
+            If tbxBarkodeStart.Text = LetzterText Then Exit Sub
+            LetzterText = tbxBarkodeStart.Text
             ' Events from PC-DMIS are ignored until the next run has started.
             IsAfterOnStartEvent = False
             ' The setting is in seconds, for example 3 becomes 3000 ms. A value of 0 makes the

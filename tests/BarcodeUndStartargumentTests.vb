@@ -4,8 +4,10 @@ Imports PCDMIS_OI
 
 Public Class BarcodeUndStartargumentTests
 
-    ''' <summary>Single list with A.PRG (barcode 111) and B.PRG (barcode 222); returns the program folder.</summary>
+    ''' <summary>Single list with A.PRG (barcode 111) and B.PRG (barcode 222); returns the program folder.
+    ''' The main window counts as created, so the end of a run does not run its Load.</summary>
     Private Function EinzellisteEinrichten(Haupt As FrmHaupt) As String
+        OhneLoad(Haupt)
         GridMessauftragEinzellFormatierung()
         APPSetting.Lauftyp = "Einfachlauf"
         APPSetting.ShutDownCounter = 100
@@ -47,6 +49,8 @@ Public Class BarcodeUndStartargumentTests
                        Haupt.tbxBarkodeStart.Text = "222"
                        Assert.Equal(Ordner & "B.PRG", GestartetesProgramm())
                        Assert.Equal("", Haupt.tbxBarkodeStart.Text)
+                       Assert.True(WartenBis(Function() Haupt.StatusText.Text = MessauftragErgfolgreich, 15), Haupt.StatusText.Text)
+                       Assert.Equal(APPSetting.FarbeGemessen_IOEinzell, Haupt.dgvMessauftragEinzell.Rows(1).DefaultCellStyle.BackColor)
                    End Sub)
     End Sub
 
@@ -97,17 +101,18 @@ Public Class BarcodeUndStartargumentTests
     End Sub
 
     <Fact>
-    Public Sub BarcodeInDerListenuebersichtLaedtDieListe()
+    Public Sub BarcodeInDerListenuebersichtLaedtUndMisstDieListe()
         ImUiThread(Sub()
                        Dim Haupt = Starten()
-                       EinzellisteEinrichten(Haupt)
+                       Dim Programme = EinzellisteEinrichten(Haupt)
+                       APPSetting.Lauftyp = "Mehrfachlauf"
                        GridMessauftragListeFormatierung()
                        GridMessauftragFormatierung()
-                       APPSetting.BestaetigungBeiPPStartMitBCOhneBestaetigungMehrfachlauf = True
+                       APPSetting.BestaetigungBeiPPStartMitBCOhneBestaetigungMehrfachlauf = False
                        Dim Ordner As String = APPSetting.FolderAlleUserEinstellungen & "Listen/"
                        Directory.CreateDirectory(Ordner)
                        File.WriteAllLines(Ordner & "L1.QMA", {"1;A.PRG;/x/;1"})
-                       File.WriteAllLines(Ordner & "L2.QMA", {"1;B.PRG;/y/;1", "2;A.PRG;/y/;0"})
+                       File.WriteAllLines(Ordner & "L2.QMA", {"1;B.PRG;" & Programme & ";1", "2;A.PRG;" & Programme & ";1"})
                        With Haupt.dgvMessauftragListen
                            .Rows.Add(2)
                            .Rows(0).Cells("Liste_Liste").Value = "L1.QMA"
@@ -123,30 +128,9 @@ Public Class BarcodeUndStartargumentTests
                        Assert.True(WartenBis(Function() APPSetting.GeladeneListe.Mehrfachlauf.Messauftrag = Ordner & "L2.QMA", 10))
                        Assert.Equal("B.PRG", Haupt.dgvMessauftragMehrfachlauf.Rows(0).Cells("Programm_Mehrfach").Value)
                        Assert.Equal("A.PRG", Haupt.dgvMessauftragMehrfachlauf.Rows(1).Cells("Programm_Mehrfach").Value)
-                   End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub BarcodeImPalettenlaufWaehltDasProgrammDerPalettenliste()
-        ImUiThread(Sub()
-                       Dim Haupt = Starten()
-                       Dim Ordner = EinzellisteEinrichten(Haupt)
-                       PalettenlaufProgrammeListeFormatierung()
-                       With Haupt.dgvMessauftragListenPalettenlauf
-                           .Rows.Add(2)
-                           .Rows(0).Cells("Programm_Liste").Value = "A.PRG"
-                           .Rows(0).Cells("Pfad_Liste").Value = Ordner
-                           .Rows(0).Cells("Barcode_Liste").Value = "P-1"
-                           .Rows(1).Cells("Programm_Liste").Value = "B.PRG"
-                           .Rows(1).Cells("Pfad_Liste").Value = Ordner
-                           .Rows(1).Cells("Barcode_Liste").Value = "P-2"
-                       End With
-                       Haupt.RegisterKarten.SelectedIndex = 2
-                       Haupt.tbx_AktuellerLauf.Text = "1"
-                       Haupt.tbx_AnzahlDerTeile.Text = "1"
-                       DialogBeantworten()
-                       Haupt.tbxBarkodeStart.Text = "P-2"
-                       Assert.True(WartenBis(Function() Haupt.lbl_AusgewaehltesProgramm.Text = Ordner & "B.PRG", 10))
+                       ' Without confirmation the scan runs the list.
+                       Assert.True(WartenBis(Function() Haupt.StatusText.Text = MessauftragErgfolgreich, 30), Haupt.StatusText.Text)
+                       Assert.Equal(APPSetting.FarbeGemessen_IO, Haupt.dgvMessauftragMehrfachlauf.Rows(1).DefaultCellStyle.BackColor)
                    End Sub)
     End Sub
 

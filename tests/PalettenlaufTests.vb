@@ -139,6 +139,26 @@ Public Class PalettenlaufTests
                        Assert.Equal("1", Haupt.tbx_AktuellerLauf.Text)
                    End Sub)
     End Sub
+
+    ''' <summary>A scan in the pallet tab chooses the program of the pallet list's row with that barcode and runs the pallet.</summary>
+    <Fact>
+    Public Sub BarcodeImPalettenlaufWaehltUndMisstDasProgrammDerPalettenliste()
+        ImUiThread(Sub()
+                       Dim Haupt = Starten()
+                       Dim Programm As String = Vorbereiten(Haupt, 1, 1, Messprogramm)
+                       Haupt.lbl_AusgewaehltesProgramm.Text = "..."
+                       Haupt.dgvMessauftragListenPalettenlauf.Rows(0).Cells("Barcode_Liste").Value = "P-1"
+                       APPSetting.BarcodeNichtSplitten = True
+                       APPSetting.BildBeiBCAnzeigen = False
+                       APPSetting.VerzoegerungsZeitBeimBCStart = 1
+                       Haupt.RegisterKarten.SelectedIndex = eTabindexPalettlauf.Listenansicht
+                       Haupt.tbxBarkodeStart.Text = "P-1"
+                       Assert.True(WartenBis(Function() MessauftragLaeuft, 10))
+                       Assert.Equal(Programm, Haupt.lbl_AusgewaehltesProgramm.Text)
+                       Assert.True(WartenBis(Function() Haupt.StatusText.Text = MessauftragErgfolgreich, 30), Haupt.StatusText.Text)
+                       Assert.Equal("red", Bild(Haupt, 0, 0))
+                   End Sub)
+    End Sub
     <Fact>
     Public Sub ProgrammwahlUebernimmtPaletteAusValDateiUndEintraegeAusCfgDatei()
         ImUiThread(Sub()
