@@ -128,7 +128,6 @@ Partial Public Class FrmHaupt
 					'kann versucht werden die Eingaben beim Mehrfachlauf zu übermitteln
 					cfgFile.Multi_ = Strings.Left(APPSetting.ProgrammQuelle, APPSetting.ProgrammQuelle.Length - 4) & ".cfg"
 
-					Freigabe = Messauftrag.Rows.Item(IntZaehlTeile).Cells("Freigabe_Mehrfach").Value
 					' Whether to ask for input is decided by the row's fore colour. Rows drawn in
 					' FarbeNichtMessen get no variable dialog.
 					Select Case Messauftrag.Rows.Item(IntZaehlTeile).DefaultCellStyle.ForeColor

@@ -201,6 +201,8 @@ Public Class KonfigurationUndVariablenTests
                    End Sub)
     End Sub
 
+    ''' <summary>A job loaded from a .QMA file (Messauftrag menu) with the entries passed in the multiple run:
+    ''' each released row with a .cfg file is asked first, then all rows run and are coloured.</summary>
     <Fact>
     Public Sub MehrfachlaufSchreibtJederZeileIhreEigenenWerteInsProgramm()
         ImUiThread(Sub()
@@ -209,20 +211,14 @@ Public Class KonfigurationUndVariablenTests
                        APPSetting.ShutDownCounter = 100
                        APPSetting.Lauftyp = "Mehrfachlauf"
                        APPSetting.UebergebenImMehrfachlauf = True
-                       Dim Programm = APPSetting.FolderAlleUserEinstellungen & "A.PRG"
-                       File.WriteAllLines(Programm, {"ASSIGN/CHARGE=""""", "DIM/ID=D1,NOMINAL=10,PLUS_TOL=0.05,MINUS_TOL=0.05,MEASURED=10"})
-                       CfgSchreiben(Programm, "[Variablen]", "CHARGE", "[Bereiche]", "[Bild]", "")
-                       ' The same program twice in the list, each row with its own entry.
-                       With Haupt.dgvMessauftragMehrfachlauf
-                           ' The release button column has no text, as in .NET (Mono's default "" fails CBool in MehrfachlaufMessungStart).
-                           CType(.Columns("Freigabe_Mehrfach"), DataGridViewButtonColumn).Text = Nothing
-                           .RowCount = 3
-                           For i As Integer = 0 To 1
-                               .Rows(i).DefaultCellStyle = New DataGridViewCellStyle()
-                               .Rows(i).Cells("Programm_Mehrfach").Value = "A.PRG"
-                               .Rows(i).Cells("Pfad_Mehrfach").Value = APPSetting.FolderAlleUserEinstellungen
-                           Next
-                       End With
+                       Dim Ordner = APPSetting.FolderAlleUserEinstellungen
+                       File.WriteAllLines(Ordner & "A.PRG", {"ASSIGN/CHARGE=""""", "DIM/ID=D1,NOMINAL=10,PLUS_TOL=0.05,MINUS_TOL=0.05,MEASURED=10"})
+                       File.WriteAllLines(Ordner & "B.PRG", {"ASSIGN/CHARGE=""B""", "DIM/ID=D1,NOMINAL=10,PLUS_TOL=0.05,MINUS_TOL=0.05,MEASURED=10.08"})
+                       CfgSchreiben(Ordner & "A.PRG", "[Variablen]", "CHARGE", "[Bereiche]", "[Bild]", "")
+                       ' The same program twice in the job, each row with its own entry; B has no .cfg file.
+                       File.WriteAllLines(Ordner & "Auftrag.QMA", {"1;A.PRG;" & Ordner & ";1", "2;A.PRG;" & Ordner & ";1", "3;B.PRG;" & Ordner & ";1"})
+                       DialogBeantworten(Ordner & "Auftrag.QMA")
+                       Haupt.OeffnenMenu.PerformClick()
                        Dim T As New Timer With {.Interval = 100}
                        AddHandler T.Tick, Sub()
                                               Dim Dialog = Application.OpenForms.OfType(Of FrmVariableEinzelUndMehrfachlaufEinrichten).FirstOrDefault(Function(d) d.Visible)
@@ -234,9 +230,13 @@ Public Class KonfigurationUndVariablenTests
                        Dim Gestartet As New List(Of String)
                        AddHandler PCD.App.ApplicationEvents.OnStartExecution, Sub(Teil) Gestartet.Add(Zuweisungen(Teil).First())
                        Klicken(Haupt.but_MessungStarten)
-                       Assert.True(WartenBis(Function() Gestartet.Count = 2 AndAlso Not MessauftragLaeuft, 30))
+                       Assert.True(WartenBis(Function() Haupt.StatusText.Text = MessauftragErgfolgreich, 30), Haupt.StatusText.Text)
                        T.Dispose()
-                       Assert.Equal({"CHARGE=""R1""", "CHARGE=""R2"""}, Gestartet)
+                       Assert.Equal({"CHARGE=""R1""", "CHARGE=""R2""", "CHARGE=""B"""}, Gestartet)
+                       With Haupt.dgvMessauftragMehrfachlauf
+                           Assert.Equal({APPSetting.FarbeGemessen_IO, APPSetting.FarbeGemessen_IO, APPSetting.FarbeGemessen_NIO},
+                                        {.Rows(0).DefaultCellStyle.BackColor, .Rows(1).DefaultCellStyle.BackColor, .Rows(2).DefaultCellStyle.BackColor})
+                       End With
                    End Sub)
     End Sub
 
