@@ -335,6 +335,7 @@ Partial Public Class FrmHaupt
 
                     If mdlGlobaleVariablen.PCD.Part?.OldBasic IsNot Nothing Then
                         AnzahlDerOOTMerkmale = mdlGlobaleVariablen.PCD.Part.OldBasic.GetDimOutTol
+                        APPSetting.ResultColorIndex = If(AnzahlDerOOTMerkmale = 0, 1, If(AnzahlDerOOTMerkmale <= Val(APPSetting.WarnGrenze), 2, 3)) ' good, critical (up to the warning limit), bad
                     End If
                     ' A place outside the grid is reported as -1 in row or column. No image is set
                     ' then.

@@ -379,6 +379,7 @@ Partial Public Class frmHaupt
                 If APPSetting.ProgrammkopieAnlegen = True Then ProgrammkopieSpeichern()
                 If IsNothing(PCD.Part) = False Then
                     AnzahlDerOOTMerkmale = PCD.Part.OldBasic.GetDimOutTol()
+                    APPSetting.ResultColorIndex = If(AnzahlDerOOTMerkmale = 0, 1, If(AnzahlDerOOTMerkmale <= Val(APPSetting.WarnGrenze), 2, 3)) ' good, critical (up to the warning limit), bad
                     Dim APPVisibility As Boolean = PCD.App.Visible
                     If APPVisibility = False Then PCD.App.Visible = True
                     PCD.Part.Close()

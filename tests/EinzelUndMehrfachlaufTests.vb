@@ -236,4 +236,27 @@ Public Class EinzelUndMehrfachlaufTests
                        End With
                    End Sub)
     End Sub
+
+    ''' <summary>With a warning limit the rows are coloured by the out-of-tolerance count: none IO, up to the limit
+    ''' critical, more NIO.</summary>
+    <Fact>
+    Public Sub MehrfachlaufMitWarngrenzeFaerbtKritischeZeilen()
+        ImUiThread(Sub()
+                       Dim Haupt = Vorbereiten()
+                       APPSetting.Lauftyp = "Mehrfachlauf"
+                       APPSetting.WarnGrenze = "1"
+                       Dim Ordner = Programm("A.PRG", Abmessung("10.01"), Abmessung("10.01"))
+                       Programm("B.PRG", Abmessung("10.08"), Abmessung("10.01"))
+                       Programm("C.PRG", Abmessung("10.08"), Abmessung("10.08"))
+                       ListeFuellen(Haupt.dgvMessauftragMehrfachlauf, {"Programm_Mehrfach", "Pfad_Mehrfach"}, {"A.PRG", Ordner}, {"B.PRG", Ordner}, {"C.PRG", Ordner})
+
+                       Klicken(Haupt.but_MessungStarten)
+
+                       Assert.True(WartenBis(Function() Haupt.StatusText.Text = MessauftragErgfolgreich, 30), Haupt.StatusText.Text)
+                       With Haupt.dgvMessauftragMehrfachlauf
+                           Assert.Equal({APPSetting.FarbeGemessen_IO, APPSetting.FarbeGemessen_Crit, APPSetting.FarbeGemessen_NIO},
+                                        {.Rows(0).DefaultCellStyle.BackColor, .Rows(1).DefaultCellStyle.BackColor, .Rows(2).DefaultCellStyle.BackColor})
+                       End With
+                   End Sub)
+    End Sub
 End Class

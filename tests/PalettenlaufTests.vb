@@ -159,6 +159,19 @@ Public Class PalettenlaufTests
                        Assert.Equal("red", Bild(Haupt, 0, 0))
                    End Sub)
     End Sub
+    ''' <summary>With a warning limit, a place with out-of-tolerance features up to the limit gets the yellow picture.</summary>
+    <Fact>
+    Public Sub PalettenlaufMitWarngrenzeZeigtKritischePlaetzeGelb()
+        ImUiThread(Sub()
+                       Dim Haupt = Starten()
+                       Vorbereiten(Haupt, 1, 1, Messprogramm)
+                       APPSetting.WarnGrenze = "1"
+                       Klicken(Haupt.but_Palettenprogramm_Start)
+                       Assert.True(WartenBis(Function() Haupt.StatusText.Text = MessauftragErgfolgreich, 30), Haupt.StatusText.Text)
+                       Assert.Equal("yellow", Bild(Haupt, 0, 0))
+                   End Sub)
+    End Sub
+
     <Fact>
     Public Sub ProgrammwahlUebernimmtPaletteAusValDateiUndEintraegeAusCfgDatei()
         ImUiThread(Sub()
