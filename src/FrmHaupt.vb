@@ -139,7 +139,7 @@ Partial Public Class FrmHaupt
     ''' Sends wMsg to the child control nIDDlgItem of dialog hDlg and returns that control's result.
     ''' For BM_CLICK, wParam and lParam are 0, and the button acts as if the user had clicked it.
     ''' </summary>
-    Public Declare Ansi Function SendDlgItemMessage Lib "user32" Alias "SendDlgItemMessageA" (ByVal hDlg As Integer, ByVal nIDDlgItem As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
+    ' SendDlgItemMessage comes from user32 (here the stand-in in stubs/User32.vb).
     ''' <summary>
     ''' Returns 0 when hDlg is not a valid window or has no child with that id. Check for 0 before
     ''' using the handle.

@@ -35,6 +35,11 @@
 ' GOTO_COMMAND springt zum LABEL_CMD mit der ID aus LABEL_ID; LOOP_START/LOOP_END wiederholen den Bereich
 ' (END_NUM - START_NUM + 1 Durchläufe, weniger einem je SKIP_NUM#n). Ein Dialog (OPER, YESNO, INPUT) hält
 ' den Lauf an, bis ein Knopf gedrückt wird (auch noch im Ereignis selbst); Abbrechen beendet den Lauf mit 2.
+' Mit jedem Lauf öffnet sich der Ausführungsdialog (OnOpenRemotePanelDialog, Dialog-ID 338, ein eigenes
+' Handle und die IDs seiner Knöpfe Abbrechen, Weiter, Anhalten, Treffer löschen); er schließt sich
+' mit dem Ende des Laufs. BM_CLICK an einen Knopf (stubs/User32.vb): Abbrechen beendet den Lauf mit 2 (eine
+' wartende Meldung schließt sich dabei), Anhalten hält ihn vor dem nächsten Befehl an, Weiter lässt einen
+' angehaltenen Lauf weiterlaufen, Treffer löschen tut nichts (der Platzhalter nimmt keine Treffer auf).
 Imports System.Runtime.InteropServices
 Imports System.Text.RegularExpressions
 
@@ -239,13 +244,17 @@ Namespace PCDLRN
         Public Event OnCommentInputDialogOpen(Dialog As CommentInputDialog)
         Public Event OnCommentInputDialogClose(Dialog As CommentInputDialog, PushedBtnID As Integer)
         Public Event OnUpdateStatusMessage(Msg As String)
-        ' Fenster-Dialoge des Hosts (mit Fenster-Handle) gibt es beim Platzhalter nicht; diese zwei
-        ' Ereignisse werden daher nie ausgelöst.
+        ' Von den Fenster-Dialogen des Hosts hat der Platzhalter nur den Ausführungsdialog; das zweite
+        ' Ereignis wird daher nie ausgelöst.
         Public Event OnOpenRemotePanelDialog(PartProg As PartProgram, DialogId As Integer, hWnd As Integer, Message As String, BtnId1 As Integer, BtnId2 As Integer, BtnId3 As Integer, BtnId4 As Integer, DefaultBtn As Integer)
         Public Event OnOpenRemotePanelDialog2(PartProg As PartProgram, DialogId As Integer, hWnd As Integer, Message As String, BtnId1 As Integer, BtnId2 As Integer, BtnId3 As Integer, BtnId4 As Integer, BtnId5 As Integer, DefaultBtn As Integer)
 
         Friend Sub Start(PartProg As PartProgram)
             RaiseEvent OnStartExecution(PartProg)
+        End Sub
+
+        Friend Sub AusfuehrungsdialogAuf(PartProg As PartProgram, hWnd As Integer)
+            RaiseEvent OnOpenRemotePanelDialog(PartProg, PartProgram.AUSFUEHRUNGSDIALOG, hWnd, "", PartProgram.KNOPF_ABBRECHEN, PartProgram.KNOPF_WEITER, PartProgram.KNOPF_ANHALTEN, PartProgram.KNOPF_TREFFER_LOESCHEN, PartProgram.KNOPF_WEITER)
         End Sub
 
         Friend Sub Vorher(PartProg As PartProgram, Cmd As Command)
@@ -339,6 +348,14 @@ Namespace PCDLRN
         Private mImBefehl As Boolean             ' True, solange ein Befehl gerade ausgeführt wird
         Private mDialog As Object                ' offener Dialog, auf dessen Knopf der Lauf wartet
         Private ReadOnly mSchleifen As New Dictionary(Of Command, Integer)   ' LOOP_START -> Durchlauf
+        Private mAngehalten As Boolean           ' im Ausführungsdialog angehalten
+        Private mHandle As Integer               ' Handle des offenen Ausführungsdialogs
+
+        ' Ausführungsdialog: Dialog-ID, Knöpfe, die offenen Dialoge nach Handle
+        Friend Const AUSFUEHRUNGSDIALOG As Integer = 338
+        Friend Const KNOPF_ABBRECHEN As Integer = 1001, KNOPF_WEITER As Integer = 1002, KNOPF_ANHALTEN As Integer = 1003, KNOPF_TREFFER_LOESCHEN As Integer = 1004
+        Friend Shared ReadOnly Ausfuehrungsdialoge As New Dictionary(Of Integer, PartProgram)
+        Private Shared LetztesHandle As Integer = &H10000
 
         Friend Sub New(Programme As PartPrograms, Datei As String)
             mProgramme = Programme
@@ -390,6 +407,7 @@ Namespace PCDLRN
         Public Function Close() As Boolean
             mGeschlossen = True
             mLaeuft = False
+            Ausfuehrungsdialoge.Remove(mHandle)
             Return mProgramme.Liste.Remove(Me)
         End Function
 
@@ -403,14 +421,19 @@ Namespace PCDLRN
             mLaeuft = True
             mDialog = Nothing
             mSchleifen.Clear()
+            mAngehalten = False
             Application.Ereignisse.Start(Me)
+            LetztesHandle += 4
+            mHandle = LetztesHandle
+            Ausfuehrungsdialoge(mHandle) = Me
+            Application.Ereignisse.AusfuehrungsdialogAuf(Me, mHandle)
             Weiter()
             Return True
         End Function
 
         ''' <summary>Führt Befehle aus, bis das Programm zu Ende ist oder ein Dialog auf einen Knopf wartet.</summary>
         Private Sub Weiter()
-            Do While mLaeuft AndAlso mDialog Is Nothing
+            Do While mLaeuft AndAlso mDialog Is Nothing AndAlso Not mAngehalten
                 If mPos > Commands.Count Then
                     Beenden(1)
                     Exit Do
@@ -505,8 +528,24 @@ Namespace PCDLRN
             Return True
         End Function
 
+        ''' <summary>Ein Knopf des Ausführungsdialogs wurde gedrückt (Wirkung im Kopf der Datei).</summary>
+        Friend Sub Ausfuehrungsknopf(Knopf As Integer)
+            Select Case Knopf
+                Case KNOPF_ABBRECHEN
+                    If mDialog IsNot Nothing Then Antworten(mDialog, ENUM_BUTTON_TYPE.BUTTON_TYPE_CANCEL) Else Beenden(2)
+                Case KNOPF_ANHALTEN
+                    mAngehalten = True
+                Case KNOPF_WEITER
+                    If mAngehalten Then
+                        mAngehalten = False
+                        If Not mImBefehl Then Weiter()
+                    End If
+            End Select
+        End Sub
+
         Private Sub Beenden(Art As Integer)
             mLaeuft = False
+            Ausfuehrungsdialoge.Remove(mHandle)
             Application.Ereignisse.Ende(Me, Art)
         End Sub
 

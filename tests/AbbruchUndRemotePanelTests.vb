@@ -73,16 +73,54 @@ Public Class AbbruchUndRemotePanelTests
                    End Sub)
     End Sub
 
-    ''' <summary>Startet einen Platz des Palettenlaufs wie TimerLaufFreigabePalettenlauf_Tick und bricht ihn im Eingabedialog ab.</summary>
+    <Fact>
+    Public Sub AbbrechenWaehrendEinerMeldungDesHostsBeendetDenLauf()
+        ImUiThread(Sub()
+                       Dim Haupt = Starten()
+                       APPSetting.LogDateiSchreiben = True
+                       StartArt = "Manual-Singles"
+                       EinzellaufStarten(Haupt, Programm("Teil.prg", "COMMENT/OPER,Teil einlegen", "ASSIGN/V1=1"))
+                       Assert.True(WartenBis(Function() Haupt.lblPCDMISMessageBox.Text.EndsWith("Teil einlegen"), 10), Haupt.lblPCDMISMessageBox.Text)
+
+                       ' Abbrechen drückt den Abbrechen-Knopf des Ausführungsdialogs: der Host schließt seine Meldung und
+                       ' beendet den Lauf, das RemotePanel zeigt wieder alle Knöpfe und keine Meldung.
+                       Klicken(Haupt.butCancel)
+                       Assert.True(WartenBis(Function() Haupt.StatusText.Text = MessauftragWurdeUnterbrochen, 10), Haupt.StatusText.Text)
+                       Assert.Equal("", Haupt.lblPCDMISMessageBox.Text)
+                       Assert.True(Sichtbar(Haupt.butStop))
+                       Assert.Contains("Canceled", File.ReadAllText(APPSetting.FolderAlleUserEinstellungen & "PP.log"))
+                       Assert.Equal(0, PCD.Parts.Count)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AnhaltenHaeltDenLaufVorDemNaechstenBefehlUndWeiterSetztIhnFort()
+        ImUiThread(Sub()
+                       Dim Haupt = OhneLoad(Starten())
+                       EinzellaufStarten(Haupt, Programm("Teil.prg", "ASSIGN/V1=1", "COMMENT/REPT,Zweiter Befehl", "ASSIGN/V2=2"))
+                       ' Stop, während der Host den ersten Befehl ausführt.
+                       AddHandler PCD.App.ApplicationEvents.OnObjectAboutToExecute, Sub(Teil, Cmd) If Cmd Is Teil.Commands.Item(1) Then Klicken(Haupt.butStop)
+
+                       Assert.True(WartenBis(Function() Haupt.PP_Fortschritt.Value = 1, 10))
+                       Assert.False(WartenBis(Function() Haupt.PP_Fortschritt.Value > 1, 1))
+                       Assert.Equal(MessauftragWirdAusgefuehrt, Haupt.StatusText.Text)
+                       Assert.Equal(1, PCD.Parts.Count)
+
+                       Klicken(Haupt.butContinue)
+                       Assert.True(WartenBis(Function() Haupt.StatusText.Text = MessauftragErgfolgreich, 10), Haupt.StatusText.Text)
+                   End Sub)
+    End Sub
+
+    ''' <summary>Startet einen Platz des Palettenlaufs wie TimerLaufFreigabePalettenlauf_Tick und bricht ihn während der Meldung des Hosts ab.</summary>
     Private Shared Function PalettenplatzAbbrechen(Haupt As FrmHaupt) As FrmBeimPPAbbruch
         OhneLoad(Haupt)
         APPSetting.Lauftyp = "Palettenlauf"
         APPSetting.WirdGemessen = True
         APPSetting.AktuellerLaufPalette = 3
-        ProgrammVerzeichnis = Programm("Palette.prg", "COMMENT/INPUT,Platz 3", "ASSIGN/V1=1")
+        ProgrammVerzeichnis = Programm("Palette.prg", "COMMENT/OPER,Platz 3", "ASSIGN/V1=1")
         PCD.Part = PCD.Parts.Open(ProgrammVerzeichnis, "CMM1")
         Haupt.ProgrammStart()
-        Assert.True(WartenBis(Function() Sichtbar(Haupt.tbxMeinKommentar), 10))
+        Assert.True(WartenBis(Function() Haupt.lblPCDMISMessageBox.Text.EndsWith("Platz 3"), 10), Haupt.lblPCDMISMessageBox.Text)
         Klicken(Haupt.butCancel)
         Assert.True(WartenBis(Function() Application.OpenForms.OfType(Of FrmBeimPPAbbruch).Any(), 10))
         Return Application.OpenForms.OfType(Of FrmBeimPPAbbruch).First()
