@@ -24,7 +24,7 @@ Partial Public Class FrmHaupt
                 AddOnIsRunning = True
                 ' Add-ons run before the tab-specific lookup below, so the lookup sees whatever
                 ' state they leave behind.
-                RunAddOns(APPSetting.UseAddOns.UseAddOnAfterReceivedDataFromBarCodeReaderForTextBox.Use, APPSetting.UseAddOns.UseAddOnAfterReceivedDataFromBarCodeReader.ListOfUsedMethod,
+                RunAddOns(APPSetting.UseAddOns.UseAddOnAfterReceivedDataFromBarCodeReaderForTextBox.Use, APPSetting.UseAddOns.UseAddOnAfterReceivedDataFromBarCodeReaderForTextBox.ListOfUsedMethod,
                           Languege.KommentareFuerMSGBOX(97), "After received data from barcode reader for the text box")
                 AddOnIsRunning = False
                 ' The tab is found by its caption text. The captions must equal these language

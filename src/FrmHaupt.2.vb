@@ -142,7 +142,7 @@ Partial Public Class FrmHaupt
                         .UseAddOns.UseAddOnStartOfOperatorInterface.ListOfUsedMethod = RegKey("UseAddOns.UseAddOnStartOfOperatorInterface.ListOfUsedMethod", "Main")
                     Case Admin
                         .UseAddOns.UseAddOnStartOfOperatorInterface.Use = CBool(IniRead("AppSettings", "UseAddOns.UseAddOnStartOfOperatorInterface", CStr(False), .FolderAlleEinstellungen & SubApplicationPath))
-                        .UseAddOns.UseAddOnStartOfOperatorInterface.ListOfUsedMethod = IniRead("AppSettings", "UseAddOnStartOfOperatorInterface.ListOfUsedMethod", "Main", .FolderAlleEinstellungen & SubApplicationPath)
+                        .UseAddOns.UseAddOnStartOfOperatorInterface.ListOfUsedMethod = IniRead("AppSettings", "UseAddOns.UseAddOnStartOfOperatorInterface.ListOfUsedMethod", "Main", .FolderAlleEinstellungen & SubApplicationPath)
                 End Select
 
                 ' Add-ons run before PCDOI.xml is moved and before EinstellungenLesen. At this

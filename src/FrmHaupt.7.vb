@@ -459,6 +459,7 @@ Partial Public Class FrmHaupt
     Private Sub NachDemLetztenProgrammlaufPalettenlauf()
         Try
             PalletPlaces = Nothing
+            RunAddOns(APPSetting.UseAddOns.UseAddOnBeforeProgramClose.Use, APPSetting.UseAddOns.UseAddOnBeforeProgramClose.ListOfUsedMethod, Languege.KommentareFuerMSGBOX(95), "Before closing part program")
             Dim sss As Boolean = CloseRoutine()
             ' Blocks the calling thread for Zeit_ProgrammEnde milliseconds.
             Threading.Thread.Sleep(APPSetting.Zeit_ProgrammEnde)

@@ -328,6 +328,7 @@ Partial Public Class frmHaupt
             End If
 
 
+            RunAddOns(APPSetting.UseAddOns.UseAddOnBeforeProgramStart.Use, APPSetting.UseAddOns.UseAddOnBeforeProgramStart.ListOfUsedMethod, Languege.KommentareFuerMSGBOX(94), "Before start part program")
             PCD.Part.AsyncExecute()
 
         Catch ex As Exception

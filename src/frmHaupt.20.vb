@@ -812,6 +812,7 @@ Partial Public Class frmHaupt
                         If APPSetting.WirdGemessen = True Then Exit Try
 
                         tbxBarkodeStart.Text = BarcodeWertFromcode128csv
+                        RunAddOns(APPSetting.UseAddOns.UseAddOnAfterReceivedDataFromBarCodeReader.Use, APPSetting.UseAddOns.UseAddOnAfterReceivedDataFromBarCodeReader.ListOfUsedMethod, Languege.KommentareFuerMSGBOX(101), "After received data from barcode reader")
 
                     Catch ex As Exception
 

@@ -136,9 +136,7 @@ Partial Module mdlRegAustausch
                 .UseAddOns.UseAddOnAfterReceivedDataFromBarCodeReaderForTextBox.Use = IniRead("AppSettings", "UseAddOns.UseAddOnAfterReceivedDataFromBarCodeReaderForTextBox", False, APPSetting.FolderAlleEinstellungen & NameInidatei)
                 .UseAddOns.UseAddOnAfterPartProgramWasOpen.Use = IniRead("AppSettings", "UseAddOns.UseAddOnAfterPartProgramWasOpen", False, APPSetting.FolderAlleEinstellungen & NameInidatei)
                 .UseAddOns.UseAddOnAfterClosingOfPictureForm.Use = IniRead("AppSettings", "UseAddOns.UseAddOnAfterClosingOfPictureForm", False, APPSetting.FolderAlleEinstellungen & NameInidatei)
-                ' This key has no "UseAddOns." prefix, unlike the other ListOfUsedMethod keys. A
-                ' writer that builds keys from the property path would not match it.
-                .UseAddOns.UseAddOnStartOfOperatorInterface.ListOfUsedMethod = IniRead("AppSettings", "UseAddOnStartOfOperatorInterface.ListOfUsedMethod", "Main", APPSetting.FolderAlleEinstellungen & NameInidatei)
+                .UseAddOns.UseAddOnStartOfOperatorInterface.ListOfUsedMethod = IniRead("AppSettings", "UseAddOns.UseAddOnStartOfOperatorInterface.ListOfUsedMethod", "Main", APPSetting.FolderAlleEinstellungen & NameInidatei)
                 ' Each add-on hook falls back to the method name "Main" when no list is stored.
                 .UseAddOns.UseAddOnBeforeProgramStart.ListOfUsedMethod = IniRead("AppSettings", "UseAddOns.UseAddOnBeforeProgramStart.ListOfUsedMethod", "Main", APPSetting.FolderAlleEinstellungen & NameInidatei)
                 .UseAddOns.UseAddOnBeforeProgramClose.ListOfUsedMethod = IniRead("AppSettings", "UseAddOns.UseAddOnBeforeProgramClose.ListOfUsedMethod", "Main", APPSetting.FolderAlleEinstellungen & NameInidatei)

@@ -37,6 +37,10 @@ Public Class FensterTests
         Public Overrides Sub WriteLine(message As String)
             Zeilen.Add(message)
         End Sub
+        ''' <summary>Die Zugriffspunkte der gerufenen Add-ons, in ihrer Reihenfolge.</summary>
+        Public Function AddOns() As IEnumerable(Of String)
+            Return Zeilen.Select(Function(z) z.Split(" "c)(1).Replace("PCDOIAddOn_", ""))
+        End Function
     End Class
 
     Private Shared Function BildDatei(Name As String) As String
@@ -217,6 +221,102 @@ Public Class FensterTests
 
                            Assert.True(RunAddOns(False, "Main", "", "Before start part program"))
                            Assert.Equal(2, Mitschrift.Zeilen.Count)
+                       End Sub)
+        Finally
+            Trace.Listeners.Remove(Mitschrift)
+        End Try
+    End Sub
+
+    ''' <summary>Einstellungen in der INI-Datei (Einstellungspfad wählbar): der Start liest die Liste des
+    ''' Add-ons beim Start der Oberfläche so, wie Übernehmen sie gespeichert hat, und ruft es je Eintrag.</summary>
+    <Fact>
+    Public Sub ImIniModusLiestDerStartDieGespeicherteListeDesStartAddOns()
+        Dim Mitschrift As New AddOnMitschrift
+        Trace.Listeners.Add(Mitschrift)
+        Try
+            ImUiThread(Sub()
+                           Dim Haupt = OhneLoad(Starten())
+                           Freigabe = True
+                           Haupt.EinstellungenMenu.Enabled = Freigabe
+                           Haupt.EinstellungenMenu.PerformClick()
+                           Dim Einstellungen = Global.PCDMIS_OI.My.MyProject.Forms.FrmEinstellungen
+                           Einstellungen.chk_APPEinstellungenPfadWaehlbar.Checked = True
+                           Einstellungen.chkUseAddOnStartOfOperatorInterface.Checked = True
+                           Einstellungen.dgvUseAddOnStartOfOperatorInterface.Rows.Add("Zweite")
+                           Einstellungen.but_Uebernehmen.PerformClick()
+                           APPSetting.UseAddOns.UseAddOnStartOfOperatorInterface.ListOfUsedMethod = ""
+
+                           ' Load liest die Einstellungen in UserRights (vor der Lizenzprüfung).
+                           GetType(FrmHaupt).GetMethod("UserRights", NP).Invoke(Haupt, Nothing)
+                           Assert.True(APPSetting.APPEinstellungenPfadWaehlbar)
+                           Assert.Equal("Main|Zweite", APPSetting.UseAddOns.UseAddOnStartOfOperatorInterface.ListOfUsedMethod)
+                           Assert.Equal({"OnStartOfOperatorInterface", "OnStartOfOperatorInterface"}, Mitschrift.AddOns())
+                       End Sub)
+        Finally
+            Trace.Listeners.Remove(Mitschrift)
+        End Try
+    End Sub
+
+    ''' <summary>Eine Barcodedatei startet einen Einzellauf: nach dem Lesen der Datei, beim Start über das
+    ''' Barcodefeld und vor dem Ausführen läuft das Add-on des Zugriffspunkts je Eintrag seiner eigenen Liste.</summary>
+    <Fact>
+    Public Sub BarcodedateiUndLaufstartRufenIhreAddOnsMitDerEigenenListe()
+        Dim Mitschrift As New AddOnMitschrift
+        Trace.Listeners.Add(Mitschrift)
+        Try
+            ImUiThread(Sub()
+                           Dim Haupt = OhneLoad(Starten())
+                           APPSetting.Lauftyp = "Einfachlauf"
+                           APPSetting.ShutDownCounter = 100
+                           APPSetting.VerzoegerungsZeitBeimBCStart = 2
+                           APPSetting.BarcodeNichtSplitten = True
+                           APPSetting.NachEinscannenImmerEinProgrammStartenEinfachlauf = True
+                           APPSetting.StartProgrammNameEinfachlauf = APPSetting.FolderAlleUserEinstellungen & "A.PRG"
+                           File.WriteAllLines(APPSetting.StartProgrammNameEinfachlauf, {"ASSIGN/V1=5"})
+                           APPSetting.StartMitBarCodeActiv = True
+                           APPSetting.StartBarcodeReadingByHand = True
+                           APPSetting.BarcodeFileForReading = APPSetting.FolderAlleUserEinstellungen & "BarcodeStartFile.txt"
+                           File.WriteAllLines(APPSetting.BarcodeFileForReading, {"111"})
+                           With APPSetting.UseAddOns
+                               .UseAddOnAfterReceivedDataFromBarCodeReader.Use = True
+                               .UseAddOnAfterReceivedDataFromBarCodeReaderForTextBox.Use = True
+                               .UseAddOnAfterReceivedDataFromBarCodeReaderForTextBox.ListOfUsedMethod = "Main|Zweite|Dritte"
+                               .UseAddOnBeforeProgramStart.Use = True
+                               .UseAddOnBeforeProgramStart.ListOfUsedMethod = "Main|Zweite"
+                           End With
+
+                           Haupt.MenueBarcodeFileReadingActivateDoubleClick()
+                           ' Bis der Host das Programm ausführt.
+                           Assert.True(WartenBis(Function() Mitschrift.Zeilen.Any(Function(z) z.Contains("BeforeProgramStart")), 20))
+                           Assert.Equal({"AfterReceivedDataFromBarCodeReader", "AfterReceivedDataFromBarCodeReaderByTextbox", "AfterReceivedDataFromBarCodeReaderByTextbox",
+                                         "AfterReceivedDataFromBarCodeReaderByTextbox", "BeforeProgramStart", "BeforeProgramStart"},
+                                        Mitschrift.AddOns())
+                       End Sub)
+        Finally
+            Trace.Listeners.Remove(Mitschrift)
+        End Try
+    End Sub
+
+    ''' <summary>Am Ende eines Palettenlaufs läuft das Add-on vor dem Schließen des Programms je Eintrag
+    ''' seiner Liste, dann das nach dem Schließen.</summary>
+    <Fact>
+    Public Sub PalettenlaufendeRuftDieAddOnsVorUndNachDemSchliessen()
+        Dim Mitschrift As New AddOnMitschrift
+        Trace.Listeners.Add(Mitschrift)
+        Try
+            ImUiThread(Sub()
+                           Dim Haupt = Starten()
+                           PalettenlaufTests.Vorbereiten(Haupt, 1, 1, "SET_ACTIVE_TIP/ID=T1A0B0", "START_ALIGN/ID=A1,REF_ID#1=STARTUP", "END_ALIGN/", "MAN_DCC_MODE/MODE_TYPE=1")
+                           With APPSetting.UseAddOns
+                               .UseAddOnBeforeProgramClose.Use = True
+                               .UseAddOnBeforeProgramClose.ListOfUsedMethod = "Main|Zweite"
+                               .UseAddOnIfProgramClosed.Use = True
+                           End With
+
+                           Klicken(Haupt.but_Palettenprogramm_Start)
+                           Assert.True(WartenBis(Function() Not MessauftragLaeuft, 20))
+                           Assert.Equal({"BeforeClosingPartProgram", "BeforeClosingPartProgram", "AfterClosingPartProgram"},
+                                        Mitschrift.AddOns())
                        End Sub)
         Finally
             Trace.Listeners.Remove(Mitschrift)

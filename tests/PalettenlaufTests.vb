@@ -50,7 +50,7 @@ Public Class PalettenlaufTests
     End Sub
 
     ''' <summary>Palettenlauf gewählt, Platzbilder da, ein Messprogramm in der Palettenliste; gibt seinen Pfad.</summary>
-    Private Shared Function Vorbereiten(Haupt As FrmHaupt, Plaetze As Integer, Reihen As Integer, ParamArray Zeilen() As String) As String
+    Friend Shared Function Vorbereiten(Haupt As FrmHaupt, Plaetze As Integer, Reihen As Integer, ParamArray Zeilen() As String) As String
         OhneLoad(Haupt)
         PlatzbilderAnlegen()
         APPSetting.ShutDownCounter = 100
