@@ -268,7 +268,7 @@ Public Class FensterTests
                            Dim Haupt = OhneLoad(Starten())
                            APPSetting.Lauftyp = "Einfachlauf"
                            APPSetting.ShutDownCounter = 100
-                           APPSetting.VerzoegerungsZeitBeimBCStart = 2
+                           APPSetting.VerzoegerungsZeitBeimBCStart = 1
                            APPSetting.BarcodeNichtSplitten = True
                            APPSetting.NachEinscannenImmerEinProgrammStartenEinfachlauf = True
                            APPSetting.StartProgrammNameEinfachlauf = APPSetting.FolderAlleUserEinstellungen & "A.PRG"
