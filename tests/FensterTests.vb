@@ -28,6 +28,17 @@ Public Class FensterTests
         Return Text
     End Function
 
+    ''' <summary>Runs the body on the UI thread with the add-ons' trace written down (ImUiThread).</summary>
+    Private Shared Sub MitMitschrift(Rumpf As Action(Of AddOnMitschrift))
+        Dim Mitschrift As New AddOnMitschrift
+        Trace.Listeners.Add(Mitschrift)
+        Try
+            ImUiThread(Sub() Rumpf(Mitschrift))
+        Finally
+            Trace.Listeners.Remove(Mitschrift)
+        End Try
+    End Sub
+
     ''' <summary>Schreibt mit, was die Add-ons (Platzhalter) über Trace melden.</summary>
     Private Class AddOnMitschrift
         Inherits TraceListener
@@ -177,150 +188,120 @@ Public Class FensterTests
     ''' läuft das Add-on "nach dem Schließen des Bildfensters".</summary>
     <Fact>
     Public Sub BildanzeigeDerPalettenlisteUndIhrAddOnBeimSchliessen()
-        Dim Mitschrift As New AddOnMitschrift
-        Trace.Listeners.Add(Mitschrift)
-        Try
-            ImUiThread(Sub()
-                           Dim Haupt = OhneLoad(Starten())
-                           Haupt.RegisterKarten.SelectedIndex = 2
-                           PalettenlaufProgrammeListeFormatierung()
-                           Haupt.dgvMessauftragListenPalettenlauf.RowCount = 2
-                           Haupt.dgvMessauftragListenPalettenlauf.Rows(0).Cells("BildPfad_Liste").Value = BildDatei("Teil.png")
-                           APPSetting.UseAddOns.UseAddOnAfterClosingOfPictureForm.Use = True
-                           APPSetting.UseAddOns.UseAddOnAfterClosingOfPictureForm.ListOfUsedMethod = "Main"
+        MitMitschrift(Sub(Mitschrift)
+                          Dim Haupt = OhneLoad(Starten())
+                          Haupt.RegisterKarten.SelectedIndex = 2
+                          PalettenlaufProgrammeListeFormatierung()
+                          Haupt.dgvMessauftragListenPalettenlauf.RowCount = 2
+                          Haupt.dgvMessauftragListenPalettenlauf.Rows(0).Cells("BildPfad_Liste").Value = BildDatei("Teil.png")
+                          APPSetting.UseAddOns.UseAddOnAfterClosingOfPictureForm.Use = True
+                          APPSetting.UseAddOns.UseAddOnAfterClosingOfPictureForm.ListOfUsedMethod = "Main"
 
-                           Dim e As New DataGridViewCellMouseEventArgs(-1, 0, 2, 2, New MouseEventArgs(MouseButtons.Right, 1, 2, 2, 0))
-                           ' Monos DataGridView.OnCellMouseDown kennt den Zeilenkopf (Spalte -1) nicht: der Handler direkt.
-                           GetType(FrmHaupt).GetMethod("DgvMessauftragListenPalettenlauf_CellMouseDown", NP).Invoke(Haupt, {Haupt.dgvMessauftragListenPalettenlauf, e})
-                           Dim Bild = Global.PCDMIS_OI.My.MyProject.Forms.FrmBildanzeige
-                           Assert.True(Bild.Visible)
-                           Assert.False(Haupt.Visible)
-                           Assert.Equal(New Size(8, 6), Bild.pic_Anzeige.Image.Size)
-                           Assert.Empty(Mitschrift.Zeilen)
+                          Dim e As New DataGridViewCellMouseEventArgs(-1, 0, 2, 2, New MouseEventArgs(MouseButtons.Right, 1, 2, 2, 0))
+                          ' Monos DataGridView.OnCellMouseDown kennt den Zeilenkopf (Spalte -1) nicht: der Handler direkt.
+                          GetType(FrmHaupt).GetMethod("DgvMessauftragListenPalettenlauf_CellMouseDown", NP).Invoke(Haupt, {Haupt.dgvMessauftragListenPalettenlauf, e})
+                          Dim Bild = Global.PCDMIS_OI.My.MyProject.Forms.FrmBildanzeige
+                          Assert.True(Bild.Visible)
+                          Assert.False(Haupt.Visible)
+                          Assert.Equal(New Size(8, 6), Bild.pic_Anzeige.Image.Size)
+                          Assert.Empty(Mitschrift.Zeilen)
 
-                           Bild.Close()
-                           Assert.True(Haupt.Visible)
-                           Assert.Single(Mitschrift.Zeilen, Function(z) z.Contains("PCDOIAddOn_AfterClosingOfPictureForm"))
-                       End Sub)
-        Finally
-            Trace.Listeners.Remove(Mitschrift)
-        End Try
+                          Bild.Close()
+                          Assert.True(Haupt.Visible)
+                          Assert.Single(Mitschrift.Zeilen, Function(z) z.Contains("PCDOIAddOn_AfterClosingOfPictureForm"))
+                      End Sub)
     End Sub
 
     ''' <summary>Jeder Eintrag der Methodenliste ruft das Add-on einmal; ausgeschaltet läuft keins.</summary>
     <Fact>
     Public Sub AddOnsLaufenJeEintragDerListeUndNurEingeschaltet()
-        Dim Mitschrift As New AddOnMitschrift
-        Trace.Listeners.Add(Mitschrift)
-        Try
-            ImUiThread(Sub()
-                           OhneLoad(Starten())
-                           Assert.True(RunAddOns(True, "Main||Zweite|", "", "Before start part program"))
-                           Assert.Equal(2, Mitschrift.Zeilen.Count)
-                           Assert.All(Mitschrift.Zeilen, Sub(z) Assert.Contains("PCDOIAddOn_BeforeProgramStart", z))
+        MitMitschrift(Sub(Mitschrift)
+                          OhneLoad(Starten())
+                          Assert.True(RunAddOns(True, "Main||Zweite|", "", "Before start part program"))
+                          Assert.Equal(2, Mitschrift.Zeilen.Count)
+                          Assert.All(Mitschrift.Zeilen, Sub(z) Assert.Contains("PCDOIAddOn_BeforeProgramStart", z))
 
-                           Assert.True(RunAddOns(False, "Main", "", "Before start part program"))
-                           Assert.Equal(2, Mitschrift.Zeilen.Count)
-                       End Sub)
-        Finally
-            Trace.Listeners.Remove(Mitschrift)
-        End Try
+                          Assert.True(RunAddOns(False, "Main", "", "Before start part program"))
+                          Assert.Equal(2, Mitschrift.Zeilen.Count)
+                      End Sub)
     End Sub
 
     ''' <summary>Einstellungen in der INI-Datei (Einstellungspfad wählbar): der Start liest die Liste des
     ''' Add-ons beim Start der Oberfläche so, wie Übernehmen sie gespeichert hat, und ruft es je Eintrag.</summary>
     <Fact>
     Public Sub ImIniModusLiestDerStartDieGespeicherteListeDesStartAddOns()
-        Dim Mitschrift As New AddOnMitschrift
-        Trace.Listeners.Add(Mitschrift)
-        Try
-            ImUiThread(Sub()
-                           Dim Haupt = OhneLoad(Starten())
-                           Freigabe = True
-                           Haupt.EinstellungenMenu.Enabled = Freigabe
-                           Haupt.EinstellungenMenu.PerformClick()
-                           Dim Einstellungen = Global.PCDMIS_OI.My.MyProject.Forms.FrmEinstellungen
-                           Einstellungen.chk_APPEinstellungenPfadWaehlbar.Checked = True
-                           Einstellungen.chkUseAddOnStartOfOperatorInterface.Checked = True
-                           Einstellungen.dgvUseAddOnStartOfOperatorInterface.Rows.Add("Zweite")
-                           Einstellungen.but_Uebernehmen.PerformClick()
-                           APPSetting.UseAddOns.UseAddOnStartOfOperatorInterface.ListOfUsedMethod = ""
+        MitMitschrift(Sub(Mitschrift)
+                          Dim Haupt = OhneLoad(Starten())
+                          Freigabe = True
+                          Haupt.EinstellungenMenu.Enabled = Freigabe
+                          Haupt.EinstellungenMenu.PerformClick()
+                          Dim Einstellungen = Global.PCDMIS_OI.My.MyProject.Forms.FrmEinstellungen
+                          Einstellungen.chk_APPEinstellungenPfadWaehlbar.Checked = True
+                          Einstellungen.chkUseAddOnStartOfOperatorInterface.Checked = True
+                          Einstellungen.dgvUseAddOnStartOfOperatorInterface.Rows.Add("Zweite")
+                          Einstellungen.but_Uebernehmen.PerformClick()
+                          APPSetting.UseAddOns.UseAddOnStartOfOperatorInterface.ListOfUsedMethod = ""
 
-                           ' Load liest die Einstellungen in UserRights (vor der Lizenzprüfung).
-                           GetType(FrmHaupt).GetMethod("UserRights", NP).Invoke(Haupt, Nothing)
-                           Assert.True(APPSetting.APPEinstellungenPfadWaehlbar)
-                           Assert.Equal("Main|Zweite", APPSetting.UseAddOns.UseAddOnStartOfOperatorInterface.ListOfUsedMethod)
-                           Assert.Equal({"OnStartOfOperatorInterface", "OnStartOfOperatorInterface"}, Mitschrift.AddOns())
-                       End Sub)
-        Finally
-            Trace.Listeners.Remove(Mitschrift)
-        End Try
+                          ' Load liest die Einstellungen in UserRights (vor der Lizenzprüfung).
+                          GetType(FrmHaupt).GetMethod("UserRights", NP).Invoke(Haupt, Nothing)
+                          Assert.True(APPSetting.APPEinstellungenPfadWaehlbar)
+                          Assert.Equal("Main|Zweite", APPSetting.UseAddOns.UseAddOnStartOfOperatorInterface.ListOfUsedMethod)
+                          Assert.Equal({"OnStartOfOperatorInterface", "OnStartOfOperatorInterface"}, Mitschrift.AddOns())
+                      End Sub)
     End Sub
 
     ''' <summary>Eine Barcodedatei startet einen Einzellauf: nach dem Lesen der Datei, beim Start über das
     ''' Barcodefeld und vor dem Ausführen läuft das Add-on des Zugriffspunkts je Eintrag seiner eigenen Liste.</summary>
     <Fact>
     Public Sub BarcodedateiUndLaufstartRufenIhreAddOnsMitDerEigenenListe()
-        Dim Mitschrift As New AddOnMitschrift
-        Trace.Listeners.Add(Mitschrift)
-        Try
-            ImUiThread(Sub()
-                           Dim Haupt = OhneLoad(Starten())
-                           APPSetting.Lauftyp = "Einfachlauf"
-                           APPSetting.ShutDownCounter = 100
-                           APPSetting.VerzoegerungsZeitBeimBCStart = 1
-                           APPSetting.BarcodeNichtSplitten = True
-                           APPSetting.NachEinscannenImmerEinProgrammStartenEinfachlauf = True
-                           APPSetting.StartProgrammNameEinfachlauf = APPSetting.FolderAlleUserEinstellungen & "A.PRG"
-                           File.WriteAllLines(APPSetting.StartProgrammNameEinfachlauf, {"ASSIGN/V1=5"})
-                           APPSetting.StartMitBarCodeActiv = True
-                           APPSetting.StartBarcodeReadingByHand = True
-                           APPSetting.BarcodeFileForReading = APPSetting.FolderAlleUserEinstellungen & "BarcodeStartFile.txt"
-                           File.WriteAllLines(APPSetting.BarcodeFileForReading, {"111"})
-                           With APPSetting.UseAddOns
-                               .UseAddOnAfterReceivedDataFromBarCodeReader.Use = True
-                               .UseAddOnAfterReceivedDataFromBarCodeReaderForTextBox.Use = True
-                               .UseAddOnAfterReceivedDataFromBarCodeReaderForTextBox.ListOfUsedMethod = "Main|Zweite|Dritte"
-                               .UseAddOnBeforeProgramStart.Use = True
-                               .UseAddOnBeforeProgramStart.ListOfUsedMethod = "Main|Zweite"
-                           End With
+        MitMitschrift(Sub(Mitschrift)
+                          Dim Haupt = OhneLoad(Starten())
+                          APPSetting.Lauftyp = "Einfachlauf"
+                          APPSetting.ShutDownCounter = 100
+                          APPSetting.VerzoegerungsZeitBeimBCStart = 1
+                          APPSetting.BarcodeNichtSplitten = True
+                          APPSetting.NachEinscannenImmerEinProgrammStartenEinfachlauf = True
+                          APPSetting.StartProgrammNameEinfachlauf = APPSetting.FolderAlleUserEinstellungen & "A.PRG"
+                          File.WriteAllLines(APPSetting.StartProgrammNameEinfachlauf, {"ASSIGN/V1=5"})
+                          APPSetting.StartMitBarCodeActiv = True
+                          APPSetting.StartBarcodeReadingByHand = True
+                          APPSetting.BarcodeFileForReading = APPSetting.FolderAlleUserEinstellungen & "BarcodeStartFile.txt"
+                          File.WriteAllLines(APPSetting.BarcodeFileForReading, {"111"})
+                          With APPSetting.UseAddOns
+                              .UseAddOnAfterReceivedDataFromBarCodeReader.Use = True
+                              .UseAddOnAfterReceivedDataFromBarCodeReaderForTextBox.Use = True
+                              .UseAddOnAfterReceivedDataFromBarCodeReaderForTextBox.ListOfUsedMethod = "Main|Zweite|Dritte"
+                              .UseAddOnBeforeProgramStart.Use = True
+                              .UseAddOnBeforeProgramStart.ListOfUsedMethod = "Main|Zweite"
+                          End With
 
-                           Haupt.MenueBarcodeFileReadingActivateDoubleClick()
-                           ' Bis der Host das Programm ausführt.
-                           Assert.True(WartenBis(Function() Mitschrift.Zeilen.Any(Function(z) z.Contains("BeforeProgramStart")), 20))
-                           Assert.Equal({"AfterReceivedDataFromBarCodeReader", "AfterReceivedDataFromBarCodeReaderByTextbox", "AfterReceivedDataFromBarCodeReaderByTextbox",
-                                         "AfterReceivedDataFromBarCodeReaderByTextbox", "BeforeProgramStart", "BeforeProgramStart"},
-                                        Mitschrift.AddOns())
-                       End Sub)
-        Finally
-            Trace.Listeners.Remove(Mitschrift)
-        End Try
+                          Haupt.MenueBarcodeFileReadingActivateDoubleClick()
+                          ' Bis der Host das Programm ausführt.
+                          Assert.True(WartenBis(Function() Mitschrift.Zeilen.Any(Function(z) z.Contains("BeforeProgramStart")), 20))
+                          Assert.Equal({"AfterReceivedDataFromBarCodeReader", "AfterReceivedDataFromBarCodeReaderByTextbox", "AfterReceivedDataFromBarCodeReaderByTextbox",
+                                        "AfterReceivedDataFromBarCodeReaderByTextbox", "BeforeProgramStart", "BeforeProgramStart"},
+                                       Mitschrift.AddOns())
+                      End Sub)
     End Sub
 
     ''' <summary>Am Ende eines Palettenlaufs läuft das Add-on vor dem Schließen des Programms je Eintrag
     ''' seiner Liste, dann das nach dem Schließen.</summary>
     <Fact>
     Public Sub PalettenlaufendeRuftDieAddOnsVorUndNachDemSchliessen()
-        Dim Mitschrift As New AddOnMitschrift
-        Trace.Listeners.Add(Mitschrift)
-        Try
-            ImUiThread(Sub()
-                           Dim Haupt = Starten()
-                           PalettenlaufTests.Vorbereiten(Haupt, 1, 1, "SET_ACTIVE_TIP/ID=T1A0B0", "START_ALIGN/ID=A1,REF_ID#1=STARTUP", "END_ALIGN/", "MAN_DCC_MODE/MODE_TYPE=1")
-                           With APPSetting.UseAddOns
-                               .UseAddOnBeforeProgramClose.Use = True
-                               .UseAddOnBeforeProgramClose.ListOfUsedMethod = "Main|Zweite"
-                               .UseAddOnIfProgramClosed.Use = True
-                           End With
+        MitMitschrift(Sub(Mitschrift)
+                          Dim Haupt = Starten()
+                          PalettenlaufTests.Vorbereiten(Haupt, 1, 1, "SET_ACTIVE_TIP/ID=T1A0B0", "START_ALIGN/ID=A1,REF_ID#1=STARTUP", "END_ALIGN/", "MAN_DCC_MODE/MODE_TYPE=1")
+                          With APPSetting.UseAddOns
+                              .UseAddOnBeforeProgramClose.Use = True
+                              .UseAddOnBeforeProgramClose.ListOfUsedMethod = "Main|Zweite"
+                              .UseAddOnIfProgramClosed.Use = True
+                          End With
 
-                           Klicken(Haupt.but_Palettenprogramm_Start)
-                           Assert.True(WartenBis(Function() Not MessauftragLaeuft, 20))
-                           Assert.Equal({"BeforeClosingPartProgram", "BeforeClosingPartProgram", "AfterClosingPartProgram"},
-                                        Mitschrift.AddOns())
-                       End Sub)
-        Finally
-            Trace.Listeners.Remove(Mitschrift)
-        End Try
+                          Klicken(Haupt.but_Palettenprogramm_Start)
+                          Assert.True(WartenBis(Function() Not MessauftragLaeuft, 20))
+                          Assert.Equal({"BeforeClosingPartProgram", "BeforeClosingPartProgram", "AfterClosingPartProgram"},
+                                       Mitschrift.AddOns())
+                      End Sub)
     End Sub
 
     ''' <summary>Beenden (Menü und Schließen des Fensters) läuft über APPSchliessen, das mit End den Prozess

@@ -159,6 +159,7 @@ Public Class PalettenlaufTests
                        Assert.Equal("red", Bild(Haupt, 0, 0))
                    End Sub)
     End Sub
+
     ''' <summary>With a warning limit, a place with out-of-tolerance features up to the limit gets the yellow picture.</summary>
     <Fact>
     Public Sub PalettenlaufMitWarngrenzeZeigtKritischePlaetzeGelb()
