@@ -519,6 +519,13 @@ Public Class FrmBildanzeige
     Private Sub FrmBildanzeige_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         Try
 
+            ' Das geladene Bild freigeben, damit die Bilddatei nicht gesperrt bleibt.
+            If pic_Anzeige.Image IsNot Nothing Then
+                Dim AltesBild As Image = pic_Anzeige.Image
+                pic_Anzeige.Image = Nothing
+                AltesBild.Dispose()
+            End If
+
             ' Both flags are reset on every close, so the next opening starts in the default mode
             ' with buttons and close timer.
             PicWithRMClick = False
