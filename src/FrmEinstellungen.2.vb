@@ -207,6 +207,8 @@ Partial Public Class FrmEinstellungen
             ' every style unchanged.
             Dim CurrentChkBox = DirectCast(sender, CheckBox)
 
+            Dim OldFont As Drawing.Font = CurrentChkBox.Font
+
             Select Case CurrentChkBox.Checked
                 Case checkedChkBox
                     CurrentChkBox.ForeColor = Drawing.Color.White
@@ -217,6 +219,12 @@ Partial Public Class FrmEinstellungen
                     CurrentChkBox.ForeColor = Drawing.Color.LightGray
                     CurrentChkBox.Font = New Drawing.Font(CurrentChkBox.Font, FontStyle.Regular)
             End Select
+
+            ' A font inherited from the parent or the default font is still in use elsewhere and
+            ' is kept.
+            If CurrentChkBox.Parent IsNot Nothing AndAlso Not ReferenceEquals(OldFont, CurrentChkBox.Parent.Font) AndAlso Not ReferenceEquals(OldFont, Control.DefaultFont) Then
+                OldFont.Dispose()
+            End If
         Catch ex As Exception
 
         End Try
