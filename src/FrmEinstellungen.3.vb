@@ -10,6 +10,18 @@ Partial Public Class FrmEinstellungen
         Const ConstBool As Boolean = True
         Try
             If Not GestartetMitCommandZeile Then
+                Dim ShutDownCounterWert As Integer
+                Dim WaitTimeOnStartWert As Integer
+                Try
+                    ShutDownCounterWert = CInt(tbxShutDownCounter.Text)
+                    WaitTimeOnStartWert = CInt(tbxWaitTimeOnStartPCDMIS.Text)
+                Catch exEingabe As InvalidCastException
+                    MessageBox.Show(exEingabe.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    Exit Sub
+                Catch exEingabe As OverflowException
+                    MessageBox.Show(exEingabe.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    Exit Sub
+                End Try
                 With APPSetting
                     ' The combobox text is compared with localised tab names 6 to 8, giving values
                     ' 2 to 4. Unmatched or empty text falls back to 2.
@@ -46,11 +58,10 @@ Partial Public Class FrmEinstellungen
                     End If
                     .BarCodeStatus.ActivateLastStatus = chkActivateLastStatus.Checked
                     .WarnGrenze = tbxWarningLimit.Text
-                    ' CInt throws on empty or non-numeric text. The outer Catch then logs it, and
-                    ' nothing after this point is applied or saved. Fields already set above stay
-                    ' changed in APPSetting, and the dialog stays open.
-                    .ShutDownCounter = CInt(tbxShutDownCounter.Text)
-                    .WaitTimeOnStartPCDMIS = CInt(tbxWaitTimeOnStartPCDMIS.Text)
+                    ' Both values were converted before any setting was changed; invalid text
+                    ' shows a message and leaves the dialog open with nothing applied.
+                    .ShutDownCounter = ShutDownCounterWert
+                    .WaitTimeOnStartPCDMIS = WaitTimeOnStartWert
                     .SaveCloseProgramOptionEverytime = chkSaveCloseProgramOptionEverytime.Checked
                     .StartBarcodeReadingByHand = chkStartBarcodeReadingByHand.Checked
 
@@ -392,14 +403,14 @@ Partial Public Class FrmEinstellungen
 
     Private Sub Tbx_AnzeigeDauerBeiBarcodestart_TextChanged(sender As Object, e As EventArgs) Handles tbx_AnzeigeDauerBeiBarcodestart.TextChanged, txtVerzoegerungszeitBeiBCStart.TextChanged
         Try
-            With tbx_AnzeigeDauerBeiBarcodestart
+            With DirectCast(sender, TextBox)
                 ' Setting Text raises this handler again. The second pass finds numeric text and
                 ' stops. Example: "-7" becomes "7", while "-" or "--7" are not numeric and become
                 ' "0".
                 If Not IsNumeric(.Text) Then
                     .Text = CStr(0)
                 End If
-                If Strings.Left(tbx_AnzeigeDauerBeiBarcodestart.Text, 1) = "-" Then
+                If Strings.Left(.Text, 1) = "-" Then
                     .Text = Strings.Right(.Text, .Text.Length - 1)
                 End If
             End With
