@@ -254,6 +254,9 @@ Partial Public Class FrmEinstellungen
                     MyDGV.Rows.Item(MyDGV.Rows.Count - 1).HeaderCell.Value = MyDGV.Rows.Count.ToString
                 Case Languege.Einstellungen(86)
                     MyDGV.Rows.RemoveAt(SelectedRow)
+                    For tmpZähler As Integer = 0 To MyDGV.Rows.Count - 1
+                        MyDGV.Rows.Item(tmpZähler).HeaderCell.Value = (tmpZähler + 1).ToString
+                    Next
                 Case Languege.Einstellungen(87)
                     ' The point is captured when the menu opens, and editing starts only if the
                     ' current cell is in column 0. ReadOnly is cleared first because the
@@ -361,7 +364,7 @@ Partial Public Class FrmEinstellungen
 
     Private Sub UseAddOns_CellMouseMove(sender As Object, e As DataGridViewCellMouseEventArgs) Handles dgvUseAddOnBeforeProgramStart.CellMouseMove, dgvUseAddOnIfProgramClosed.CellMouseMove, dgvUseAddOnBeforeProgramClose.CellMouseMove, dgvUseAddOnAfterReceivedDataFromBarCodeReaderForTheTextBox.CellMouseMove, dgvUseAddOnAfterReceivedDataFromBarCodeReader.CellMouseMove, dgvUseAddOnAfterCreatingFileForSettingsByPalletRun.CellMouseMove, dgvUseAddOnAfterPartProgramWasOpen.CellMouseMove, dgvUseAddOnStartOfOperatorInterface.CellMouseMove, DgvUseAddOnAfterClosingOfPictureForm.CellMouseMove
         Try
-            If e.ColumnIndex > -1 Then
+            If e.ColumnIndex > -1 AndAlso e.RowIndex > -1 Then
                 ' Hovering over a filled cell makes the whole grid read-only, and hovering over an
                 ' empty cell makes it editable again. Column index -1 is the row header, which is
                 ' skipped.
