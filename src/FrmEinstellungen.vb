@@ -3,7 +3,7 @@ Partial Public Class FrmEinstellungen
 
     Private Sub Frm_Einstellungen_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
-            ' Set while the dialog fills its controls and cleared at the end of a successful load.
+            ' Set while the dialog fills its controls and cleared when the load ends.
             ListeWirdGeladen = True
             With FrmHaupt
                 ' Barcode file monitoring stays paused while the dialog is open; nothing here
@@ -79,7 +79,8 @@ Partial Public Class FrmEinstellungen
 
             ListeWirdGeladen = False
         Catch ex As Exception
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+            ListeWirdGeladen = False
+            DebugdateiSchreibenUndSchliessen(ex.ToString(), True, True)
         End Try
     End Sub
 End Class
