@@ -200,9 +200,10 @@ Partial Public Class FrmHaupt
 
                             If APPSetting.NachEinscannenImmerEinProgrammStartenPalettenlauf Then
                                 If IO.File.Exists(APPSetting.StartProgrammNamePalettenlauf) Then
-                                    ' The file checked is StartProgrammNamePalettenlauf, but the
-                                    ' run uses whatever program the label currently shows.
-                                    ProgrammVerzeichnis = lbl_AusgewaehltesProgramm.Text
+                                    ' The run uses the configured program whose file was just
+                                    ' checked, chosen as the pallet program first.
+                                    If lbl_AusgewaehltesProgramm.Text <> APPSetting.StartProgrammNamePalettenlauf Then ProgrammFuerPaletteAuswahl(APPSetting.StartProgrammNamePalettenlauf)
+                                    ProgrammVerzeichnis = APPSetting.StartProgrammNamePalettenlauf
                                     dgvMessauftragListenPalettenlauf.Visible = False
                                     rbtAnsichtProgrammeinstellungen.Checked = True
                                     dgvFictureAssignment.Visible = False
