@@ -102,8 +102,9 @@ Partial Public Class FrmHaupt
 
             FormIsLoaded = True
         Catch ex As Exception
-            ' After an exception FormIsLoaded stays False.
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+            ' After an exception FormIsLoaded stays False, and the program ends.
+            DebugdateiSchreibenUndSchliessen(ex.ToString, True, True)
+            End
         End Try
     End Sub
 
@@ -296,7 +297,9 @@ Partial Public Class FrmHaupt
             ' same items, or the inversions would no longer come in pairs.
             If Control.OwnerItem IsNot SpracheMenu Then
                 If Not Control.Image Is Nothing Then
-                    Control.Image = InvertImageColors(Control.Image)
+                    Dim OldImage As Image = Control.Image
+                    Control.Image = InvertImageColors(OldImage)
+                    OldImage.Dispose()
                 End If
             End If
         Catch ex As Exception
@@ -309,7 +312,9 @@ Partial Public Class FrmHaupt
             Control.ForeColor = Color.White
             If Control.OwnerItem IsNot SpracheMenu Then
                 If Not Control.Image Is Nothing Then
-                    Control.Image = InvertImageColors(Control.Image)
+                    Dim OldImage As Image = Control.Image
+                    Control.Image = InvertImageColors(OldImage)
+                    OldImage.Dispose()
                 End If
             End If
         Catch ex As Exception
