@@ -162,7 +162,7 @@ Partial Public Class FrmHaupt
                             Case MusterTypes.NachLaenge
                                 If .VariablenNummern(j) <> "" Then
                                     If AddedString + 1 = .VariablenNummern(j) Then
-                                        Startstring = Startstring & Split(j)
+                                        If j <= Split.Length - 1 Then Startstring = Startstring & Split(j)
                                         AddedString = AddedString + 1
                                         Exit For
                                     End If
