@@ -336,9 +336,9 @@ Partial Public Class FrmHaupt
             End If
 
             'Kopiere den Ordner, falls alle Messmaschinen auf das selbe Netzlaufwerk zugreifen können
-            If IO.File.Exists(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "CAD") Then
-                If Not Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "CAD" = Split(DefaultPPPath_PRG.ToUpper, "PRG")(0) & "CAD" Then
-                    FileCopy(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "CAD", Split(DefaultPPPath_PRG.ToUpper, "PRG")(0) & "CAD")
+            If IO.File.Exists(IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "CAD")) Then
+                If Not IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "CAD") = IO.Path.ChangeExtension(DefaultPPPath_PRG.ToUpper, "CAD") Then
+                    FileCopy(IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "CAD"), IO.Path.ChangeExtension(DefaultPPPath_PRG.ToUpper, "CAD"))
                 End If
             End If
 
@@ -348,46 +348,46 @@ Partial Public Class FrmHaupt
             Select Case APPSetting.Lauftyp
                 Case "Einfachlauf"
                     If APPSetting.UebergebenImEinzelllauf Then
-                        If IO.File.Exists(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "cfg") Then
-                            If Not Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "cfg" = Split(DefaultPPPath_PRG.ToUpper, "PRG")(0) & "cfg" Then
-                                FileCopy(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "cfg", Split(DefaultPPPath_PRG.ToUpper, "PRG")(0) & "cfg")
+                        If IO.File.Exists(IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "cfg")) Then
+                            If Not IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "cfg") = IO.Path.ChangeExtension(DefaultPPPath_PRG.ToUpper, "cfg") Then
+                                FileCopy(IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "cfg"), IO.Path.ChangeExtension(DefaultPPPath_PRG.ToUpper, "cfg"))
                             End If
                         End If
-                        If IO.File.Exists(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "val") Then
-                            If Not Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "val" = Split(DefaultPPPath_PRG.ToUpper, "PRG")(0) & "val" Then
-                                FileCopy(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "val", Split(DefaultPPPath_PRG.ToUpper, "PRG")(0) & "val")
+                        If IO.File.Exists(IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "val")) Then
+                            If Not IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "val") = IO.Path.ChangeExtension(DefaultPPPath_PRG.ToUpper, "val") Then
+                                FileCopy(IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "val"), IO.Path.ChangeExtension(DefaultPPPath_PRG.ToUpper, "val"))
                             End If
                         End If
 
-                        If IO.File.Exists(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "ce_cfg") Then
-                            If Not Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "ce_cfg" = Split(DefaultPPPath_PRG.ToUpper, "PRG")(0) & "ce_cfg" Then
-                                FileCopy(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "ce_cfg", Split(DefaultPPPath_PRG.ToUpper, "PRG")(0) & "ce_cfg")
+                        If IO.File.Exists(IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "ce_cfg")) Then
+                            If Not IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "ce_cfg") = IO.Path.ChangeExtension(DefaultPPPath_PRG.ToUpper, "ce_cfg") Then
+                                FileCopy(IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "ce_cfg"), IO.Path.ChangeExtension(DefaultPPPath_PRG.ToUpper, "ce_cfg"))
                             End If
                         End If
 
                     End If
                 Case "Mehrfachlauf"
-                    If IO.File.Exists(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "ce_cfg") Then
-                        If Not Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "ce_cfg" = Split(DefaultPPPath_PRG.ToUpper, "PRG")(0) & "ce_cfg" Then
-                            FileCopy(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "ce_cfg", Split(DefaultPPPath_PRG.ToUpper, "PRG")(0) & "ce_cfg")
+                    If IO.File.Exists(IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "ce_cfg")) Then
+                        If Not IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "ce_cfg") = IO.Path.ChangeExtension(DefaultPPPath_PRG.ToUpper, "ce_cfg") Then
+                            FileCopy(IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "ce_cfg"), IO.Path.ChangeExtension(DefaultPPPath_PRG.ToUpper, "ce_cfg"))
                         End If
                     End If
 
                 Case "Palettenlauf"
                     If APPSetting.UebergebenImPalettenlauf Then
-                        If IO.File.Exists(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "cfg") Then
-                            If Not Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "cfg" = Split(DefaultPPPath_PRG.ToUpper, "PRG")(0) & "cfg" Then
-                                FileCopy(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "cfg", Split(DefaultPPPath_PRG, "PRG")(0) & "cfg")
+                        If IO.File.Exists(IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "cfg")) Then
+                            If Not IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "cfg") = IO.Path.ChangeExtension(DefaultPPPath_PRG.ToUpper, "cfg") Then
+                                FileCopy(IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "cfg"), IO.Path.ChangeExtension(DefaultPPPath_PRG, "cfg"))
                             End If
                         End If
-                        If IO.File.Exists(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "val") Then
-                            If Not Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "val" = Split(DefaultPPPath_PRG.ToUpper, "PRG")(0) & "val" Then
-                                FileCopy(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "val", Split(DefaultPPPath_PRG.ToUpper, "PRG")(0) & "val")
+                        If IO.File.Exists(IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "val")) Then
+                            If Not IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "val") = IO.Path.ChangeExtension(DefaultPPPath_PRG.ToUpper, "val") Then
+                                FileCopy(IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "val"), IO.Path.ChangeExtension(DefaultPPPath_PRG.ToUpper, "val"))
                             End If
                         End If
-                        If IO.File.Exists(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "ce_cfg") Then
-                            If Not Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "ce_cfg" = Split(DefaultPPPath_PRG.ToUpper, "PRG")(0) & "ce_cfg" Then
-                                FileCopy(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "ce_cfg", Split(DefaultPPPath_PRG.ToUpper, "PRG")(0) & "ce_cfg")
+                        If IO.File.Exists(IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "ce_cfg")) Then
+                            If Not IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "ce_cfg") = IO.Path.ChangeExtension(DefaultPPPath_PRG.ToUpper, "ce_cfg") Then
+                                FileCopy(IO.Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "ce_cfg"), IO.Path.ChangeExtension(DefaultPPPath_PRG.ToUpper, "ce_cfg"))
                             End If
                         End If
                     End If
