@@ -288,7 +288,8 @@ Partial Public Class FrmHaupt
                     ' it, so this handler polls again every 3000 ms. The previous instance was
                     ' stopped at the top of this handler.
                     TimerEndProgram = New Timers.Timer() With {
-                        .Interval = 3000
+                        .Interval = 3000,
+                        .SynchronizingObject = Me
                     }
 
                     TimerEndProgram.Start()
