@@ -118,10 +118,10 @@ Partial Public Class FrmHaupt
     Private Sub ProgrammMitMausStarten(e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
         Try
 
-            ' And does not short-circuit. AlleProgrammeGeschlossen therefore runs, and closes open
-            ' part programs, on every click, even when barcode start is active or the row header
-            ' column was clicked.
-            If APPSetting.StartMitBarCodeActiv = False And e.ColumnIndex > -1 And AlleProgrammeGeschlossen() = True Then
+            ' AndAlso short-circuits. AlleProgrammeGeschlossen therefore runs, and closes open
+            ' part programs, only when barcode start is inactive and a column other than the row
+            ' header column was clicked.
+            If APPSetting.StartMitBarCodeActiv = False AndAlso e.ColumnIndex > -1 AndAlso AlleProgrammeGeschlossen() = True Then
                 APPSetting.ErsteVariablenEingabeUebernommen = False
                 My.Forms.FrmVariableEinzelUndMehrfachlaufEinrichten.Opacity = 1
                 ' Setz die Anzeige der Auftrage auf Normaleinstellung zurück
