@@ -504,10 +504,12 @@ Partial Public Class FrmHaupt
       ListeBoxWirdResetet = False
     Catch ex As Exception
       DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+      ListeBoxWirdResetet = False
+      Return False
     End Try
 
     ' True once a matching entry was found, even if the list file does not exist and nothing was
-    ' opened. False only for an empty or unknown barcode.
+    ' opened. False for an empty or unknown barcode, or when an error occurred.
     Return True
   End Function
   Private Sub Grt_MessauftragEinzell_ColumnWidthChanged(sender As Object, e As DataGridViewColumnEventArgs) Handles dgvMessauftragEinzell.ColumnWidthChanged
