@@ -151,13 +151,13 @@ Partial Public Class FrmHaupt
     ''' characters are copied. Example: a text of length 12 needs a buffer of 13 characters and cch
     ''' = 13. The return value is the number of characters copied, or 0 for no text or a bad handle.
     ''' </summary>
-    Private Declare Ansi Function GetWindowText Lib "user32.dll" Alias "GetWindowTextA" (ByVal hwnd As Long, ByVal lpString As String, ByVal cch As Long) As Long
+    Private Declare Ansi Function GetWindowText Lib "user32.dll" Alias "GetWindowTextA" (ByVal hwnd As Integer, ByVal lpString As String, ByVal cch As Integer) As Integer
     ''' <summary>
     ''' Returns the length without the terminating null, so a buffer for GetWindowText needs this
     ''' value plus 1. The result can be larger than the text actually copied, so trim the buffer to
     ''' the count GetWindowText returns.
     ''' </summary>
-    Private Declare Ansi Function GetWindowTextLength Lib "user32.dll" Alias "GetWindowTextLengthA" (ByVal hwnd As Long) As Long
+    Private Declare Ansi Function GetWindowTextLength Lib "user32.dll" Alias "GetWindowTextLengthA" (ByVal hwnd As Integer) As Integer
 
 #End Region
 
