@@ -153,6 +153,7 @@ Partial Public Class FrmHaupt
                                 If DebugMode Then WriteLogFile("{2} " & (New StackTrace).GetFrame(0).GetMethod.Name & ": Can write file <" & TempPP & "> = true")
                             Else
                                 If DebugMode Then WriteLogFile("{3} " & (New StackTrace).GetFrame(0).GetMethod.Name & ": Can write file <" & TempPP & "> = FALSE")
+                                PCD.App.Visible = Visible
                                 Return False
                             End If
 
