@@ -160,6 +160,7 @@ Public Class FrmSplitMuster
                         .Columns("VariableNumber").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
                     Case _TMB
                         .Columns("VariableID").Width = .Width * 0.5
+                        .Columns("VariableNumber").AutoSizeMode = DataGridViewAutoSizeColumnMode.NotSet
                         .Columns("VariableNumber").Width = (.Width * 0.5) / 3
                         .Columns("BarcodeAbschnittStart").Width = (.Width * 0.5) / 3
                         .Columns("BarcodeAbschnittsLaenge").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
@@ -428,14 +429,14 @@ Public Class FrmSplitMuster
 
                                     ' An empty cell value clears the cell and OldCell too, so
                                     ' OldCell must point at a cell here.
-                                    ' WertGeloeschtEintraegeAktualisieren then runs with OldCell
-                                    ' empty.
+                                    ' WertGeloeschtEintraegeAktualisieren runs only when OldCell
+                                    ' is a VariableNumber cell holding a number, before it is
+                                    ' cleared.
                                     Case Nothing, ""
 
                                         .Value = Nothing
+                                        If OldCell.OwningColumn.Name = "VariableNumber" AndAlso IsNumeric(OldCell.Value) Then WertGeloeschtEintraegeAktualisieren(OldCell.Value, curStr)
                                         OldCell.Value = Nothing
-
-                                        WertGeloeschtEintraegeAktualisieren(OldCell.Value, curStr)
 
                                     Case Else
 
@@ -674,7 +675,7 @@ Public Class FrmSplitMuster
 
                                             For z = 0 To .RowCount - 1
 
-                                                If .Rows(z).Cells(0).Value.ToString.ToUpper = rHA.ToUpper Then
+                                                If .Rows(z).Cells(0).Value?.ToString.ToUpper = rHA.ToUpper Then
 
                                                     _exist = True
                                                     Exit For
@@ -719,7 +720,7 @@ Public Class FrmSplitMuster
                                 ' comparison reads that row's value.
                                 For i = 0 To .RowCount - 1
 
-                                    Select Case .Rows(i).Cells("VariableNumber").Value > .Rows(OldCell.RowIndex).Cells("VariableNumber").Value
+                                    Select Case IsNumeric(.Rows(OldCell.RowIndex).Cells("VariableNumber").Value) AndAlso IsNumeric(.Rows(i).Cells("VariableNumber").Value) AndAlso CInt(.Rows(i).Cells("VariableNumber").Value) > CInt(.Rows(OldCell.RowIndex).Cells("VariableNumber").Value)
 
                                         Case True
 
