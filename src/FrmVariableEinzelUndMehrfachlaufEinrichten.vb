@@ -40,9 +40,8 @@ Public Class FrmVariableEinzelUndMehrfachlaufEinrichten
                     VariablenUndEinstellungenEinfachlauf(ProgrammVerzeichnis, APPSetting.ProgrammQuelle)
             End Select
 
-            ' EintraegeDarstellen fills both tables, so with no declared variables the section
-            ' list is not shown either, and only the placeholder rows remain.
-            If PalettenDeklarierteVariablen.Length > 0 Then
+            ' EintraegeDarstellen fills both tables when sections or variables are declared.
+            If PalettenDeklarierteBereiche.Length > 0 Or PalettenDeklarierteVariablen.Length > 0 Then
                 EintraegeDarstellen()
             End If
             ' Übernehmen is placed left of Abbrechen with a gap of twice the margin plus twice the
@@ -51,6 +50,7 @@ Public Class FrmVariableEinzelUndMehrfachlaufEinrichten
             butWeiter.Location = New Point(butAbbrechen.Location.X - butWeiter.Size.Width - butWeiter.Margin.Right * 2 - butWeiter.FlatAppearance.BorderSize * 2, butWeiter.Location.Y)
 
             SuspendLayout()
+            ResumeLayout()
             Refresh()
             TimerEventButtonClick.Start()
             butWeiter.Focus()
@@ -248,6 +248,7 @@ Public Class FrmVariableEinzelUndMehrfachlaufEinrichten
                             LastvalueBool = IniRead(SektionBereiche, SchluessellVariable, DefaultEmpty, MyFileNameLastValues)
                             If LastvalueBool <> "" Then
                                 .Rows(A).Cells("BereicheWahl").Value = LastvalueBool
+                                Continue For
                             End If
 
                         End If
@@ -765,7 +766,7 @@ Ende:
                     MydgvVariablenenbekommen.ReadOnly = True
                 Else
                     ' Typing is allowed only for variables without a preset list.
-                    MydgvVariablenenbekommen.ReadOnly = PalettenDeklarierteVariablen(CurCell.Row).VorauswahlString <> ""
+                    MydgvVariablenenbekommen.ReadOnly = PalettenDeklarierteVariablen(MydgvVariablenenbekommen.CurrentCell.RowIndex).VorauswahlString <> ""
                 End If
             End If
         Catch ex As Exception
