@@ -412,20 +412,13 @@ Public Class FrmVariablePalettenlaufEinrichten
                             ' Areas without stored state get True, so new areas start selected.
                             If GesetztBereiche.Count <= n Then GesetztBereiche.Add(True)
 
-                            If APPSetting.ZuletztVerwendeteVariablenwertFuerJedesProgrammVorschlagen Then
-
-                                Dim cellWert As String = IniRead("Areas", dgvMessauftragPalettenlaufBereiche.Rows(n).Cells("Bereiche").Value.ToString, "", APPSetting.FolderAlleUserEinstellungen & "LastUsedValues.dat")
-
-                                If cellWert <> "" Then dgvMessauftragPalettenlaufBereiche.Rows(n).Cells("BereicheWahl").Value = cellWert
-
-                            End If
-
                             Select Case n
 
                                 Case Is <= GesetztBereiche.Count
 
                                     ' BeimStartNullen areas always start unchecked. Others take
-                                    ' their stored state, where 0 or False means unchecked.
+                                    ' their stored state, where 0 or False means unchecked, and a
+                                    ' last used value replaces it when suggestions are on.
                                     Select Case PalettenDeklarierteBereiche(n).BeimStartNullen
 
                                         Case True
@@ -444,6 +437,14 @@ Public Class FrmVariablePalettenlaufEinrichten
 
                                                     .Rows(n).Cells("BereicheWahl").Value = True
                                             End Select
+
+                                            If APPSetting.ZuletztVerwendeteVariablenwertFuerJedesProgrammVorschlagen Then
+
+                                                Dim cellWert As String = IniRead("Areas", dgvMessauftragPalettenlaufBereiche.Rows(n).Cells("Bereiche").Value.ToString, "", APPSetting.FolderAlleUserEinstellungen & "LastUsedValues.dat")
+
+                                                If cellWert <> "" Then dgvMessauftragPalettenlaufBereiche.Rows(n).Cells("BereicheWahl").Value = cellWert
+
+                                            End If
                                     End Select
 
                                 Case Else
@@ -1237,7 +1238,7 @@ Public Class FrmVariablePalettenlaufEinrichten
 
                             If .CurrentCell.RowIndex = .Rows.Count - 1 Then
 
-                                For n As Integer = .CurrentCell.ColumnIndex + 1 To .Columns.Count
+                                For n As Integer = .CurrentCell.ColumnIndex + 1 To .Columns.Count - 1
                                     ' Read from the same ini file as column visibility.
                                     Dim visibilityCol As Boolean = CBool(IniRead("ReleaseStatus", n, CStr(True), APPSetting.FolderAlleUserEinstellungen & "ForTestReleasedList.ini"))
                                     If visibilityCol Then
@@ -1690,7 +1691,7 @@ Public Class FrmVariablePalettenlaufEinrichten
 
                             Next
 
-                            If pos.X > .Width Then pos.X += .Width
+                            If pos.X > .Width Then pos.X = .Width
 
                             For n As Integer = 0 To CurCell.Row
 
@@ -1698,7 +1699,7 @@ Public Class FrmVariablePalettenlaufEinrichten
 
                             Next
 
-                            If pos.Y > .Height Then pos.Y += .Height
+                            If pos.Y > .Height Then pos.Y = .Height
 
                             taskmenu.Show(dgvVariablePalettenlaufEinrichten, pos.X, pos.Y)
 
@@ -1743,7 +1744,7 @@ Public Class FrmVariablePalettenlaufEinrichten
 
                         Case Else
 
-                            .CurrentCell.ReadOnly = PalettenDeklarierteVariablen(CurCell.Row).VorauswahlString <> ""
+                            .CurrentCell.ReadOnly = PalettenDeklarierteVariablen(.CurrentCell.RowIndex).VorauswahlString <> ""
 
                     End Select
                 End If
