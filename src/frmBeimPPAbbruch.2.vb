@@ -136,13 +136,19 @@ Public Class frmBeimPPAbbruch
             For n = 1 To 3
                 Dim aproc As Process
                 Dim procs() As Process = Process.GetProcessesByName(curProcess) 'liefert alle Prozesse mit dem angegebenen Namen
-                For Each aproc In procs
-                    If aproc.CloseMainWindow Then
+                Try
+                    For Each aproc In procs
+                        If aproc.CloseMainWindow Then
 
-                    Else
-                        aproc.Kill()
-                    End If
-                Next
+                        Else
+                            aproc.Kill()
+                        End If
+                    Next
+                Finally
+                    For Each p As Process In procs
+                        p.Dispose()
+                    Next
+                End Try
 
                 'warten bis wirklich geschlossen ist und zum Schluss trotzdem schliessen oder vor dem starten eines laufenden Programs, Programs killen, damit Neustart nur 1 form ist
                 If frmHaupt.InvokeRequired Then
