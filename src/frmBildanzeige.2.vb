@@ -71,6 +71,11 @@ Public Class frmBildanzeige
 
             PicWithRMClick = False
 
+            If Me.pic_Anzeige.Image IsNot Nothing Then
+                Me.pic_Anzeige.Image.Dispose()
+                Me.pic_Anzeige.Image = Nothing
+            End If
+
             With frmHaupt
                 .Show()
                 .Refresh()
@@ -333,7 +338,7 @@ Public Class frmBildanzeige
 
             ' Cancelling first closes this form and restores the main form before its fixture
             ' setup view is opened.
-            but_Abbrechen.PerformClick()
+            but_Abbrechen_Click(but_Abbrechen, System.EventArgs.Empty)
             frmHaupt.rbtAnsichtProgrammeinstellungen.PerformClick()
             frmHaupt.butConfigPallet.PerformClick()
 
