@@ -2,18 +2,18 @@ Partial Public Class frmEinstellungen
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' This handler also handles txtVerzoegerungszeitBeiBCStart.TextChanged, but it only corrects
-    ''' tbx_AnzeigeDauerBeiBarcodestart. Each assignment to .Text raises TextChanged again, so the
+    ''' This handler also handles txtVerzoegerungszeitBeiBCStart.TextChanged and corrects the
+    ''' textbox that raised the event. Each assignment to .Text raises TextChanged again, so the
     ''' handler re-enters on the corrected text. It stops because "0" and a string without a minus
     ''' pass both checks unchanged.
     ''' </summary>
     Private Sub tbx_AnzeigeDauerBeiBarcodestart_TextChanged(sender As Object, e As EventArgs) Handles tbx_AnzeigeDauerBeiBarcodestart.TextChanged, txtVerzoegerungszeitBeiBCStart.TextChanged
         Try
-            With tbx_AnzeigeDauerBeiBarcodestart
+            With DirectCast(sender, System.Windows.Forms.Control)
                 ' Non-numeric input, including an empty box or a lone "-", becomes "0".
                 If IsNumeric(.Text) = False Then .Text = 0
                 ' A leading minus is removed, so "-5" becomes "5" and the value is never negative.
-                If Strings.Left(tbx_AnzeigeDauerBeiBarcodestart.Text, 1) = "-" Then .Text = Strings.Right(.Text, .Text.Length - 1)
+                If Strings.Left(.Text, 1) = "-" Then .Text = Strings.Right(.Text, .Text.Length - 1)
             End With
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace)
