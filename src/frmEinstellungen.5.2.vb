@@ -9,7 +9,7 @@ Partial Public Class frmEinstellungen
     Private Function SetDefaultPartProgram(ByRef MyCurAdress As Label) As Boolean
         Try
 
-            Dim fd As OpenFileDialog = New OpenFileDialog()
+            Using fd As OpenFileDialog = New OpenFileDialog()
             With fd
                 .Filter = Languege.SpeichernLadenMenu(3) + " (*.prg)|*.PRG|All files|*.*"
 
@@ -36,6 +36,7 @@ Partial Public Class frmEinstellungen
                 End If
 
             End With
+            End Using
             ' True also when the user cancels; False only after a logged exception.
             Return True
 
