@@ -9,7 +9,7 @@ Partial Public Class FrmEinstellungen
 
             'Dateiauswahl
 
-            Dim fildial As New OpenFileDialog
+            Using fildial As New OpenFileDialog
             With fildial
 
                 ' Opening in the folder of the currently configured program; otherwise the dialog
@@ -24,6 +24,7 @@ Partial Public Class FrmEinstellungen
                     Me.lblAplicationFullName.Text = .FileName
                 End If
             End With
+            End Using
 
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
@@ -149,7 +150,7 @@ Partial Public Class FrmEinstellungen
 
             Dim maxWidth As Single = 0
             Dim cbx As ComboBox = DirectCast(sender, ComboBox)
-            Dim g As Graphics = cbx.CreateGraphics
+            Using g As Graphics = cbx.CreateGraphics
 
             ' Only the current Text is measured, so maxWidth is simply that text's width. Empty
             ' text gives 0, and DropDownWidth rejects values below 1 with
@@ -157,6 +158,7 @@ Partial Public Class FrmEinstellungen
             maxWidth = Math.Max(maxWidth, g.MeasureString(cbx.Text, cbx.Font).Width)
             ' Only the drop-down list is widened; the closed box keeps its width.
             cbx.DropDownWidth = CInt(maxWidth)
+            End Using
 
         Catch ex As Exception
 
