@@ -66,6 +66,7 @@ Partial Public Class frmHaupt
             End If
             Return True ' Keiner der Prozesse aus der Liste ist geöffnet
         Catch ex As Exception
+            FileClose(1)
             DebugdateiSchreibenUndSchliessen(ex.StackTrace)
         End Try
     End Function
