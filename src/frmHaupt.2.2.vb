@@ -172,9 +172,10 @@ Partial Public Class frmHaupt
             Refresh()
         Catch ex As Exception
             ' An exception anywhere above skips all remaining steps, including
-            ' StarteinstellungenHauptForm. Only the stack trace is passed on, and the form keeps
-            ' loading.
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
+            ' StarteinstellungenHauptForm. The full exception text is passed on, and the program
+            ' ends.
+            DebugdateiSchreibenUndSchliessen(ex.ToString)
+            End
         End Try
 
     End Sub
