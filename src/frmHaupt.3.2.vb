@@ -135,6 +135,7 @@ Partial Public Class frmHaupt
                 Catch ex As Exception
                     MsgBox("The application must be started as administrator, set please the property, ""Run as administrator""!", vbSystemModal + vbInformation, "PC-DMIS is not started")
                     Me.Close()
+                    Exit Sub
                 End Try
 
                 PCD.Parts = PCD.App.PartPrograms
@@ -142,6 +143,7 @@ Partial Public Class frmHaupt
 
                 MsgBox("PC-DMIS has to be started!", vbSystemModal + vbInformation, "PC-DMIS is not started")
                 Me.Close()
+                Exit Sub
             End If
 
             ' PCDMISVersion is filled only when the dongle exists; the 7.x and 8 branches below
@@ -187,7 +189,7 @@ Partial Public Class frmHaupt
             ' SpracheAusPCDMIS is still set True.
             If File.Exists(FolderPCDMISSpracheEinstellungen & "Language.dat") Then
                 FileOpen(1, FolderPCDMISSpracheEinstellungen & "Language.dat", OpenMode.Input)
-                PCDMISSprache = LineInput(1)
+                If Not EOF(1) Then PCDMISSprache = LineInput(1)
                 FileClose(1)
                 SpracheAusPCDMIS = True
                 'Schreibweise für deutsch vereinheitlichen
@@ -345,6 +347,7 @@ Partial Public Class frmHaupt
             GepruefterPfad = APPAdresse & "Pausezeiten.dat"
             If File.Exists(GepruefterPfad) Then
                 FileOpen(1, GepruefterPfad, OpenMode.Input)
+                Try
                 Dim readString, readString2 As String
 
                 readString = LineInput(1)
@@ -375,7 +378,9 @@ Partial Public Class frmHaupt
                     APPSetting.Zeit_ProgrammEnde = CDbl(Trim(Split(readString2, ";", -1, CompareMethod.Binary)(1))) * 1000
                 End If
 
-                FileClose(1)
+                Finally
+                    FileClose(1)
+                End Try
 
                 StatusText.Text = WartenAufMessauftrag
                 StatusText.BackColor = Me.BackColor
@@ -449,10 +454,11 @@ Partial Public Class frmHaupt
                                 If File.Exists(APPSetting.FolderAlleUserEinstellungen & "CmdsList.set") Then
                                     Dim LineString As String = ""
                                     FileOpen(1, APPSetting.FolderAlleUserEinstellungen & "CmdsList.set", OpenMode.Input)
+                                    Try
                                     Do While Not EOF(1)
                                         LineString = LineInput(1)
                                         If Listen(ID).Startkommando.ToUpper = Split(LineString, ";", -1, CompareMethod.Binary)(0).ToUpper Then
-                                            If File.Exists(Split(LineString, ";", -1, CompareMethod.Binary)(1)) Then
+                                            If Split(LineString, ";", -1, CompareMethod.Binary).Length > 1 AndAlso File.Exists(Split(LineString, ";", -1, CompareMethod.Binary)(1)) Then
                                                 If Split(LineString, ";", -1, CompareMethod.Binary).Length > 1 Then
                                                     ' The type is the text after the first dot of the
                                                     ' last field, e.g. "D:\Lists\Line1.SIM" gives "SIM".
@@ -504,7 +510,9 @@ Partial Public Class frmHaupt
                                             Exit Do
                                         End If
                                     Loop
-                                    FileClose(1)
+                                    Finally
+                                        FileClose(1)
+                                    End Try
                                 End If
                         End Select
 
