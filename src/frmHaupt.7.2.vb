@@ -257,7 +257,7 @@ Partial Public Class frmHaupt
                             ' A pallet number beyond the defined programs clears the values of the
                             ' existing rows.
                             For d As Integer = 0 To LaufvariablenPalettenlauf.Length / DefinierteAnzahlDerProgramme - 1
-                                .Rows(d).Cells("VariablenWerte").Value = ""
+                                If d < .RowCount Then .Rows(d).Cells("VariablenWerte").Value = ""
                             Next
                         End If
                         .ReadOnly = True
