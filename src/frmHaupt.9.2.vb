@@ -316,9 +316,9 @@ Partial Public Class frmHaupt
                         End Try
 
                         Try
-                            ' Gives for example "C:\TEILE\WELLE._ce_cfg". The cut is on "PRG"
-                            ' without the dot, unlike the names above.
-                            Datei = Split(Auswahl.ToUpper(), "PRG")(0) & "_ce_cfg"
+                            ' Gives for example "C:\TEILE\WELLE_.ce_cfg". The cut is on ".PRG"
+                            ' with the dot, like the names above.
+                            Datei = Split(Auswahl.ToUpper(), ".PRG")(0) & "_.ce_cfg"
                             If IO.File.Exists(Datei) Then
                                 Kill(Datei)
                             End If
