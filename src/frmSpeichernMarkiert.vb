@@ -95,7 +95,9 @@ Public Class frmSpeichernMarkiert
 
                                     ' Image.FromFile keeps the picture file locked while the image
                                     ' is in use.
+                                    Dim AltesBild As Image = FrmHaupt.Pic_Gruppe.Image
                                     FrmHaupt.Pic_Gruppe.Image = Image.FromFile(BildGruppe)
+                                    If AltesBild IsNot Nothing Then AltesBild.Dispose()
                                 End If
                             Else
                                 FrmHaupt.Pic_Gruppe.Image = Nothing
@@ -106,6 +108,8 @@ Public Class frmSpeichernMarkiert
                             FileClose(ListeSpeichern)
 
 
+                        Else
+                            Exit Sub
                         End If
 
                     End If
@@ -197,6 +201,7 @@ Public Class frmSpeichernMarkiert
                 ' If the file cannot be read as a bitmap, this throws and the label keeps its
                 ' previous path.
                 img = New Bitmap(BildAuswahl.FileName)
+                img.Dispose()
                 ImageDetails = New System.IO.FileInfo(BildAuswahl.FileName)
                 Size = CStr(ImageDetails.Length \ 1024)
 
