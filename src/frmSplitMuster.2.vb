@@ -133,6 +133,7 @@ Public Class frmSplitMuster
                         .Columns.Item("VariableNumber").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
                     Case yes
                         .Columns.Item("VariableID").Width = .Width / 2
+                        .Columns.Item("VariableNumber").AutoSizeMode = DataGridViewAutoSizeColumnMode.None
                         .Columns.Item("VariableNumber").Width = .Width / 3 / 2
                         .Columns.Item("BarcodeAbschnittStart").Width = .Width / 3 / 2
                         .Columns.Item("BarcodeAbschnittsLaenge").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
@@ -450,7 +451,7 @@ Public Class frmSplitMuster
                 Select Case IsNumeric(sender.ToString)
                     Case no
                         For iRow = 0 To .RowCount - 1
-                            GreaterValue = .Rows(iRow).Cells("VariableNumber").Value > .Rows(OldCell.RowIndex).Cells("VariableNumber").Value
+                            GreaterValue = IsNumeric(.Rows(OldCell.RowIndex).Cells("VariableNumber").Value) AndAlso Val(CStr(.Rows(iRow).Cells("VariableNumber").Value)) > Val(CStr(.Rows(OldCell.RowIndex).Cells("VariableNumber").Value))
                             Select Case GreaterValue
                                 Case yes
                                     .Rows(iRow).Cells("VariableNumber").Value = .Rows(iRow).Cells("VariableNumber").Value - 1
@@ -509,10 +510,12 @@ Public Class frmSplitMuster
 
     ''' <summary>
     ''' Lowers by one every VariableNumber greater than OldCell.Value as it stands at the call; a
-    ''' number equal to 1 is cleared instead. Rows with an empty number are skipped.
+    ''' number equal to 1 is cleared instead. Rows with an empty number are skipped. Nothing is
+    ''' changed when OldCell.Value is empty.
     ''' </summary>
     Private Sub WertGeloeschtEintraegeAktualisieren(ByVal OldValue As String, ByVal NewValue As String)
         Try
+            If IsNothing(OldCell.Value) Then Exit Sub
             Const Yes As Boolean = True
             Const No As Boolean = False
             With dgvVariablenAnzahl
