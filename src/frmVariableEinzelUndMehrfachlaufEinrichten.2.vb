@@ -224,7 +224,7 @@ Public Class frmVariableEinzelUndMehrfachlaufEinrichten
                     VariablenUndEinstellungenEinfachlauf(ProgrammVerzeichnis, ProgrammQuelle)
             End Select
 
-            If (PalettenDeklarierteVariablen.Length > 0) Or (PalettenDeklarierteVariablen.Length > 0) Then
+            If (PalettenDeklarierteBereiche.Length > 0) Or (PalettenDeklarierteVariablen.Length > 0) Then
                 Call EintraegeDarstellen()
             End If
             Me.Refresh()
