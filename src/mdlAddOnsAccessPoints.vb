@@ -373,7 +373,9 @@ Module mdlAddOnsAccessPoints
         FrmHaupt.WindowState = FormWindowState.Minimized
 
         ' The box is modal, so the add-on loop waits until the operator confirms.
-        MessageBox.Show(New Form With {.TopMost = True}, ex.Message & vbNewLine & vbNewLine & "AddOn Type: " & AddOnType, Application.ProductName & " " & Application.ProductVersion, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Using OwnerForm As New Form With {.TopMost = True}
+            MessageBox.Show(OwnerForm, ex.Message & vbNewLine & vbNewLine & "AddOn Type: " & AddOnType, Application.ProductName & " " & Application.ProductVersion, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Using
 
         FrmHaupt.WindowState = X
 
