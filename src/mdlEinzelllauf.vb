@@ -104,7 +104,8 @@ Module mdlEinzelllauf
                 Dim newHeight As Integer = Decimal.Multiply(WPercentageVal, bmp.Height)
 
                 ' careful for aspect ratio
-                Dim newBitmap = New Bitmap(Image.FromFile(SourceImage), NewWidth, newHeight)
+                Dim newBitmap = New Bitmap(bmp, NewWidth, newHeight)
+                bmp.Dispose()
 
                 Return newBitmap
             Else
@@ -716,7 +717,10 @@ AnzeigenOhneFilter:
                     FileOpen(dateiNummer, varFileName, OpenMode.Input, OpenAccess.Default)
                     curZeile = LineInput(dateiNummer) ' Zeilenwert in String schreiben
                 Catch ex As Exception
-
+                    FileClose(dateiNummer)
+                    PCDMIS_OI.FrmHaupt.Visible = True
+                    DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+                    Exit Sub
                 End Try
 
                 Do While Not EOF(dateiNummer)
@@ -894,10 +898,12 @@ AnzeigenOhneFilter:
                             PCDMIS_OI.FrmHaupt.dgvMessauftragEinzell.RowCount = 1
                             PCDMIS_OI.FrmHaupt.tbx_PPFilter.Text = ""
                             Dim i As Integer
+                            Try
                             Do While Not EOF(DateiNummer)
                                 curZeile = LineInput(DateiNummer) ' Zeilenwert in String schreiben
                                 i = PCDMIS_OI.FrmHaupt.dgvMessauftragEinzell.RowCount - 1 ' Aktuelle Zeile
                                 PCDMIS_OI.FrmHaupt.dgvMessauftragEinzell.RowCount += 1
+                                PCDMIS_OI.FrmHaupt.dgvMessauftragEinzell.Rows(i).Cells("Nummer_Einzell").Value = i + 1
 
                                 PCDMIS_OI.FrmHaupt.dgvMessauftragEinzell.Rows(i).Cells("Programm_Einzell").Value = Split(curZeile, ";")(0)
                                 PCDMIS_OI.FrmHaupt.dgvMessauftragEinzell.Rows(i).Cells("Pfad_Einzell").Value = Split(curZeile, ";")(1)
@@ -927,8 +933,9 @@ AnzeigenOhneFilter:
                                     PCDMIS_OI.FrmHaupt.dgvMessauftragEinzell.Rows(i).Cells("Grafik_Einzell").Value = Image.FromFile(APPAdresse + "Start.jpg".ToString)
                                 End If
                             Loop
-
+                            Finally
                             FileClose(DateiNummer)   ' Datei schliessen
+                            End Try
                             ' The imported rows are copied into the startup file before the file
                             ' name is recorded as the loaded list.
                             SchaltflaecheEinzelllaufSpeichern()
@@ -945,10 +952,12 @@ AnzeigenOhneFilter:
                             FileOpen(DateiNummer, PCDMIS_OI.FrmHaupt.MessauftragEinrichten.FileName, OpenMode.Input, OpenAccess.Default)   ' Datei öffnen
                             PCDMIS_OI.FrmHaupt.dgvMessauftragListen.RowCount = 1
                             Dim i As Integer
+                            Try
                             Do While Not EOF(DateiNummer)
                                 curZeile = LineInput(DateiNummer) ' Zeilenwert in String schreiben
                                 i = PCDMIS_OI.FrmHaupt.dgvMessauftragListen.RowCount - 1 ' Aktuelle Zeile anhand der vorhandenen Datensätze
                                 PCDMIS_OI.FrmHaupt.dgvMessauftragListen.RowCount += 1
+                                PCDMIS_OI.FrmHaupt.dgvMessauftragListen.Rows(i).Cells("Nummer_Liste").Value = i + 1
 
                                 PCDMIS_OI.FrmHaupt.dgvMessauftragListen.Rows(i).Cells("Liste_Liste").Value = Split(curZeile, ";")(0)
                                 PCDMIS_OI.FrmHaupt.dgvMessauftragListen.Rows(i).Cells("Pfad_Liste").Value = Split(curZeile, ";")(1)
@@ -979,8 +988,9 @@ AnzeigenOhneFilter:
                                     PCDMIS_OI.FrmHaupt.dgvMessauftragListen.Rows(i).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse + "Start.jpg".ToString)
                                 End If
                             Loop
-
+                            Finally
                             FileClose(DateiNummer)   ' Datei schliessen
+                            End Try
                             SchaltflaecheListenListeSpeichern()
                             APPSetting.GeladeneListe.Mehrfachlauf.Liste = PCDMIS_OI.FrmHaupt.MessauftragEinrichten.FileName
                             FrmHaupt.HauptleisteAnzeige()
@@ -996,10 +1006,12 @@ AnzeigenOhneFilter:
                             PCDMIS_OI.FrmHaupt.dgvMessauftragListenPalettenlauf.RowCount = 1
                             PCDMIS_OI.FrmHaupt.tbx_PPFilter.Text = ""
                             Dim i As Integer
+                            Try
                             Do While Not EOF(DateiNummer)
                                 curZeile = LineInput(DateiNummer) ' Zeilenwert in String schreiben
                                 i = PCDMIS_OI.FrmHaupt.dgvMessauftragListenPalettenlauf.RowCount - 1 ' Aktuelle Zeile
                                 PCDMIS_OI.FrmHaupt.dgvMessauftragListenPalettenlauf.RowCount += 1
+                                PCDMIS_OI.FrmHaupt.dgvMessauftragListenPalettenlauf.Rows(i).Cells("Nummer_Liste").Value = i + 1
 
                                 PCDMIS_OI.FrmHaupt.dgvMessauftragListenPalettenlauf.Rows(i).Cells("Programm_Liste").Value = Split(curZeile, ";")(0)
                                 PCDMIS_OI.FrmHaupt.dgvMessauftragListenPalettenlauf.Rows(i).Cells("Pfad_Liste").Value = Split(curZeile, ";")(1)
@@ -1028,8 +1040,9 @@ AnzeigenOhneFilter:
                                     PCDMIS_OI.FrmHaupt.dgvMessauftragListenPalettenlauf.Rows(i).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse + "Start.jpg".ToString)
                                 End If
                             Loop
-
+                            Finally
                             FileClose(DateiNummer)   ' Datei schliessen
+                            End Try
                             SchaltflaechePalettenprogrammListeSpeichern()
                             APPSetting.GeladeneListe.Palettenlauf = PCDMIS_OI.FrmHaupt.MessauftragEinrichten.FileName
                             FrmHaupt.HauptleisteAnzeige()
@@ -1043,6 +1056,7 @@ AnzeigenOhneFilter:
 
             PCDMIS_OI.FrmHaupt.Visible = True
         Catch ex As Exception
+            PCDMIS_OI.FrmHaupt.Visible = True
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
         End Try
     End Sub
