@@ -9,6 +9,11 @@ Module mdlKommentareFuerMSGBOX
     ''' in this module overwrites it.
     ''' </summary>
     Dim Abfrage
+    Private Function ZeigeMeldung(text As String, caption As String, buttons As MessageBoxButtons, icon As MessageBoxIcon) As DialogResult
+        Using owner As New Form With {.TopMost = True}
+            Return MessageBox.Show(owner, text, caption, buttons, icon)
+        End Using
+    End Function
     Public Sub InfoProgrammFuerBarCodeNichtEingerichtet(Optional usedBc As String = "")
         Try
             ' Pending window messages are processed before the modal box blocks the UI thread, so
@@ -19,7 +24,7 @@ Module mdlKommentareFuerMSGBOX
                 ' Text 105 is a template with a "{0}" placeholder that receives the barcode. If no
                 ' barcode is passed, bch stays empty and the message shows only texts 1 and 2.
                 If usedBc <> "" Then bch = .KommentareFuerMSGBOX(105).Replace("{0}", usedBc)
-                Abfrage = MessageBox.Show(New Form With {.TopMost = True}, .KommentareFuerMSGBOX(1) & " " & bch & Chr(10) & .KommentareFuerMSGBOX(2), .KommentareFuerMSGBOX(3), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Abfrage = ZeigeMeldung(.KommentareFuerMSGBOX(1) & " " & bch & Chr(10) & .KommentareFuerMSGBOX(2), .KommentareFuerMSGBOX(3), MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 ' The cursor goes back to the barcode field only in barcode-start mode, so the
                 ' next scan lands there without a click.
                 If APPSetting.StartMitBarCodeActiv Then FrmHaupt.tbxBarkodeStart.Focus()
@@ -36,11 +41,11 @@ Module mdlKommentareFuerMSGBOX
             ' "<>".
             If bc Is Nothing = False Then
                 With Languege
-                    Abfrage = MessageBox.Show(New Form With {.TopMost = True}, .KommentareFuerMSGBOX(75) & " <" & bc & "> " & Chr(10) & .KommentareFuerMSGBOX(76), .KommentareFuerMSGBOX(77), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    Abfrage = ZeigeMeldung(.KommentareFuerMSGBOX(75) & " <" & bc & "> " & Chr(10) & .KommentareFuerMSGBOX(76), .KommentareFuerMSGBOX(77), MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End With
             Else
                 With Languege
-                    Abfrage = MessageBox.Show(New Form With {.TopMost = True}, .KommentareFuerMSGBOX(75) & Chr(10) & .KommentareFuerMSGBOX(76), .KommentareFuerMSGBOX(77), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    Abfrage = ZeigeMeldung(.KommentareFuerMSGBOX(75) & Chr(10) & .KommentareFuerMSGBOX(76), .KommentareFuerMSGBOX(77), MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End With
             End If
 
@@ -53,7 +58,7 @@ Module mdlKommentareFuerMSGBOX
     Public Sub InfoProgrammWurdeGesperrt()
         Try
             Application.DoEvents()
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(52), Languege.KommentareFuerMSGBOX(51), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(52), Languege.KommentareFuerMSGBOX(51), MessageBoxButtons.OK, MessageBoxIcon.Warning)
             If APPSetting.StartMitBarCodeActiv Then FrmHaupt.tbxBarkodeStart.Focus()
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
@@ -62,7 +67,7 @@ Module mdlKommentareFuerMSGBOX
     Public Sub InfoListeWurdeGesperrt()
         Try
             Application.DoEvents()
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(104), Languege.KommentareFuerMSGBOX(103), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(104), Languege.KommentareFuerMSGBOX(103), MessageBoxButtons.OK, MessageBoxIcon.Warning)
             If APPSetting.StartMitBarCodeActiv Then FrmHaupt.tbxBarkodeStart.Focus()
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
@@ -72,7 +77,7 @@ Module mdlKommentareFuerMSGBOX
         Try
             Application.DoEvents()
             ' Unlike the barcode-related messages, this one does not refocus the barcode field.
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(4), Languege.KommentareFuerMSGBOX(5), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(4), Languege.KommentareFuerMSGBOX(5), MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
         End Try
@@ -81,7 +86,7 @@ Module mdlKommentareFuerMSGBOX
         Try
             Application.DoEvents()
             ' This text is fixed English and does not come from the language table.
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, "PC-DMIS has to be started !!!", "PC-DMIS not running !", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Abfrage = ZeigeMeldung("PC-DMIS has to be started !!!", "PC-DMIS not running !", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
         End Try
@@ -94,7 +99,7 @@ Module mdlKommentareFuerMSGBOX
             ' The file name comes first, followed by a blank line (two CR LF pairs), then texts 8
             ' and 9 joined by a space.
             Dim str As String = $"{sFile & Chr(13) & Chr(10) & Chr(13) & Chr(10)}{Languege.KommentareFuerMSGBOX(8)} {Languege.KommentareFuerMSGBOX(9)}"
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, str, Languege.KommentareFuerMSGBOX(10), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Abfrage = ZeigeMeldung(str, Languege.KommentareFuerMSGBOX(10), MessageBoxButtons.OK, MessageBoxIcon.Error)
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
         End Try
@@ -102,7 +107,7 @@ Module mdlKommentareFuerMSGBOX
     Public Sub InfoNochKeinProgrammEingerichtet()
         Try
             Application.DoEvents()
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(11), Languege.KommentareFuerMSGBOX(12), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(11), Languege.KommentareFuerMSGBOX(12), MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
         End Try
@@ -110,7 +115,7 @@ Module mdlKommentareFuerMSGBOX
     Public Sub InfoNochKeineListeEingerichtet()
         Try
             Application.DoEvents()
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(66), Languege.KommentareFuerMSGBOX(65), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(66), Languege.KommentareFuerMSGBOX(65), MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
         End Try
@@ -118,7 +123,7 @@ Module mdlKommentareFuerMSGBOX
     Public Sub InfoPasswortWiederhollungStimmtNicht()
         Try
             Application.DoEvents()
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(13), Languege.KommentareFuerMSGBOX(14), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(13), Languege.KommentareFuerMSGBOX(14), MessageBoxButtons.OK, MessageBoxIcon.Error)
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
         End Try
@@ -127,7 +132,7 @@ Module mdlKommentareFuerMSGBOX
         Try
             ' This method skips Application.DoEvents, and text 14 serves as both message and
             ' caption.
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(14), Languege.KommentareFuerMSGBOX(14), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(14), Languege.KommentareFuerMSGBOX(14), MessageBoxButtons.OK, MessageBoxIcon.Error)
         Catch ex As Exception
 
         End Try
@@ -135,7 +140,7 @@ Module mdlKommentareFuerMSGBOX
     Public Sub InfoKonfigurationFehlerhaftOderProgrammeNichtEingerichtet()
         Try
             Application.DoEvents()
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(15), Languege.KommentareFuerMSGBOX(16), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(15), Languege.KommentareFuerMSGBOX(16), MessageBoxButtons.OK, MessageBoxIcon.Error)
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
         End Try
@@ -144,7 +149,7 @@ Module mdlKommentareFuerMSGBOX
         Try
             Application.DoEvents()
             ' A backslash is appended to the selected folder, so "C:\Prog" is shown as "C:\Prog\".
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(17) & FrmHaupt.Ordnerauswahl.SelectedPath & "\" & Chr(10) & Languege.KommentareFuerMSGBOX(18), Languege.KommentareFuerMSGBOX(19), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(17) & FrmHaupt.Ordnerauswahl.SelectedPath & "\" & Chr(10) & Languege.KommentareFuerMSGBOX(18), Languege.KommentareFuerMSGBOX(19), MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
         End Try
@@ -162,7 +167,7 @@ Module mdlKommentareFuerMSGBOX
             Application.DoEvents()
             ' In VB, + binds tighter than &, so ii + 1 is added before it is joined into the text.
             ' A zero-based index ii = 2 is shown as 3.
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(23) & ii + 1 & " " & Languege.KommentareFuerMSGBOX(24) & Chr(10) & Languege.KommentareFuerMSGBOX(25), Languege.KommentareFuerMSGBOX(26), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(23) & ii + 1 & " " & Languege.KommentareFuerMSGBOX(24) & Chr(10) & Languege.KommentareFuerMSGBOX(25), Languege.KommentareFuerMSGBOX(26), MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
         End Try
@@ -170,7 +175,7 @@ Module mdlKommentareFuerMSGBOX
     Public Sub InfoLaengeUeberschritten()
         Try
             Application.DoEvents()
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(47) & Chr(10), Languege.KommentareFuerMSGBOX(48), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(47) & Chr(10), Languege.KommentareFuerMSGBOX(48), MessageBoxButtons.OK, MessageBoxIcon.Error)
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
         End Try
@@ -184,7 +189,7 @@ Module mdlKommentareFuerMSGBOX
             Application.DoEvents()
             ' If NameRegisterKarte is Nothing, ToUpper throws. The catch then makes the function
             ' return False.
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, NameRegisterKarte.ToUpper & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Languege.KommentareFuerMSGBOX(27) & Chr(13) & Chr(10) & Languege.KommentareFuerMSGBOX(28), Languege.KommentareFuerMSGBOX(29), MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            Abfrage = ZeigeMeldung(NameRegisterKarte.ToUpper & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Languege.KommentareFuerMSGBOX(27) & Chr(13) & Chr(10) & Languege.KommentareFuerMSGBOX(28), Languege.KommentareFuerMSGBOX(29), MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             ' Abfrage holds a DialogResult, so Abfrage.Yes and Abfrage.No resolve to
             ' DialogResult.Yes and DialogResult.No.
             Select Case Abfrage
@@ -204,7 +209,7 @@ Module mdlKommentareFuerMSGBOX
     Public Function InfoListeListeSpeichern(NameRegisterKarte As String) As Boolean
         Try
             Application.DoEvents()
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, NameRegisterKarte.ToUpper & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Languege.KommentareFuerMSGBOX(67) & Chr(13) & Chr(10) & Languege.KommentareFuerMSGBOX(68), Languege.KommentareFuerMSGBOX(69), MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            Abfrage = ZeigeMeldung(NameRegisterKarte.ToUpper & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Languege.KommentareFuerMSGBOX(67) & Chr(13) & Chr(10) & Languege.KommentareFuerMSGBOX(68), Languege.KommentareFuerMSGBOX(69), MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             Select Case Abfrage
                 Case Abfrage.Yes
                     Return True
@@ -274,7 +279,7 @@ Module mdlKommentareFuerMSGBOX
     Public Function AbfrageSollProgrammGeschlossenWerden() As Integer
         Try
             Application.DoEvents()
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(49), Languege.KommentareFuerMSGBOX(50), MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(49), Languege.KommentareFuerMSGBOX(50), MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             Return Abfrage
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
@@ -283,7 +288,7 @@ Module mdlKommentareFuerMSGBOX
     Public Sub NochKeinProgrammOffen()
         Try
             Application.DoEvents()
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(53), Languege.KommentareFuerMSGBOX(54), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(53), Languege.KommentareFuerMSGBOX(54), MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
         End Try
@@ -291,7 +296,7 @@ Module mdlKommentareFuerMSGBOX
     Public Sub NochKeinProgrammAusgewaehlt()
         Try
             Application.DoEvents()
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(55), Languege.KommentareFuerMSGBOX(56), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(55), Languege.KommentareFuerMSGBOX(56), MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
         End Try
@@ -300,7 +305,7 @@ Module mdlKommentareFuerMSGBOX
         Try
             Application.DoEvents()
             ' The file name goes on its own line after a CR LF.
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(57) & Chr(13) & Chr(10) & FileName, Languege.KommentareFuerMSGBOX(58), MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(57) & Chr(13) & Chr(10) & FileName, Languege.KommentareFuerMSGBOX(58), MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
         End Try
@@ -308,7 +313,7 @@ Module mdlKommentareFuerMSGBOX
     Public Sub InfoParameterFehlen()
         Try
             Application.DoEvents()
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(78) & Chr(10) & Languege.KommentareFuerMSGBOX(79), Languege.KommentareFuerMSGBOX(80), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(78) & Chr(10) & Languege.KommentareFuerMSGBOX(79), Languege.KommentareFuerMSGBOX(80), MessageBoxButtons.OK, MessageBoxIcon.Error)
             ' The flag is set only after the dialog closes normally. If Show throws,
             ' ParameterFehlen keeps its previous value.
             ParameterFehlen = True
@@ -319,7 +324,7 @@ Module mdlKommentareFuerMSGBOX
     Public Sub InfoAusrichtungExistiertNichtMehr(AlnID As String)
         Try
             Application.DoEvents()
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(89) & Chr(10) & AlnID, Languege.KommentareFuerMSGBOX(90), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(89) & Chr(10) & AlnID, Languege.KommentareFuerMSGBOX(90), MessageBoxButtons.OK, MessageBoxIcon.Error)
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
         End Try
@@ -327,7 +332,7 @@ Module mdlKommentareFuerMSGBOX
     Public Sub InfoDateiWurdeErzeugt()
         Try
             Application.DoEvents()
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(59), Languege.KommentareFuerMSGBOX(60), MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(59), Languege.KommentareFuerMSGBOX(60), MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
         End Try
@@ -338,7 +343,7 @@ Module mdlKommentareFuerMSGBOX
     Public Function InfoAnzahlDerVersaetzeWurdeGeaendert() As Integer
         Try
             Application.DoEvents()
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(61), Languege.KommentareFuerMSGBOX(62), MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(61), Languege.KommentareFuerMSGBOX(62), MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             Return Abfrage
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
@@ -347,7 +352,7 @@ Module mdlKommentareFuerMSGBOX
     Public Sub InfoBildZuGross()
         Try
             Application.DoEvents()
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(63), Languege.KommentareFuerMSGBOX(64), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(63), Languege.KommentareFuerMSGBOX(64), MessageBoxButtons.OK, MessageBoxIcon.Error)
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
         End Try
@@ -357,7 +362,7 @@ Module mdlKommentareFuerMSGBOX
             Application.DoEvents()
             ' vbNewLine is CR LF. The function name and the path are each enclosed in angle
             ' brackets so that empty values still show as "<>".
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(86) & ": <" & UsedByFunction & ">" & vbNewLine & Languege.KommentareFuerMSGBOX(87) & ": <" & Path & ">" & vbNewLine & vbNewLine & Languege.KommentareFuerMSGBOX(88), Languege.KommentareFuerMSGBOX(85), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(86) & ": <" & UsedByFunction & ">" & vbNewLine & Languege.KommentareFuerMSGBOX(87) & ": <" & Path & ">" & vbNewLine & vbNewLine & Languege.KommentareFuerMSGBOX(88), Languege.KommentareFuerMSGBOX(85), MessageBoxButtons.OK, MessageBoxIcon.Error)
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
         End Try
@@ -366,7 +371,7 @@ Module mdlKommentareFuerMSGBOX
         Try
             Application.DoEvents()
             ' The method name is used both in the message and as the caption.
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(91) & vbNewLine & Languege.KommentareFuerMSGBOX(92) & "=" & AcsessPoint & vbNewLine & Languege.KommentareFuerMSGBOX(93) & "=" & Method, Method, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(91) & vbNewLine & Languege.KommentareFuerMSGBOX(92) & "=" & AcsessPoint & vbNewLine & Languege.KommentareFuerMSGBOX(93) & "=" & Method, Method, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
         End Try
@@ -375,7 +380,7 @@ Module mdlKommentareFuerMSGBOX
         Try
             Application.DoEvents()
             ' This method uses the same caption text 85 as InfoPathDoesntExist.
-            Abfrage = MessageBox.Show(New Form With {.TopMost = True}, Languege.KommentareFuerMSGBOX(98) & vbNewLine & "<" & Path & ">" & vbNewLine & Languege.KommentareFuerMSGBOX(99), Languege.KommentareFuerMSGBOX(85), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Abfrage = ZeigeMeldung(Languege.KommentareFuerMSGBOX(98) & vbNewLine & "<" & Path & ">" & vbNewLine & Languege.KommentareFuerMSGBOX(99), Languege.KommentareFuerMSGBOX(85), MessageBoxButtons.OK, MessageBoxIcon.Error)
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
         End Try
