@@ -208,6 +208,7 @@ Module mdlMehrfacherLauf
                     FrmHaupt.HauptleisteAnzeige()
 
                     FrmHaupt.PPAuswahl.Enabled = True
+                    .Enabled = True
 
                     'braucht die liste des darstellbaren Ausschnitts
                     .FirstDisplayedScrollingRowIndex = .RowCount - 1
@@ -259,6 +260,7 @@ Module mdlMehrfacherLauf
                     Dim FD As Integer
                     FD = FreeFile()
                     FileOpen(FD, curZeile, OpenMode.Input)
+                    Try
 
                     Do While Not EOF(FD)
                         curZeile = LineInput(FD)
@@ -313,7 +315,9 @@ NaechsteZeileImDokument:
 
                     .Columns("Nummer_Mehrfach").Width = .Columns("Nummer_Mehrfach").Width + 1
 
+                    Finally
                     FileClose(FD)
+                    End Try
 
                     '*************************************************************
 
@@ -404,6 +408,8 @@ NaechsteZeileImDokument:
                             End With
                         End If
                     Next
+
+                    FrmHaupt.dgvMessauftragMehrfachlauf.Enabled = True
 
                     ' If only the empty row is left, the folder held no part programs, so start
                     ' stays disabled.
@@ -625,6 +631,10 @@ REM Spalte Nummerieren         "Nummer_Mehrfach")
                 Loop
 
                 FileClose(FD)
+
+                FrmHaupt.dgvMessauftragMehrfachlauf.Enabled = True
+                APPSetting.GeladeneListe.Mehrfachlauf.Messauftrag = Nothing
+                FrmHaupt.HauptleisteAnzeige()
             End If
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
@@ -884,6 +894,7 @@ REM Spalte Nummerieren         "Nummer_Mehrfach")
                     Case "dgvMessauftragListen"
                         'bild name aus der Datei lesen
                         FileOpen(11, curZeile, OpenMode.Input)
+                        Try
                         Do While Not EOF(11)
                             Listenname = LineInput(11)
                             ' The last pic line of the chosen list wins, and the compare is
@@ -892,7 +903,9 @@ REM Spalte Nummerieren         "Nummer_Mehrfach")
                                 PicName = Split(Listenname, ";")(1)
                             End If
                         Loop
+                        Finally
                         FileClose(11)
+                        End Try
 
                         arrGesplittet = Split(curZeile, "\")
                         Dim iLaenge As Integer = arrGesplittet.Length
@@ -914,6 +927,7 @@ REM Spalte Nummerieren         "Nummer_Mehrfach")
                             If File.Exists(PicName) Then
                                 'Eine Bitmap von einem Icon File erstellen
                                 Dim curdDropd As Bitmap = New Bitmap(PicName)
+                                curdDropd.Dispose()
 
 
                                 'Ermitteln der Dateigröße
@@ -954,6 +968,7 @@ REM Spalte Nummerieren         "Nummer_Mehrfach")
                             If File.Exists(PicName) Then
                                 'Eine Bitmap von einem Icon File erstellen
                                 Dim curdDropd As Bitmap = New Bitmap(PicName)
+                                curdDropd.Dispose()
 
                                 'Ermitteln der Dateigröße
                                 Dim FI As System.IO.FileInfo
@@ -1007,6 +1022,7 @@ REM Spalte Nummerieren         "Nummer_Mehrfach")
 
                                 'Eine Bitmap von einem Icon File erstellen
                                 curDropd = New Bitmap(curZeile)
+                                curDropd.Dispose()
 
                                 Dim picAbteilungIcon As DataGridViewImageCell = CType(.Item("Grafik_Liste", e.RowIndex), DataGridViewImageCell)
 
@@ -1058,6 +1074,7 @@ REM Spalte Nummerieren         "Nummer_Mehrfach")
 
                                 'Eine Bitmap von einem Icon File erstellen
                                 curDropd = New Bitmap(curZeile)
+                                curDropd.Dispose()
 
                                 Dim picAbteilungIcon As DataGridViewImageCell = CType(.Item("Grafik_Liste", e.RowIndex), DataGridViewImageCell)
 
