@@ -238,7 +238,7 @@ Module mdlPalettenLauf
 
             PCD.Cmds = PCD.Part.Commands
 
-            For index As Integer = 1 To PCD.Cmds.Count - 1
+            For index As Integer = 1 To PCD.Cmds.Count
                 PCD.Cmd = PCD.Cmds.Item(index)
 
                 With PCD.Cmd
@@ -303,13 +303,13 @@ Module mdlPalettenLauf
         Try
             Dim YY As Integer = 0
 
-            For YY = 0 To BereichGefunden.Length - 1
+            For YY = 0 To If(BereichGefunden Is Nothing, -1, BereichGefunden.Length - 1)
                 If BereichGefunden(YY) = False Then
                     Return False
                 End If
             Next
 
-            For YY = 0 To VariableGefunden.Length - 1
+            For YY = 0 To If(VariableGefunden Is Nothing, -1, VariableGefunden.Length - 1)
                 If VariableGefunden(YY) = False Then
                     Return False
                 End If
@@ -1295,9 +1295,10 @@ Module mdlPalettenLauf
 
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace, True, True)
+            Return False
         End Try
 
-        ' Also reached after a caught exception, which then returns True.
+        ' Reached when no check above has returned.
         Return True
 
     End Function
@@ -1594,6 +1595,7 @@ Module mdlPalettenLauf
             If File.Exists(ListenpfadRR) Then
                 Dim filedialog As Integer = FreeFile()
                 FileOpen(filedialog, ListenpfadRR, OpenMode.Input)
+                Try
 
                 ' RowCount 1 leaves the single empty row. Each line fills the last row and adds a
                 ' new one, so an empty row stays at the end.
@@ -1643,7 +1645,9 @@ Module mdlPalettenLauf
                     End With
                 Loop
 
-                FileClose(filedialog)
+                Finally
+                    FileClose(filedialog)
+                End Try
             End If
 
         Catch ex As Exception
