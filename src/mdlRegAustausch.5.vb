@@ -61,7 +61,7 @@ Partial Module mdlRegAustausch
                         Languege.curSprache = "Englisch"
                     Case "040C"  'franz.
                         Languege.curSprache = "Franzoesisch"
-                    Case "040E"  'poln. 
+                    Case "0415"  'poln. 
                         Languege.curSprache = "Polnisch"
                     Case "0413"  'niederlaend. 
                         Languege.curSprache = "Niederlaendisch"
