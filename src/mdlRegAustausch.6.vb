@@ -41,7 +41,7 @@ Partial Module mdlRegAustausch
     Public Sub PCDOIINILesen()
         Try
             If File.Exists(APPSetting.FolderAlleUserEinstellungen & "PCDOI.xml") Then
-                Dim reader As XmlReader = XmlReader.Create(APPSetting.FolderAlleUserEinstellungen & "PCDOI.xml")
+                Using reader As XmlReader = XmlReader.Create(APPSetting.FolderAlleUserEinstellungen & "PCDOI.xml")
 
                 reader.MoveToElement()
 
@@ -71,6 +71,7 @@ Partial Module mdlRegAustausch
 
                 reader.Close()
                 Kill(APPSetting.FolderAlleUserEinstellungen & "PCDOI.xml")
+                End Using
             Else
                 With APPSetting
                     If Not .APPEinstellungenPfadWaehlbar Then .PCDMIS_AutoStart = IniRead("Einstellungen", "PCDMIS_AutoStart", False, .FolderAlleUserEinstellungen & "PCDOI.ini")
