@@ -166,6 +166,7 @@ Public Class FrmBeimPPAbbruch
                     If Not CurrentProcess.CloseMainWindow Then
                         CurrentProcess.Kill()
                     End If
+                    CurrentProcess.Dispose()
                 Next
                 Select Case True
                     ' When called from another thread, the pause runs on FrmHaupt's thread.
