@@ -166,7 +166,8 @@ Partial Public Class frmEinstellungen
 
         Catch ex As Exception
 
-            DebugdateiSchreibenUndSchliessen(ex.StackTrace)
+            ListeWirdGeladen = False
+            DebugdateiSchreibenUndSchliessen(ex.ToString())
 
         End Try
     End Sub
@@ -304,6 +305,19 @@ Partial Public Class frmEinstellungen
 
                 Case False
 
+                    Dim ShutDownCounterWert As Integer
+                    Dim WaitTimeOnStartWert As Integer
+                    Try
+                        ShutDownCounterWert = CInt(tbxShutDownCounter.Text)
+                        WaitTimeOnStartWert = CInt(tbxWaitTimeOnStartPCDMIS.Text)
+                    Catch exEingabe As InvalidCastException
+                        MessageBox.Show(exEingabe.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        Exit Sub
+                    Catch exEingabe As OverflowException
+                        MessageBox.Show(exEingabe.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        Exit Sub
+                    End Try
+
                     With APPSetting
 
                         .BarCodeImmerWaehlbar = chk_BarCodeImmerWaehlbar.Checked
@@ -327,11 +341,10 @@ Partial Public Class frmEinstellungen
                                 Listenpfad = lbl_Listenpfad.Text
                         End Select
 
-                        ' Non-numeric or out-of-range text throws here. The catch logs it, nothing
-                        ' after this line is applied, and the dialog stays open, yet the values
-                        ' assigned above are already in APPSetting.
-                        APPSetting.ShutDownCounter = CInt(tbxShutDownCounter.Text)
-                        APPSetting.WaitTimeOnStartPCDMIS = CInt(tbxWaitTimeOnStartPCDMIS.Text)
+                        ' Both values were converted before any setting was changed; invalid text
+                        ' shows a message and leaves the dialog open with nothing applied.
+                        APPSetting.ShutDownCounter = ShutDownCounterWert
+                        APPSetting.WaitTimeOnStartPCDMIS = WaitTimeOnStartWert
 
                         .SaveCloseProgramOptionEverytime = chkSaveCloseProgramOptionEverytime.Checked
                         .StartBarcodeReadingByHand = chkStartBarcodeReadingByHand.Checked
