@@ -183,9 +183,9 @@ Partial Public Class frmHaupt
 			' The sibling path is the text before the first PRG in the upper-cased path, folder
 			' names included, plus the new extension. For example, "C:\TEIL.PRG" gives "C:\TEIL."
 			' and then "C:\TEIL.CAD".
-			If File.Exists(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "CAD") Then
-				If Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "CAD" <> Split(ProgrammKopiePfad.ToUpper, "PRG")(0) & "CAD" Then
-					FileCopy(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "CAD", Split(ProgrammKopiePfad.ToUpper, "PRG")(0) & "CAD")
+			If File.Exists(Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "CAD")) Then
+				If Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "CAD") <> Path.ChangeExtension(ProgrammKopiePfad.ToUpper, "CAD") Then
+					FileCopy(Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "CAD"), Path.ChangeExtension(ProgrammKopiePfad.ToUpper, "CAD"))
 				End If
 			End If
 
@@ -194,45 +194,45 @@ Partial Public Class frmHaupt
 			Select Case Lauftyp
 				Case "Einfachlauf"
 					If APPSetting.UebergebenImEinzelllauf = True Then
-						If File.Exists(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "cfg") Then
-							If Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "cfg" <> Split(ProgrammKopiePfad.ToUpper, "PRG")(0) & "cfg" Then
-								FileCopy(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "cfg", Split(ProgrammKopiePfad.ToUpper, "PRG")(0) & "cfg")
+						If File.Exists(Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "cfg")) Then
+							If Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "cfg") <> Path.ChangeExtension(ProgrammKopiePfad.ToUpper, "cfg") Then
+								FileCopy(Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "cfg"), Path.ChangeExtension(ProgrammKopiePfad.ToUpper, "cfg"))
 							End If
 						End If
-						If File.Exists(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "val") Then
-							If Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "val" <> Split(ProgrammKopiePfad.ToUpper, "PRG")(0) & "val" Then
-								FileCopy(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "val", Split(ProgrammKopiePfad.ToUpper, "PRG")(0) & "val")
+						If File.Exists(Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "val")) Then
+							If Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "val") <> Path.ChangeExtension(ProgrammKopiePfad.ToUpper, "val") Then
+								FileCopy(Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "val"), Path.ChangeExtension(ProgrammKopiePfad.ToUpper, "val"))
 							End If
 						End If
-						If File.Exists(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "ce_cfg") Then
-							If Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "ce_cfg" <> Split(ProgrammKopiePfad.ToUpper, "PRG")(0) & "ce_cfg" Then
-								FileCopy(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "ce_cfg", Split(ProgrammKopiePfad.ToUpper, "PRG")(0) & "ce_cfg")
+						If File.Exists(Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "ce_cfg")) Then
+							If Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "ce_cfg") <> Path.ChangeExtension(ProgrammKopiePfad.ToUpper, "ce_cfg") Then
+								FileCopy(Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "ce_cfg"), Path.ChangeExtension(ProgrammKopiePfad.ToUpper, "ce_cfg"))
 							End If
 						End If
 					End If
 
 				Case "Mehrfachlauf"
-					If File.Exists(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "ce_cfg") Then
-						If Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "ce_cfg" <> Split(ProgrammKopiePfad.ToUpper, "PRG")(0) & "ce_cfg" Then
-							FileCopy(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "ce_cfg", Split(ProgrammKopiePfad.ToUpper, "PRG")(0) & "ce_cfg")
+					If File.Exists(Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "ce_cfg")) Then
+						If Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "ce_cfg") <> Path.ChangeExtension(ProgrammKopiePfad.ToUpper, "ce_cfg") Then
+							FileCopy(Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "ce_cfg"), Path.ChangeExtension(ProgrammKopiePfad.ToUpper, "ce_cfg"))
 						End If
 					End If
 
 				Case "Palettenlauf"
 					If APPSetting.UebergebenImPalettenlauf Then
-						If File.Exists(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "cfg") Then
-							If Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "cfg" <> Split(ProgrammKopiePfad.ToUpper, "PRG")(0) & "cfg" Then
-								FileCopy(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "cfg", Split(ProgrammKopiePfad, "PRG")(0) & "cfg")
+						If File.Exists(Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "cfg")) Then
+							If Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "cfg") <> Path.ChangeExtension(ProgrammKopiePfad.ToUpper, "cfg") Then
+								FileCopy(Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "cfg"), Path.ChangeExtension(ProgrammKopiePfad, "cfg"))
 							End If
 						End If
-						If File.Exists(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "val") Then
-							If Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "val" <> Split(ProgrammKopiePfad.ToUpper, "PRG")(0) & "val" Then
-								FileCopy(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "val", Split(ProgrammKopiePfad.ToUpper, "PRG")(0) & "val")
+						If File.Exists(Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "val")) Then
+							If Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "val") <> Path.ChangeExtension(ProgrammKopiePfad.ToUpper, "val") Then
+								FileCopy(Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "val"), Path.ChangeExtension(ProgrammKopiePfad.ToUpper, "val"))
 							End If
 						End If
-						If File.Exists(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "ce_cfg") Then
-							If Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "ce_cfg" <> Split(ProgrammKopiePfad.ToUpper, "PRG")(0) & "ce_cfg" Then
-								FileCopy(Split(ProgrammVerzeichnis.ToUpper, "PRG")(0) & "ce_cfg", Split(ProgrammKopiePfad.ToUpper, "PRG")(0) & "ce_cfg")
+						If File.Exists(Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "ce_cfg")) Then
+							If Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "ce_cfg") <> Path.ChangeExtension(ProgrammKopiePfad.ToUpper, "ce_cfg") Then
+								FileCopy(Path.ChangeExtension(ProgrammVerzeichnis.ToUpper, "ce_cfg"), Path.ChangeExtension(ProgrammKopiePfad.ToUpper, "ce_cfg"))
 							End If
 						End If
 					End If
