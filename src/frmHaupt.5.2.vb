@@ -294,7 +294,7 @@ Partial Public Class frmHaupt
                                     'Laufvariable?
                                     If curVariablenNummer + 1 = CDbl(.VariablenNummern(n)) Then
                                         'Dann Abschnitt an PPName anhängen
-                                        PPName = PPName & curBarcodeSplitter(n)
+                                        If n <= curBarcodeSplitter.Length - 1 Then PPName = PPName & curBarcodeSplitter(n)
                                         ' Variablen Index erhöhen
                                         curVariablenNummer = (curVariablenNummer + 1)
                                         Exit For
