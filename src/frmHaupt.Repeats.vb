@@ -357,9 +357,9 @@ Partial Public Class frmHaupt
 
     Private Sub ProgrammMitMausStarten(ByVal e As DataGridViewCellMouseEventArgs)
         Try
-            ' VB's And does not short-circuit, so AlleProgrammeGeschlossen runs and closes every
-            ' open program even when barcode start is active or the row header was clicked.
-            If (APPSetting.StartMitBarCodeActiv = False And e.ColumnIndex > -1 And AlleProgrammeGeschlossen() = True) Then
+            ' AndAlso short-circuits, so AlleProgrammeGeschlossen closes open programs only when
+            ' barcode start is inactive and a column other than the row header was clicked.
+            If (APPSetting.StartMitBarCodeActiv = False AndAlso e.ColumnIndex > -1 AndAlso AlleProgrammeGeschlossen() = True) Then
                 ' Nur wenn in der richtigen Spalte geklickt wurde
                 APPSetting.ErsteVariablenEingabeUebernommen = False
                 ' The variable input form is made fully visible before the new start.
