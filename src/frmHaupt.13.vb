@@ -341,6 +341,8 @@ Partial Public Class frmHaupt
          ListeBoxWirdResetet = False
       Catch ex As Exception
          DebugdateiSchreibenUndSchliessen(ex.StackTrace)
+         ListeBoxWirdResetet = False
+         Return False
       End Try
       Return True
    End Function
