@@ -293,7 +293,7 @@ Partial Public Class FrmHaupt
                         Next
                     Else
                         For d As Integer = 0 To LaufvariablenPalettenlauf.Length / DefinierteAnzahlDerProgramme - 1
-                            dgv.Rows.Item(d).Cells("VariablenWerte").Value = ""
+                            If d < dgv.RowCount Then dgv.Rows.Item(d).Cells("VariablenWerte").Value = ""
                         Next
                     End If
                     dgv.ReadOnly = True
