@@ -164,6 +164,27 @@ Public Class KonfigurationUndVariablenTests
                    End Sub)
     End Sub
 
+    ''' <summary>A program that declares areas only gets the area choice, also in its last command.</summary>
+    <Fact>
+    Public Sub NurBereicheWerdenBisZumLetztenBefehlInsProgrammGeschrieben()
+        ImUiThread(Sub()
+                       Dim Haupt = OhneLoad(Starten())
+                       Dim Programm = ProgrammOeffnen("Nabe", "COMMENT/DOC,Kopf", "ASSIGN/FLANSCH=0", "ASSIGN/NUT=0")
+                       CfgSchreiben(Programm, "[Bereiche]", "FLANSCH", "NUT", "[Bild]", "")
+                       Dim Teil As PCDLRN.PartProgram = PCD.Part
+                       APPSetting.Lauftyp = "Einfachlauf"
+                       APPSetting.ProgrammQuelle = Programm
+                       Dim Dialog As New FrmVariableEinzelUndMehrfachlaufEinrichten()
+                       ModalBedienen(Dialog, Sub()
+                                                 Assert.Equal({"FLANSCH", "NUT"}, {Dialog.grt_MessauftragBereiche.Rows(0).Cells(0).Value, Dialog.grt_MessauftragBereiche.Rows(1).Cells(0).Value})
+                                                 Dialog.grt_MessauftragBereiche.Rows(0).Cells(1).Value = False
+                                                 Dialog.butWeiter.PerformClick()
+                                             End Sub)
+                       Assert.True(WartenBis(Function() File.Exists(Path.ChangeExtension(Programm, ".val")), 10))
+                       Assert.Equal({"FLANSCH=""0""", "NUT=""1"""}, Zuweisungen(Teil))
+                   End Sub)
+    End Sub
+
     <Fact>
     Public Sub VariableneingabeSchlaegtGespeicherteWerteVor()
         ImUiThread(Sub()

@@ -99,6 +99,7 @@ Public Class ListenTests
                        Assert.Equal({"C:\PP\", "D:\Teile\", Nothing}, Zellen(Haupt.dgvMessauftragMehrfachlauf, "Pfad_Mehrfach"))
                        Assert.Equal({"1", "2", Nothing}, Zellen(Haupt.dgvMessauftragMehrfachlauf, "Nummer_Mehrfach"))
                        Assert.True(Haupt.but_MessungStarten.Enabled)
+                       Assert.True(Haupt.dgvMessauftragMehrfachlauf.Enabled)
                    End Sub)
     End Sub
 
@@ -118,6 +119,7 @@ Public Class ListenTests
                            Assert.Equal({Path.Combine(Ordner, "A.PRG"), Path.Combine(Ordner, "b.prg")}, Programme)
                        End With
                        Assert.Null(APPSetting.GeladeneListe.Mehrfachlauf.Messauftrag)
+                       Assert.True(Haupt.dgvMessauftragMehrfachlauf.Enabled)
                    End Sub)
     End Sub
 

@@ -160,6 +160,27 @@ Public Class PalettenlaufTests
                    End Sub)
     End Sub
 
+    ''' <summary>With "always start one program", a scan in the pallet tab chooses and measures the configured program.</summary>
+    <Fact>
+    Public Sub BarcodeImPalettenlaufStartetImmerDasEingestellteProgramm()
+        ImUiThread(Sub()
+                       Dim Haupt = Starten()
+                       Dim Programm As String = Vorbereiten(Haupt, 1, 1, Messprogramm)
+                       Haupt.lbl_AusgewaehltesProgramm.Text = "..."
+                       APPSetting.NachEinscannenImmerEinProgrammStartenPalettenlauf = True
+                       APPSetting.StartProgrammNamePalettenlauf = Programm
+                       APPSetting.BarcodeNichtSplitten = True
+                       APPSetting.BildBeiBCAnzeigen = False
+                       APPSetting.VerzoegerungsZeitBeimBCStart = 1
+                       Haupt.RegisterKarten.SelectedIndex = eTabindexPalettlauf.Listenansicht
+                       Haupt.tbxBarkodeStart.Text = "X-9"
+                       Assert.True(WartenBis(Function() MessauftragLaeuft, 10))
+                       Assert.Equal(Programm, Haupt.lbl_AusgewaehltesProgramm.Text)
+                       Assert.True(WartenBis(Function() Haupt.StatusText.Text = MessauftragErgfolgreich, 30), Haupt.StatusText.Text)
+                       Assert.Equal("red", Bild(Haupt, 0, 0))
+                   End Sub)
+    End Sub
+
     ''' <summary>With a warning limit, a place with out-of-tolerance features up to the limit gets the yellow picture.</summary>
     <Fact>
     Public Sub PalettenlaufMitWarngrenzeZeigtKritischePlaetzeGelb()
