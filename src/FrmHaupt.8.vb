@@ -632,7 +632,7 @@ Partial Public Class FrmHaupt
             ' SetSettings relies on that when it names the Row_ and Col_ keys.
             curPlace = 0
 
-            Dim Plus As String = "Plus"
+            Dim ColRichtung As String = "Plus"
 
             Dim Reihe1 As Integer
             Dim Spalte1 As Integer
@@ -652,7 +652,7 @@ Partial Public Class FrmHaupt
 
                     curPlace += 1
 
-                    Select Case Plus
+                    Select Case ColRichtung
 
                         Case "Plus"
                             Col += 1
@@ -673,16 +673,16 @@ Partial Public Class FrmHaupt
                 Next
                 Row -= 1
 
-                Select Case Plus
+                Select Case ColRichtung
 
                     Case "Plus"
-                        Plus = "Minus"
+                        ColRichtung = "Minus"
                         ' Starting one past the edge lets the first Col -= 1 of the next row land
                         ' on the last column. Col = -1 does the same for a left-to-right row.
                         Col = Spalte1
 
                     Case "Minus"
-                        Plus = "Plus"
+                        ColRichtung = "Plus"
                         Col = -1
 
                 End Select

@@ -448,7 +448,7 @@ Partial Public Class FrmHaupt
 
     Dim BlDateiname As String
     Dim ListenIndex As Integer
-    Dim XXXVerbundeneListe As String
+    Dim ListenBarcode As String
 
     Try
       BlDateiname = ""
@@ -457,18 +457,18 @@ Partial Public Class FrmHaupt
       ' exit path.
       ListeBoxWirdResetet = True
 
-      XXXVerbundeneListe = MyStartBarcodeString()
+      ListenBarcode = MyStartBarcodeString()
 
       ' "And" evaluates both sides, but a Nothing string compares equal to "", so Nothing and
       ' empty both take the False branch without throwing.
-      Select Case CBool(Not IsNothing(XXXVerbundeneListe) And XXXVerbundeneListe <> "")
+      Select Case CBool(Not IsNothing(ListenBarcode) And ListenBarcode <> "")
         Case True
 
 
           With dgvMessauftragListen
             ' The last grid row is not searched, and the first row whose barcode matches wins.
             For i As Integer = 0 To .RowCount - 2
-              If .Rows(i).Cells("Barcode_Liste").Value = XXXVerbundeneListe Then
+              If .Rows(i).Cells("Barcode_Liste").Value = ListenBarcode Then
                 BlDateiname = .Rows(i).Cells("Pfad_Liste").Value & .Rows(i).Cells("Liste_Liste").Value
                 tbxBarkodeStart.Text = ""
                 ListenIndex = i
@@ -480,7 +480,7 @@ Partial Public Class FrmHaupt
         Case False
           tbxBarkodeStart.Text = ""
           ListeBoxWirdResetet = False
-          InfoListeFuerBarCodeNichtEingerichtet(XXXVerbundeneListe)
+          InfoListeFuerBarCodeNichtEingerichtet(ListenBarcode)
 
           Return False
       End Select
@@ -488,7 +488,7 @@ Partial Public Class FrmHaupt
       If BlDateiname = "" Then
         tbxBarkodeStart.Text = ""
         ListeBoxWirdResetet = False
-        InfoListeFuerBarCodeNichtEingerichtet(XXXVerbundeneListe)
+        InfoListeFuerBarCodeNichtEingerichtet(ListenBarcode)
         Return False
       End If
 

@@ -287,11 +287,11 @@ Partial Public Class FrmHaupt
                     ReplaceTheOldProgramDataFolderInsideOfList(.FolderAlleUserEinstellungen & "CmdsList.set")
 
                     Dim fileNr As Integer = FreeFile()
-                    Dim inhaltManufacturerXml As New List(Of String)
+                    Dim ZeilenCmdsList As New List(Of String)
                     FileOpen(fileNr, .FolderAlleUserEinstellungen & "CmdsList.set", OpenMode.Input)
 
                     Do While Not EOF(fileNr)
-                        inhaltManufacturerXml.Add(LineInput(fileNr))
+                        ZeilenCmdsList.Add(LineInput(fileNr))
                     Loop
                     Dim inhaltAlleXML = String.Empty
                     FileClose(fileNr)
@@ -299,12 +299,12 @@ Partial Public Class FrmHaupt
                     Dim newlist As New List(Of String)
                     Dim TheOldListName As String = String.Empty
 
-                    For i As Integer = 0 To inhaltManufacturerXml.Count - 1
+                    For i As Integer = 0 To ZeilenCmdsList.Count - 1
                         ' Only lines with at least one ";" are used. The second field holds the
                         ' list file name. For example, "A;C:\x\L1.lst" gives "C:\x\L1.lst". Lines
                         ' without ";" are skipped.
-                        If Split(inhaltManufacturerXml(i), ";", -1, CompareMethod.Binary).Length > 1 Then
-                            TheOldListName = Split(inhaltManufacturerXml(i), ";", -1, CompareMethod.Binary)(1)
+                        If Split(ZeilenCmdsList(i), ";", -1, CompareMethod.Binary).Length > 1 Then
+                            TheOldListName = Split(ZeilenCmdsList(i), ";", -1, CompareMethod.Binary)(1)
                             ReplaceTheOldProgramDataFolderInsideOfList(TheOldListName)
                         End If
                     Next

@@ -655,7 +655,7 @@ Public Class FrmSplitMuster
 
                                     PCD.Part = PCD.App.ActivePartProgram
 
-                                    Dim rHA As String = String.Empty
+                                    Dim VariablenName As String = String.Empty
 
                                     PCD.Cmds = PCD.Part.Commands
 
@@ -670,12 +670,12 @@ Public Class FrmSplitMuster
 
                                         If PCD.Cmd.IsFlowControl Then
 
-                                            rHA = PCD.Cmd.FlowControlCommand.GetLeftSideOfExpression
+                                            VariablenName = PCD.Cmd.FlowControlCommand.GetLeftSideOfExpression
                                             _exist = False
 
                                             For z = 0 To .RowCount - 1
 
-                                                If .Rows(z).Cells(0).Value?.ToString.ToUpper = rHA.ToUpper Then
+                                                If .Rows(z).Cells(0).Value?.ToString.ToUpper = VariablenName.ToUpper Then
 
                                                     _exist = True
                                                     Exit For
@@ -687,7 +687,7 @@ Public Class FrmSplitMuster
                                             If _exist = False Then
 
                                                 .Rows.Add()
-                                                .Rows(.RowCount - 1).Cells("VariableID").Value = rHA
+                                                .Rows(.RowCount - 1).Cells("VariableID").Value = VariablenName
 
                                             End If
 

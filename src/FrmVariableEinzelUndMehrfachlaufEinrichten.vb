@@ -875,11 +875,11 @@ Ende:
                         ZielDateiname = Strings.Left(ProgrammVerzeichnis, ProgrammVerzeichnis.Length - 4) & "_" & APPSetting.EingabenFuerPlatz & ".val"
                         LetzteEingabenSpeichern(ZuSchreibenderDateiname)
 
-                        Dim MyRulez As New Engine.UserAccessRights(ZielDateiname)
-                        Dim ABC As Boolean = MyRulez.DirectoryPermissionsExist(APPSetting.FolderAlleUserEinstellungen, ZielDateiname, "FileCopy")
+                        Dim zugriff As New Engine.UserAccessRights(ZielDateiname)
+                        Dim permissionExist As Boolean = zugriff.DirectoryPermissionsExist(APPSetting.FolderAlleUserEinstellungen, ZielDateiname, "FileCopy")
                         ' Without copy rights on the target, End terminates the whole application
                         ' immediately, and no abort handling runs.
-                        If ABC Then
+                        If permissionExist Then
                             FileCopy(ZuSchreibenderDateiname, ZielDateiname)
                         Else
                             End

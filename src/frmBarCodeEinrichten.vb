@@ -21,7 +21,7 @@ Public Class frmBarCodeEinrichten
             Select Case GestartetAus
                 Case "Barcode_Einzell"
                     'Inhalt der Zelle wird im textfeld angeziegt
-                    tbx_BarCodeEinrichten.Text = FrmHaupt.dgvMessauftragEinzell.Rows(mye).Cells("Barcode_Einzell").Value
+                    tbx_BarCodeEinrichten.Text = FrmHaupt.dgvMessauftragEinzell.Rows(BarcodeZeile).Cells("Barcode_Einzell").Value
                     'position des messfeldes, in dem die maus steht
                     Me.Top = FrmHaupt.Top + FrmHaupt.dgvMessauftragEinzell.Top + curMausPosY + Me.Height / 2.8 + 10
                     ' Subtracting but_OK.Left (196) puts the OK button's left edge under the mouse
@@ -29,13 +29,13 @@ Public Class frmBarCodeEinrichten
                     Me.Left = FrmHaupt.Left + FrmHaupt.dgvMessauftragEinzell.Left + curMausPosX - but_OK.Left
                 Case "Barcode_Liste"
                     'Inhalt der Zelle wird im textfeld angeziegt
-                    tbx_BarCodeEinrichten.Text = FrmHaupt.dgvMessauftragListen.Rows(mye).Cells("Barcode_Liste").Value
+                    tbx_BarCodeEinrichten.Text = FrmHaupt.dgvMessauftragListen.Rows(BarcodeZeile).Cells("Barcode_Liste").Value
                     'position des messfeldes, in dem die maus steht
                     Me.Top = FrmHaupt.Top + FrmHaupt.dgvMessauftragListen.Top + curMausPosY + Me.Height / 2.8 + 10
                     Me.Left = FrmHaupt.Left + FrmHaupt.dgvMessauftragListen.Left + curMausPosX - but_OK.Left
                 Case "Barcode_PalettenlaufListe"
                     'Inhalt der Zelle wird im textfeld angeziegt
-                    tbx_BarCodeEinrichten.Text = FrmHaupt.dgvMessauftragListenPalettenlauf.Rows(mye).Cells("Barcode_Liste").Value
+                    tbx_BarCodeEinrichten.Text = FrmHaupt.dgvMessauftragListenPalettenlauf.Rows(BarcodeZeile).Cells("Barcode_Liste").Value
                     'position des messfeldes, in dem die maus steht
                     Me.Top = FrmHaupt.Top + FrmHaupt.dgvMessauftragListenPalettenlauf.Top + curMausPosY + Me.Height / 2.8 + 10
                     Me.Left = FrmHaupt.Left + FrmHaupt.dgvMessauftragListenPalettenlauf.Left + curMausPosX - but_OK.Left
@@ -80,27 +80,27 @@ Public Class frmBarCodeEinrichten
                     If istCodeSchonVorhanden = True Then
                         ' A duplicate clears this row's barcode rather than keeping the previous
                         ' value.
-                        FrmHaupt.dgvMessauftragEinzell.Rows(mye).Cells("Barcode_Einzell").Value = ""
+                        FrmHaupt.dgvMessauftragEinzell.Rows(BarcodeZeile).Cells("Barcode_Einzell").Value = ""
                     Else
-                        FrmHaupt.dgvMessauftragEinzell.Rows(mye).Cells("Barcode_Einzell").Value = tbx_BarCodeEinrichten.Text
+                        FrmHaupt.dgvMessauftragEinzell.Rows(BarcodeZeile).Cells("Barcode_Einzell").Value = tbx_BarCodeEinrichten.Text
                     End If
                     FrmHaupt.dgvMessauftragEinzell.ReadOnly = True
 
                 Case "Barcode_Liste"
                     FrmHaupt.dgvMessauftragListen.ReadOnly = False
                     If istCodeSchonVorhanden = True Then
-                        FrmHaupt.dgvMessauftragListen.Rows(mye).Cells("Barcode_Liste").Value = ""
+                        FrmHaupt.dgvMessauftragListen.Rows(BarcodeZeile).Cells("Barcode_Liste").Value = ""
                     Else
-                        FrmHaupt.dgvMessauftragListen.Rows(mye).Cells("Barcode_Liste").Value = tbx_BarCodeEinrichten.Text
+                        FrmHaupt.dgvMessauftragListen.Rows(BarcodeZeile).Cells("Barcode_Liste").Value = tbx_BarCodeEinrichten.Text
                     End If
                     FrmHaupt.dgvMessauftragListen.ReadOnly = True
 
                 Case "Barcode_PalettenlaufListe"
                     FrmHaupt.dgvMessauftragListenPalettenlauf.ReadOnly = False
                     If istCodeSchonVorhanden = True Then
-                        FrmHaupt.dgvMessauftragListenPalettenlauf.Rows(mye).Cells("Barcode_Liste").Value = ""
+                        FrmHaupt.dgvMessauftragListenPalettenlauf.Rows(BarcodeZeile).Cells("Barcode_Liste").Value = ""
                     Else
-                        FrmHaupt.dgvMessauftragListenPalettenlauf.Rows(mye).Cells("Barcode_Liste").Value = tbx_BarCodeEinrichten.Text
+                        FrmHaupt.dgvMessauftragListenPalettenlauf.Rows(BarcodeZeile).Cells("Barcode_Liste").Value = tbx_BarCodeEinrichten.Text
                     End If
                     FrmHaupt.dgvMessauftragListenPalettenlauf.ReadOnly = True
             End Select
@@ -132,23 +132,23 @@ Public Class frmBarCodeEinrichten
             For zeile As Integer = 0 To AnzahlZeilen
                 Select Case GestartetAus
                     Case "Barcode_Einzell"
-                        ' An empty barcode never counts as a duplicate, and the edited row mye is
+                        ' An empty barcode never counts as a duplicate, and the edited row BarcodeZeile is
                         ' not compared with itself. Only the first match is reported.
-                        If FrmHaupt.dgvMessauftragEinzell.Rows(zeile).Cells("Barcode_Einzell").Value = (barcode) And (barcode) <> ("") And (zeile <> mye) Then
+                        If FrmHaupt.dgvMessauftragEinzell.Rows(zeile).Cells("Barcode_Einzell").Value = (barcode) And (barcode) <> ("") And (zeile <> BarcodeZeile) Then
                             codeIstVorhanden = True
                             CodeSchonVorhanden(zeile)
                             Exit For
                         End If
 
                     Case "Barcode_Liste"
-                        If FrmHaupt.dgvMessauftragListen.Rows(zeile).Cells("Barcode_Liste").Value = (barcode) And (barcode) <> ("") And (zeile <> mye) Then
+                        If FrmHaupt.dgvMessauftragListen.Rows(zeile).Cells("Barcode_Liste").Value = (barcode) And (barcode) <> ("") And (zeile <> BarcodeZeile) Then
                             codeIstVorhanden = True
                             CodeSchonVorhanden(zeile)
                             Exit For
                         End If
 
                     Case "Barcode_PalettenlaufListe"
-                        If FrmHaupt.dgvMessauftragListenPalettenlauf.Rows(zeile).Cells("Barcode_Liste").Value = (barcode) And (barcode) <> ("") And (zeile <> mye) Then
+                        If FrmHaupt.dgvMessauftragListenPalettenlauf.Rows(zeile).Cells("Barcode_Liste").Value = (barcode) And (barcode) <> ("") And (zeile <> BarcodeZeile) Then
                             codeIstVorhanden = True
                             CodeSchonVorhanden(zeile)
                             Exit For

@@ -35,7 +35,7 @@ Partial Public Class frmHaupt
 
 
     Private Function AlleProcesseGeschlossen() As Boolean
-        Const bProzesseOFF As Boolean = True
+        Const ProzessLaeuft As Boolean = True
         Try
             Dim ProcessName As String = ""
             Dim bProzessNochVorhanden As Boolean = False
@@ -48,7 +48,7 @@ Partial Public Class frmHaupt
                     ProcessName = LineInput(1)
                     ' The empty If branch skips closed processes. Only names for which
                     ' ProcessGeoeffnet returns True are collected.
-                    If ProcessGeoeffnet(ProcessName) <> bProzesseOFF Then
+                    If ProcessGeoeffnet(ProcessName) <> ProzessLaeuft Then
                     Else
                         bProzessNochVorhanden = True
                         If ListeDerNichtGeschlossenenProzesse = "" Then

@@ -163,7 +163,7 @@ Module mdlAddOnsAccessPoints
                     ' The Case strings are the access point names. Any other text runs nothing and
                     ' still returns True.
                     Case "On start of Operator Interface"
-                        Dim Temp_OnCreateOfTheOperatorInterface_Run_Start_Program As New PCDOIAddOn_OnStartOfOperatorInterface.AddOnsClass
+                        Dim AddOn As New PCDOIAddOn_OnStartOfOperatorInterface.AddOnsClass
 
 
                         Dim xliste As String() = Split(UseAddOns_ListOfUsedMethod, "|")
@@ -175,7 +175,7 @@ Module mdlAddOnsAccessPoints
                                 Try
                                     ' An exception from one call is shown to the operator, and the
                                     ' loop goes on with the next entry.
-                                    Temp_OnCreateOfTheOperatorInterface_Run_Start_Program.Main(LocListOfObjects)
+                                    AddOn.Main(LocListOfObjects)
 
                                 Catch ex As Exception
                                     AddOnException(ex, AddOnType)
@@ -188,7 +188,7 @@ Module mdlAddOnsAccessPoints
 
 
                     Case "After Part Program Was Open"
-                        Dim Temp_OnCreateOfTheOperatorInterface_Run_Start_Program As New PCDOIAddOn_AfterPartProgramWasOpen.AddOnsClass
+                        Dim AddOn As New PCDOIAddOn_AfterPartProgramWasOpen.AddOnsClass
 
                         Dim xliste As String() = Split(UseAddOns_ListOfUsedMethod, "|")
 
@@ -197,7 +197,7 @@ Module mdlAddOnsAccessPoints
                                 Analyse_4_MethodName = xliste(i).ToString
 
                                 Try
-                                    Temp_OnCreateOfTheOperatorInterface_Run_Start_Program.Main(LocListOfObjects)
+                                    AddOn.Main(LocListOfObjects)
 
                                 Catch ex As Exception
                                     AddOnException(ex, AddOnType)
@@ -208,7 +208,7 @@ Module mdlAddOnsAccessPoints
                         Next
 
                     Case "After creating file for Settings by pallet run"
-                        Dim Temp_OnCreateOfTheOperatorInterface_Run_Start_Program As New PCDOIAddOn_AfterCreatingFileForSettingsByPalletRun.AddOnsClass
+                        Dim AddOn As New PCDOIAddOn_AfterCreatingFileForSettingsByPalletRun.AddOnsClass
 
                         Dim xliste As String() = Split(UseAddOns_ListOfUsedMethod, "|")
 
@@ -217,7 +217,7 @@ Module mdlAddOnsAccessPoints
                                 Analyse_4_MethodName = xliste(i).ToString
 
                                 Try
-                                    Temp_OnCreateOfTheOperatorInterface_Run_Start_Program.Main(LocListOfObjects)
+                                    AddOn.Main(LocListOfObjects)
 
                                 Catch ex As Exception
                                     AddOnException(ex, AddOnType)
@@ -228,7 +228,7 @@ Module mdlAddOnsAccessPoints
                         Next
 
                     Case "Before start part program"
-                        Dim Temp_OnCreateOfTheOperatorInterface_Run_Start_Program As New PCDOIAddOn_BeforeProgramStart.AddOnsClass
+                        Dim AddOn As New PCDOIAddOn_BeforeProgramStart.AddOnsClass
 
 
                         Dim xliste As String() = Split(UseAddOns_ListOfUsedMethod, "|")
@@ -238,7 +238,7 @@ Module mdlAddOnsAccessPoints
                                 Analyse_4_MethodName = xliste(i).ToString
 
                                 Try
-                                    Temp_OnCreateOfTheOperatorInterface_Run_Start_Program.Main(LocListOfObjects)
+                                    AddOn.Main(LocListOfObjects)
 
                                 Catch ex As Exception
                                     AddOnException(ex, AddOnType)
@@ -247,7 +247,7 @@ Module mdlAddOnsAccessPoints
                         Next
 
                     Case "Before closing part program"
-                        Dim Temp_OnCreateOfTheOperatorInterface_Run_Start_Program As New PCDOIAddOn_BeforeClosingPartProgram.AddOnsClass
+                        Dim AddOn As New PCDOIAddOn_BeforeClosingPartProgram.AddOnsClass
 
                         Dim xliste As String() = Split(UseAddOns_ListOfUsedMethod, "|")
 
@@ -256,7 +256,7 @@ Module mdlAddOnsAccessPoints
                                 Analyse_4_MethodName = xliste(i).ToString
 
                                 Try
-                                    Temp_OnCreateOfTheOperatorInterface_Run_Start_Program.Main(LocListOfObjects)
+                                    AddOn.Main(LocListOfObjects)
 
                                 Catch ex As Exception
                                     AddOnException(ex, AddOnType)
@@ -265,7 +265,7 @@ Module mdlAddOnsAccessPoints
                         Next
 
                     Case "After closing part program"
-                        Dim Temp_OnCreateOfTheOperatorInterface_Run_Start_Program As New PCDOIAddOn_AfterClosingPartProgram.AddOnsClass
+                        Dim AddOn As New PCDOIAddOn_AfterClosingPartProgram.AddOnsClass
 
                         Dim xliste As String() = Split(UseAddOns_ListOfUsedMethod, "|")
 
@@ -274,7 +274,7 @@ Module mdlAddOnsAccessPoints
                                 Analyse_4_MethodName = xliste(i).ToString
 
                                 Try
-                                    Temp_OnCreateOfTheOperatorInterface_Run_Start_Program.Main(LocListOfObjects)
+                                    AddOn.Main(LocListOfObjects)
 
                                 Catch ex As Exception
                                     AddOnException(ex, AddOnType)
@@ -283,7 +283,7 @@ Module mdlAddOnsAccessPoints
                         Next
 
                     Case "After received data from barcode reader"
-                        Dim Temp_OnCreateOfTheOperatorInterface_Run_Start_Program As New PCDOIAddOn_AfterReceivedDataFromBarCodeReader.AddOnsClass
+                        Dim AddOn As New PCDOIAddOn_AfterReceivedDataFromBarCodeReader.AddOnsClass
 
                         Dim xliste As String() = Split(UseAddOns_ListOfUsedMethod, "|")
 
@@ -292,7 +292,7 @@ Module mdlAddOnsAccessPoints
                                 Analyse_4_MethodName = xliste(i).ToString
 
                                 Try
-                                    Temp_OnCreateOfTheOperatorInterface_Run_Start_Program.Main(LocListOfObjects)
+                                    AddOn.Main(LocListOfObjects)
 
                                 Catch ex As Exception
                                     AddOnException(ex, AddOnType)
@@ -301,7 +301,7 @@ Module mdlAddOnsAccessPoints
                         Next
 
                     Case "After received data from barcode reader for the text box"
-                        Dim Temp_OnCreateOfTheOperatorInterface_Run_Start_Program As New PCDOIAddOn_AfterReceivedDataFromBarCodeReaderByTextbox.AddOnsClass
+                        Dim AddOn As New PCDOIAddOn_AfterReceivedDataFromBarCodeReaderByTextbox.AddOnsClass
 
                         Dim xliste As String() = Split(UseAddOns_ListOfUsedMethod, "|")
 
@@ -310,7 +310,7 @@ Module mdlAddOnsAccessPoints
                                 Analyse_4_MethodName = xliste(i).ToString
 
                                 Try
-                                    Temp_OnCreateOfTheOperatorInterface_Run_Start_Program.Main(LocListOfObjects)
+                                    AddOn.Main(LocListOfObjects)
 
                                 Catch ex As Exception
                                     AddOnException(ex, AddOnType)
@@ -319,7 +319,7 @@ Module mdlAddOnsAccessPoints
                         Next
 
                     Case "After closing of picture form"
-                        Dim Temp_OnCreateOfTheOperatorInterface_Run_Start_Program As New PCDOIAddOn_AfterClosingOfPictureForm.AddOnsClass
+                        Dim AddOn As New PCDOIAddOn_AfterClosingOfPictureForm.AddOnsClass
 
 
                         Dim xliste As String() = Split(UseAddOns_ListOfUsedMethod, "|")
@@ -329,7 +329,7 @@ Module mdlAddOnsAccessPoints
                                 Analyse_4_MethodName = xliste(i).ToString
 
                                 Try
-                                    Temp_OnCreateOfTheOperatorInterface_Run_Start_Program.Main(LocListOfObjects)
+                                    AddOn.Main(LocListOfObjects)
 
                                 Catch ex As Exception
                                     AddOnException(ex, AddOnType)

@@ -231,13 +231,13 @@ Module mdlEinzelllauf
     End Sub
 
     ''' <summary>
-    ''' Hands the row index to the barcode form through mye. The form is non-modal, so this method
+    ''' Hands the row index to the barcode form through BarcodeZeile. The form is non-modal, so this method
     ''' returns before a barcode is entered.
     ''' </summary>
     Private Sub BarCodeEinrichten(e)
         Try
             If Not PCDMIS_OI.FrmHaupt.dgvMessauftragEinzell.Rows(e.RowIndex).Cells("Programm_Einzell").Value = "" Then
-                mye = e.RowIndex
+                BarcodeZeile = e.RowIndex
                 PCDMIS_OI.frmBarCodeEinrichten.Show()
             Else
                 InfoNochKeinProgrammEingerichtet()

@@ -43,7 +43,7 @@ Module mdlGlobaleVariablen
     Public PP_Geöffnet As Boolean
 
     'FÜr usCaptionShiftLED
-    Public mye As Integer
+    Public BarcodeZeile As Integer
     Public Fortschritt As Integer
     Public intX As Integer
 

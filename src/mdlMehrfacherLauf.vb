@@ -844,7 +844,7 @@ REM Spalte Nummerieren         "Nummer_Mehrfach")
                             InfoNochKeinProgrammEingerichtet()
                             Exit Sub
                         Else
-                            mye = e.RowIndex
+                            BarcodeZeile = e.RowIndex
                             frmBarCodeEinrichten.Show()
                         End If
                     End With
@@ -855,7 +855,7 @@ REM Spalte Nummerieren         "Nummer_Mehrfach")
                             InfoNochKeinProgrammEingerichtet()
                             Exit Sub
                         Else
-                            mye = e.RowIndex
+                            BarcodeZeile = e.RowIndex
                             frmBarCodeEinrichten.Show()
                         End If
                     End With
