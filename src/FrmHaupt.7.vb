@@ -355,11 +355,11 @@ Partial Public Class FrmHaupt
                             ' the one that created the grid.
                             If Me.InvokeRequired Then
                                 Me.Invoke(Sub()
-                                              Dim ss As Boolean = ShowImageFromFile(dgvFictureAssignment, CurRowCol.Col, CurRowCol.Row, sPath)
+                                              ShowImageFromFile(dgvFictureAssignment, CurRowCol.Col, CurRowCol.Row, sPath)
                                           End Sub)
                             Else
 
-                                Dim ss As Boolean = ShowImageFromFile(dgvFictureAssignment, CurRowCol.Col, CurRowCol.Row, sPath)
+                                ShowImageFromFile(dgvFictureAssignment, CurRowCol.Col, CurRowCol.Row, sPath)
                             End If
                             '==========================================================
                         Else
@@ -375,10 +375,10 @@ Partial Public Class FrmHaupt
                             End Select
                             If Me.InvokeRequired Then
                                 Me.Invoke(Sub()
-                                              Dim ss As Boolean = ShowImageFromFile(dgvFictureAssignment, CurRowCol.Col, CurRowCol.Row, sPath)
+                                              ShowImageFromFile(dgvFictureAssignment, CurRowCol.Col, CurRowCol.Row, sPath)
                                           End Sub)
                             Else
-                                Dim ss As Boolean = ShowImageFromFile(dgvFictureAssignment, CurRowCol.Col, CurRowCol.Row, sPath)
+                                ShowImageFromFile(dgvFictureAssignment, CurRowCol.Col, CurRowCol.Row, sPath)
                             End If
                             '==========================================================
                         End If
@@ -462,7 +462,7 @@ Partial Public Class FrmHaupt
         Try
             PalletPlaces = Nothing
             RunAddOns(APPSetting.UseAddOns.UseAddOnBeforeProgramClose.Use, APPSetting.UseAddOns.UseAddOnBeforeProgramClose.ListOfUsedMethod, Languege.KommentareFuerMSGBOX(95), "Before closing part program")
-            Dim sss As Boolean = CloseRoutine()
+            CloseRoutine()
             ' Blocks the calling thread for Zeit_ProgrammEnde milliseconds.
             Threading.Thread.Sleep(APPSetting.Zeit_ProgrammEnde)
 
@@ -501,10 +501,10 @@ Partial Public Class FrmHaupt
 
             If Me.InvokeRequired Then
                 Me.Invoke(Sub()
-                              Dim ss As Boolean = RunAddOns(APPSetting.UseAddOns.UseAddOnIfProgramClosed.Use, APPSetting.UseAddOns.UseAddOnIfProgramClosed.ListOfUsedMethod, Languege.KommentareFuerMSGBOX(96), "After closing part program")
+                              RunAddOns(APPSetting.UseAddOns.UseAddOnIfProgramClosed.Use, APPSetting.UseAddOns.UseAddOnIfProgramClosed.ListOfUsedMethod, Languege.KommentareFuerMSGBOX(96), "After closing part program")
                           End Sub)
             Else
-                Dim ss As Boolean = RunAddOns(APPSetting.UseAddOns.UseAddOnIfProgramClosed.Use, APPSetting.UseAddOns.UseAddOnIfProgramClosed.ListOfUsedMethod, Languege.KommentareFuerMSGBOX(96), "After closing part program")
+                RunAddOns(APPSetting.UseAddOns.UseAddOnIfProgramClosed.Use, APPSetting.UseAddOns.UseAddOnIfProgramClosed.ListOfUsedMethod, Languege.KommentareFuerMSGBOX(96), "After closing part program")
             End If
             ' Add-ons run before the temporary files are deleted, so they still find them.
             DeletePartProgramAndFiles()

@@ -127,7 +127,7 @@ Partial Public Class FrmHaupt
                 ' Setz die Anzeige der Auftrage auf Normaleinstellung zurück
                 For RowZaehler As Integer = 0 To dgvMessauftragEinzell.RowCount - 1
 
-                    dgvMessauftragEinzell.Rows(RowZaehler).DefaultCellStyle.BackColor = Color.FromArgb(CType(CType(31, Byte), Integer), CType(CType(56, Byte), Integer), CType(CType(63, Byte), Integer))
+                    dgvMessauftragEinzell.Rows(RowZaehler).DefaultCellStyle.BackColor = Color.FromArgb(31, 56, 63)
                     ' Rows drawn in the blocked colour keep that colour; only their background is
                     ' reset.
                     If dgvMessauftragEinzell.Rows(RowZaehler).DefaultCellStyle.ForeColor = APPSetting.FarbeGesperrt Then Continue For

@@ -47,7 +47,7 @@ Module mdlEinzelllauf
                 NewDGVImageBoxCell = .Item("Grafik_Einzell", 0)
                 ' Start.jpg in the application folder is the placeholder picture. It is scaled to
                 ' at most 200 px wide, the width used for every picture in these grids.
-                NewDGVImageBoxCell.Value = PicResizeByWidth(APPAdresse + "Start.jpg".ToString, 200)
+                NewDGVImageBoxCell.Value = PicResizeByWidth(APPAdresse + "Start.jpg", 200)
                 .AllowUserToDeleteRows = False
 
             End With
@@ -210,7 +210,7 @@ Module mdlEinzelllauf
                     ' removed. The picture display is reset to Start.jpg, while BildPfad_Einzell
                     ' is not touched.
                     .Rows(e.RowIndex).DefaultCellStyle.ForeColor = APPSetting.FarbeFrei
-                    .Rows(e.RowIndex).Cells("Grafik_Einzell").Value = Image.FromFile(APPAdresse + "Start.jpg".ToString)
+                    .Rows(e.RowIndex).Cells("Grafik_Einzell").Value = Image.FromFile(APPAdresse + "Start.jpg")
 
 
                 End With
@@ -458,7 +458,7 @@ AnzeigenOhneFilter:
                             NewDGVImageBoxCell.Value = PicResizeByWidth(Split(curZeile, ";")(3).ToString, 200)
                             .Rows(akrow).Cells("BildPfad_Einzell").Value = Split(curZeile, ";")(3)
                         Else
-                            .Rows(akrow).Cells("Grafik_Einzell").Value = Image.FromFile(APPAdresse + "Start.jpg".ToString)
+                            .Rows(akrow).Cells("Grafik_Einzell").Value = Image.FromFile(APPAdresse + "Start.jpg")
                         End If
 
                     End With
@@ -577,7 +577,7 @@ AnzeigenOhneFilter:
                                                                   NewDGVImageBoxCell.Value = PicResizeByWidth(Split(curZeile, ";")(3).ToString, 200)
                                                                   .Rows(akrow).Cells("BildPfad_Einzell").Value = Split(curZeile, ";")(3)
                                                               Else
-                                                                  .Rows(akrow).Cells("Grafik_Einzell").Value = Image.FromFile(APPAdresse + "Start.jpg".ToString)
+                                                                  .Rows(akrow).Cells("Grafik_Einzell").Value = Image.FromFile(APPAdresse + "Start.jpg")
                                                               End If
 
                                                           End Sub)
@@ -617,7 +617,7 @@ AnzeigenOhneFilter:
                                                                   NewDGVImageBoxCell.Value = PicResizeByWidth(Split(curZeile, ";")(3).ToString, 200)
                                                                   .Rows(akrow).Cells("BildPfad_Liste").Value = Split(curZeile, ";")(3)
                                                               Else
-                                                                  .Rows(akrow).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse + "Start.jpg".ToString)
+                                                                  .Rows(akrow).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse + "Start.jpg")
                                                               End If
 
                                                           End Sub)
@@ -657,7 +657,7 @@ AnzeigenOhneFilter:
                                                                   NewDGVImageBoxCell.Value = PicResizeByWidth(Split(curZeile, ";")(3).ToString, 200)
                                                                   .Rows(akrow).Cells("BildPfad_Liste").Value = Split(curZeile, ";")(3)
                                                               Else
-                                                                  .Rows(akrow).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse + "Start.jpg".ToString)
+                                                                  .Rows(akrow).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse + "Start.jpg")
                                                               End If
 
                                                           End Sub)
@@ -930,7 +930,7 @@ AnzeigenOhneFilter:
                                     NewDGVImageBoxCell.Value = PicResizeByWidth(Split(curZeile, ";")(3).ToString, 200)
                                     PCDMIS_OI.FrmHaupt.dgvMessauftragEinzell.Rows(i).Cells("BildPfad_Einzell").Value = Split(curZeile, ";")(3)
                                 Else
-                                    PCDMIS_OI.FrmHaupt.dgvMessauftragEinzell.Rows(i).Cells("Grafik_Einzell").Value = Image.FromFile(APPAdresse + "Start.jpg".ToString)
+                                    PCDMIS_OI.FrmHaupt.dgvMessauftragEinzell.Rows(i).Cells("Grafik_Einzell").Value = Image.FromFile(APPAdresse + "Start.jpg")
                                 End If
                             Loop
                             Finally
@@ -985,7 +985,7 @@ AnzeigenOhneFilter:
 
 
                                 Else
-                                    PCDMIS_OI.FrmHaupt.dgvMessauftragListen.Rows(i).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse + "Start.jpg".ToString)
+                                    PCDMIS_OI.FrmHaupt.dgvMessauftragListen.Rows(i).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse + "Start.jpg")
                                 End If
                             Loop
                             Finally
@@ -1037,7 +1037,7 @@ AnzeigenOhneFilter:
                                     NewDGVImageBoxCell.Value = PicResizeByWidth(Split(curZeile, ";")(3).ToString, 200)
                                     PCDMIS_OI.FrmHaupt.dgvMessauftragListenPalettenlauf.Rows(i).Cells("BildPfad_Liste").Value = Split(curZeile, ";")(3)
                                 Else
-                                    PCDMIS_OI.FrmHaupt.dgvMessauftragListenPalettenlauf.Rows(i).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse + "Start.jpg".ToString)
+                                    PCDMIS_OI.FrmHaupt.dgvMessauftragListenPalettenlauf.Rows(i).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse + "Start.jpg")
                                 End If
                             Loop
                             Finally
@@ -1282,7 +1282,7 @@ Weiter:
                     NewDGVImageBoxCell.Value = PicResizeByWidth(ListeBild(zählerschleife).ToString, 200)
                     PCDMIS_OI.FrmHaupt.dgvMessauftragEinzell.Rows(zählerschleife).Cells("BildPfad_Einzell").Value = ListeBild(zählerschleife)
                 Else
-                    PCDMIS_OI.FrmHaupt.dgvMessauftragEinzell.Rows(zählerschleife).Cells("Grafik_Einzell").Value = Image.FromFile(APPAdresse + "Start.jpg".ToString)
+                    PCDMIS_OI.FrmHaupt.dgvMessauftragEinzell.Rows(zählerschleife).Cells("Grafik_Einzell").Value = Image.FromFile(APPAdresse + "Start.jpg")
                 End If
 
             Next

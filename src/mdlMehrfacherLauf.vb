@@ -39,7 +39,7 @@ Module mdlMehrfacherLauf
                 Dim imageCell As DataGridViewImageCell = CType(.Item("Grafik_Liste", 0), DataGridViewImageCell)
 
                 ' Row 0 starts with the start image at 200 pixels width.
-                imageCell.Value = PicResizeByWidth(APPAdresse & "Start.jpg".ToString, 200)
+                imageCell.Value = PicResizeByWidth(APPAdresse & "Start.jpg", 200)
                 .RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.DisableResizing
 
                 .Rows(0).Height = PictureSize.Mehrfachlauf.Hoehe
@@ -73,7 +73,7 @@ Module mdlMehrfacherLauf
                 'Icon (files) einfügen
                 Dim imageCell As DataGridViewImageCell = CType(.Item("Grafik_Liste", 0), DataGridViewImageCell)
 
-                imageCell.Value = PicResizeByWidth(APPAdresse & "Start.jpg".ToString, 200)
+                imageCell.Value = PicResizeByWidth(APPAdresse & "Start.jpg", 200)
                 .RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.DisableResizing
 
                 .Rows(0).Height = PictureSize.Palettenlauf.Hoehe
@@ -776,7 +776,7 @@ REM Spalte Nummerieren         "Nummer_Mehrfach")
                         .Rows(i).Cells("BildPfad_Liste").Value = ListeBildListe(i)
                     Else
                         'Start Icon eintragen damit sich nix verschiebt
-                        .Rows(i).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse & "Start.jpg".ToString)
+                        .Rows(i).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse & "Start.jpg")
                     End If
                 Next
 
@@ -919,7 +919,7 @@ REM Spalte Nummerieren         "Nummer_Mehrfach")
                             .Rows(e.RowIndex).Cells("Nummer_Liste").Value = e.RowIndex + 1
                             .Rows(e.RowIndex).Cells("Liste_Liste").Value = arrGesplittet(iLaenge - 1)
                             .Rows(e.RowIndex).Cells("Pfad_Liste").Value = Left(curZeile, Len(curZeile) - PfadLength)
-                            .Rows(e.RowIndex).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse & "Start.jpg".ToString)
+                            .Rows(e.RowIndex).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse & "Start.jpg")
                             .Rows(e.RowIndex).DefaultCellStyle.ForeColor = APPSetting.FarbeFrei
 
                             ' The picture named in the list file only sets the icon. Without it,
@@ -962,7 +962,7 @@ REM Spalte Nummerieren         "Nummer_Mehrfach")
                             ' C:\PP\.
                             .Rows(e.RowIndex).Cells("Pfad_Liste").Value = Split(curZeile, PPName)(0)
 
-                            .Rows(e.RowIndex).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse & "Start.jpg".ToString)
+                            .Rows(e.RowIndex).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse & "Start.jpg")
                             .Rows(e.RowIndex).DefaultCellStyle.ForeColor = APPSetting.FarbeFrei
 
                             If File.Exists(PicName) Then
@@ -1238,7 +1238,7 @@ REM Spalte Nummerieren         "Nummer_Mehrfach")
                         Else
                             ' Without a picture the start image is used, so the row keeps the same
                             ' height.
-                            .Rows(selRow).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse & "Start.jpg".ToString)
+                            .Rows(selRow).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse & "Start.jpg")
                         End If
                     End With
                 Loop

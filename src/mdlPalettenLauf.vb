@@ -1639,7 +1639,7 @@ Module mdlPalettenLauf
                             Picture.Value = PicResizeByWidth(Split(Zeile, ";")(3).ToString, 200)
                             .Rows.Item(Zeilennummer).Cells("BildPfad_Liste").Value = Split(Zeile, ";")(3)
                         Else
-                            .Rows.Item(Zeilennummer).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse & ("Start.jpg".ToString))
+                            .Rows.Item(Zeilennummer).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse & ("Start.jpg"))
                         End If
 
                     End With
@@ -1741,7 +1741,7 @@ Module mdlPalettenLauf
                         Picture.Value = PicResizeByWidth(ListeBild(index).ToString, 200)
                         .Rows.Item(index).Cells("BildPfad_Liste").Value = ListeBild(index)
                     Else
-                        .Rows.Item(index).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse & ("Start.jpg".ToString))
+                        .Rows.Item(index).Cells("Grafik_Liste").Value = Image.FromFile(APPAdresse & ("Start.jpg"))
                     End If
 
                 Next

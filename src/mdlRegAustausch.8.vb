@@ -25,8 +25,8 @@ Partial Module mdlRegAustausch
 				' There is no leading dot, so this fills the module-level PfadBildEinzelllauf, not
 				' a member of APPSetting.
 				PfadBildEinzelllauf = RegKey("PfadBildEinzelllauf", .FolderAlleUserEinstellungen)
-				.StartBarcodeReadingByHand = RegKey("StartBarcodeReadingByHand", CBool(True))
-				.ReadBarcodeFromFile = RegKey("ReadBarcodeFromFile", CBool(False))
+				.StartBarcodeReadingByHand = RegKey("StartBarcodeReadingByHand", True)
+				.ReadBarcodeFromFile = RegKey("ReadBarcodeFromFile", False)
 
 				' The stored value is a signed ARGB integer kept as text, converted implicitly
 				' under Option Strict Off. A non-numeric value throws, and the Catch then skips
@@ -62,30 +62,30 @@ Partial Module mdlRegAustausch
 					End If
 				End If
 
-				.APPImmerVorne = RegKey("APPImmerVorne", CBool(False))
-				.APP_Minimieren = RegKey("APP_Minimieren", CBool(False))
-				.AufBarCodeFokusSetzen = RegKey("AufBarCodeFokusSetzen", CBool(False))
+				.APPImmerVorne = RegKey("APPImmerVorne", False)
+				.APP_Minimieren = RegKey("APP_Minimieren", False)
+				.AufBarCodeFokusSetzen = RegKey("AufBarCodeFokusSetzen", False)
 
-				.ProgrammkopieAnlegen = RegKey("ProgrammkopieAnlegen", CBool(False))
-				.Name_1 = RegKey("Name_1", CInt(0))
-				.Name_2 = RegKey("Name_2", CInt(0))
-				.Name_3 = RegKey("Name_3", CInt(0))
-				.Name_4 = RegKey("Name_4", CInt(0))
+				.ProgrammkopieAnlegen = RegKey("ProgrammkopieAnlegen", False)
+				.Name_1 = RegKey("Name_1", 0)
+				.Name_2 = RegKey("Name_2", 0)
+				.Name_3 = RegKey("Name_3", 0)
+				.Name_4 = RegKey("Name_4", 0)
 
-				.ProgrammkopiePfadGesetzt = RegKey("ProgrammkopiePfadGesetzt", CBool(False))
+				.ProgrammkopiePfadGesetzt = RegKey("ProgrammkopiePfadGesetzt", False)
 				.ProgrammkopiePfad = RegKey("ProgrammkopiePfad", "")
 
-				.VerzoegerungsZeitBeimBCStart = RegKey("VerzoegerungsZeitBeimBCStart", CInt(2)) ' in Sekunden
+				.VerzoegerungsZeitBeimBCStart = RegKey("VerzoegerungsZeitBeimBCStart", 2) ' in Sekunden
 
-				.StartMitListeMehrfachlauf = RegKey("StartMitListeMehrfachlauf", CBool(True))
-				.StartMitListePalettenlauf = RegKey("StartMitListePalettenlauf", CBool(True))
+				.StartMitListeMehrfachlauf = RegKey("StartMitListeMehrfachlauf", True)
+				.StartMitListePalettenlauf = RegKey("StartMitListePalettenlauf", True)
 
-				.NachProgrammStartRemotePanelAktivierenEinfachlauf = RegKey("NachProgrammStartRemotePanelAktivierenEinfachlauf", CBool(True))
-				.NachProgrammStartRemotePanelAktivierenMehrfachlauf = RegKey("NachProgrammStartRemotePanelAktivierenMehrfachlauf", CBool(True))
-				.NachProgrammStartRemotePanelAktivierenPalettenlauf = RegKey("NachProgrammStartRemotePanelAktivierenPalettenlauf", CBool(True))
+				.NachProgrammStartRemotePanelAktivierenEinfachlauf = RegKey("NachProgrammStartRemotePanelAktivierenEinfachlauf", True)
+				.NachProgrammStartRemotePanelAktivierenMehrfachlauf = RegKey("NachProgrammStartRemotePanelAktivierenMehrfachlauf", True)
+				.NachProgrammStartRemotePanelAktivierenPalettenlauf = RegKey("NachProgrammStartRemotePanelAktivierenPalettenlauf", True)
 
-				.LetzteVariablenAutomatischUebernehmen = RegKey("LetzteVariablenAutomatischUebernehmen", CBool(False))
-				.ZuletztVerwendeteVariablenwertFuerJedesProgrammVorschlagen = RegKey("ZuletztVerwendeteVariablenwertFuerJedesProgrammVorschlagen", CBool(False))
+				.LetzteVariablenAutomatischUebernehmen = RegKey("LetzteVariablenAutomatischUebernehmen", False)
+				.ZuletztVerwendeteVariablenwertFuerJedesProgrammVorschlagen = RegKey("ZuletztVerwendeteVariablenwertFuerJedesProgrammVorschlagen", False)
 
 				.GeladeneListe.Mehrfachlauf.Liste = RegKey("GeladeneListe.Mehrfachlauf.Liste", "")
 				.GeladeneListe.Palettenlauf = RegKey("GeladeneListe.Palettenlauf", "")
