@@ -247,12 +247,11 @@ Partial Public Class FrmHaupt
             Me.TopMost = APPSetting.APPImmerVorne
             Me.Visible = True
             Me.WindowState = FormWindowState.Maximized
-            ' The values 0, 1 and 2 are the FormWindowState values Normal, Minimized and
-            ' Maximized. Any other stored value opens the window as Normal.
+            ' Any other stored value opens the window as Normal.
             Select Case APPSetting.APP_WindowState
-                Case 0 : Me.WindowState = FormWindowState.Normal
-                Case 1 : Me.WindowState = FormWindowState.Minimized
-                Case 2 : Me.WindowState = FormWindowState.Maximized
+                Case FormWindowState.Normal : Me.WindowState = FormWindowState.Normal
+                Case FormWindowState.Minimized : Me.WindowState = FormWindowState.Minimized
+                Case FormWindowState.Maximized : Me.WindowState = FormWindowState.Maximized
                 Case Else : Me.WindowState = FormWindowState.Normal
             End Select
 

@@ -378,10 +378,10 @@ Partial Public Class FrmHaupt
                     ' The add-on runs on the UI thread. Invoke marshals the call when SetSettings
                     ' is reached from another thread.
                     If InvokeRequired Then
-                        Invoke(Sub() RunAddOns(APPSetting.UseAddOns.UseAddOnAfterCreatingFileForSettingsByPalletRun.Use, APPSetting.UseAddOns.UseAddOnAfterCreatingFileForSettingsByPalletRun.ListOfUsedMethod, Languege.KommentareFuerMSGBOX(SchliessenZeit), "After creating file for Settings by pallet run"))
+                        Invoke(Sub() RunAddOns(APPSetting.UseAddOns.UseAddOnAfterCreatingFileForSettingsByPalletRun.Use, APPSetting.UseAddOns.UseAddOnAfterCreatingFileForSettingsByPalletRun.ListOfUsedMethod, Languege.KommentareFuerMSGBOX(100), "After creating file for Settings by pallet run"))
                     Else
                         ' 2013.3.1.1 add addon after creating the file for Settings by pallet run
-                        RunAddOns(APPSetting.UseAddOns.UseAddOnAfterCreatingFileForSettingsByPalletRun.Use, APPSetting.UseAddOns.UseAddOnAfterCreatingFileForSettingsByPalletRun.ListOfUsedMethod, Languege.KommentareFuerMSGBOX(SchliessenZeit), "After creating file for Settings by pallet run")
+                        RunAddOns(APPSetting.UseAddOns.UseAddOnAfterCreatingFileForSettingsByPalletRun.Use, APPSetting.UseAddOns.UseAddOnAfterCreatingFileForSettingsByPalletRun.ListOfUsedMethod, Languege.KommentareFuerMSGBOX(100), "After creating file for Settings by pallet run")
                     End If
 
             End Select

@@ -517,7 +517,7 @@ Partial Public Class FrmHaupt
     'Sorgt dafür das die Zeileneinträge richtig angeordnet werden, auch wenn die Bilder ihre Grösse nicht verändert haben
     Try
       If APPSetting.APP_Open Then
-        BildGroesseBerechnen(dgvMessauftragEinzell, 0)
+        BildGroesseBerechnen(dgvMessauftragEinzell, eGridTabEinzellVon.Einzell)
         With dgvMessauftragEinzell
           ' Setting the other column widths below raises this event again for those columns. This
           ' name check stops the handler from repeating the work for them.
@@ -547,7 +547,7 @@ Partial Public Class FrmHaupt
     'Sorgt dafür das die Zeileneinträge richtig angeordnet werden, auch wenn die Bilder ihre Grösse nicht verändert haben
     Try
       If APPSetting.APP_Open Then
-        BildGroesseBerechnen(dgvMessauftragListen, 1)
+        BildGroesseBerechnen(dgvMessauftragListen, eGridTabEinzellVon.List)
 
         With dgvMessauftragListen
           If .Columns.Item(e.Column.Index).Name = "Grafik_Liste" Then
@@ -573,9 +573,8 @@ Partial Public Class FrmHaupt
     'Sorgt dafür das die Zeileneinträge richtig angeordnet werden, auch wenn die Bilder ihre Grösse nicht verändert haben
     Try
       If APPSetting.APP_Open Then
-        ' The last argument selects the run type: 0 single, 1 multiple, 2 pallet. The matching
-        ' PictureSize entry is used for row height and the width calculation.
-        BildGroesseBerechnen(dgvMessauftragListenPalettenlauf, 2)
+        ' The matching PictureSize entry is used for row height and the width calculation.
+        BildGroesseBerechnen(dgvMessauftragListenPalettenlauf, eGridTabEinzellVon.ListPall)
 
         With dgvMessauftragListenPalettenlauf
           If .Columns.Item(e.Column.Index).Name = "Grafik_Liste" Then

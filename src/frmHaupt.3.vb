@@ -385,9 +385,9 @@ Partial Public Class FrmHaupt
 		Try
 			If APPSetting.APP_Open = True Then
 				APPSetting.APP_WindowState = CInt(WindowState)
-				' A WindowState of 1 is Minimized. The position is not saved then, so the restored
-				' window does not use the coordinates Windows gives a minimized form.
-				If APPSetting.APP_WindowState <> 1 Then
+				' The position of a minimized window is not saved, so the restored window does not
+				' use the coordinates Windows gives a minimized form.
+				If APPSetting.APP_WindowState <> FormWindowState.Minimized Then
 					APPSetting.APP_Left = Me.Left
 					APPSetting.APP_Top = Me.Top
 				End If
