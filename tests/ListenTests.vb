@@ -36,7 +36,7 @@ Public Class ListenTests
         Return Datei
     End Function
 
-    ' ---- Job 7: job files ----
+    ' ---- job files ----
 
     <Fact>
     Public Sub MessauftragNurMarkierteMitGruppenbildSpeichernUndWiederLaden()
@@ -162,7 +162,7 @@ Public Class ListenTests
                    End Sub)
     End Sub
 
-    ' ---- Job 10: single list ----
+    ' ---- single list ----
 
     <Fact>
     Public Sub EinzellisteLadenSpeichernUndNeu()
@@ -278,7 +278,7 @@ Public Class ListenTests
                    End Sub)
     End Sub
 
-    ' ---- Job 11: lock a row ----
+    ' ---- lock a row ----
 
     <Fact>
     Public Sub F3SperrtUndEntsperrtDieZeileUndSpeichertDasKennzeichen()
