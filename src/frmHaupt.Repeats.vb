@@ -1,11 +1,11 @@
 ﻿' Ältere Wiederholungen von Membern der Klasse FrmHaupt, aus den älteren frmHaupt.*-Dateien hierher
 ' verschoben. Im Build steht jedes dieser Member einmal, in der Fassung des Programms (FrmHaupt*.vb,
-' frmHaupt.3.vb, frmHaupt.6.vb). Diese Datei bleibt außerhalb des Builds (Compile Remove in PCDMISOI.vbproj).
+' frmHaupt.MehrfachlaufUndMenues.vb, frmHaupt.ProgrammkopieSpeichern.vb). Diese Datei bleibt außerhalb des Builds (Compile Remove in PCDMISOI.vbproj).
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmHaupt
 
-    ' --- aus frmHaupt.22.vb ---
+    ' --- aus frmHaupt.Deklarationen.vb ---
     '
     'Diese Konstante stellt die Zeit dar in Milisekunden, wo die erste
     'Bildschirm nach dem Klick beim letzten OiButton geschlossen wird.
@@ -17,7 +17,7 @@ Partial Public Class frmHaupt
     ''' </summary>
     Private Const Entwicklungsoberflaeche As Boolean = 1
 
-    ' --- aus frmHaupt.22.vb ---
+    ' --- aus frmHaupt.Deklarationen.vb ---
     ''' <summary>
     ''' Win32 button message. A button that receives it handles it as a mouse click, including the
     ''' click notification to its owning dialog. It is Public, so other classes can pass it to
@@ -32,10 +32,10 @@ Partial Public Class frmHaupt
     ''' </summary>
     Public Declare Function SendDlgItemMessage Lib "user32" Alias "SendDlgItemMessageA" (ByVal hDlg As Integer, ByVal nIDDlgItem As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
 
-    ' --- aus frmHaupt.15.vb ---
+    ' --- aus frmHaupt.ListenUndBeenden.vb ---
     Private Const SchliessenZeit As Integer = 1500
 
-    ' --- aus frmHaupt.21.vb ---
+    ' --- aus frmHaupt.Strukturen.vb ---
 #Region "Delegats"
     Public Delegate Sub OE(ByVal ObjectID As Object, ByVal bEnable As Boolean)
     Public Delegate Sub MYObjektText(ByVal ObjektID As Object, ByVal sMyString As String)
@@ -46,7 +46,7 @@ Partial Public Class frmHaupt
     Public Delegate Sub sWertSchreiben(ByVal ObjektID As Object, ByVal sString As String)
 #End Region
 
-    ' --- aus frmHaupt.10.2.vb ---
+    ' --- aus frmHaupt.CrossThread.vb ---
     ''' <summary>
     ''' The timer is stopped first so it does not tick again while the process check and the dialog
     ''' update run. It is restarted only while a listed process is still open.
@@ -252,7 +252,7 @@ Partial Public Class frmHaupt
     End Sub
     'TimerProzesseGeschlossenPalettenlauf_Tick
 
-    ' --- aus frmHaupt.10.2.vb ---
+    ' --- aus frmHaupt.CrossThread.vb ---
     ''' <summary>
     ''' Ends a pallet job. It closes the part, restores the inputs to their values at job start,
     ''' clears the run variables, selects all areas again and deletes the program files.
@@ -327,7 +327,7 @@ Partial Public Class frmHaupt
     End Sub
     ' NachDemLetztenProgrammlaufPalettenlauf
 
-    ' --- aus frmHaupt.11.2.vb ---
+    ' --- aus frmHaupt.AnhaltenUndSperren.vb ---
     ''' <summary>
     ''' Returns True also when nothing was open. It returns False only if closing threw, and the
     ''' caller then starts nothing.
@@ -398,7 +398,7 @@ Partial Public Class frmHaupt
         End Try
     End Sub
 
-    ' --- aus frmHaupt.11.2.vb ---
+    ' --- aus frmHaupt.AnhaltenUndSperren.vb ---
 #Region "Pallet-Setting for a Remote Panel"
 
     Private Sub butConfigPallet_Click(sender As Object, e As EventArgs) Handles butConfigPallet.Click
@@ -500,7 +500,7 @@ Partial Public Class frmHaupt
 
 #End Region
 
-    ' --- aus frmHaupt.16.vb ---
+    ' --- aus frmHaupt.PalettenAuswahlUndFreigabe.vb ---
     Private Sub but_Palettenprogramm_Auswahl_Click(sender As Object, e As EventArgs) _
         Handles but_Palettenprogramm_Auswahl.Click
 
@@ -519,7 +519,7 @@ Partial Public Class frmHaupt
         End Try
     End Sub
 
-    ' --- aus frmHaupt.18.vb ---
+    ' --- aus frmHaupt.ProgrammStartUndRegister.vb ---
     ''' <summary>
     ''' This handles the pallet row count and follows the same rules as the column count handler. It
     ''' writes the key RowCount instead of ColumnCount.
@@ -654,7 +654,7 @@ Partial Public Class frmHaupt
 
     End Sub
 
-    ' --- aus frmHaupt.8.2.vb ---
+    ' --- aus frmHaupt.Ausfuehrungsereignisse.vb ---
     Private Sub dgvMessauftragEinzell_RowsRemoved(sender As Object, e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles dgvMessauftragEinzell.RowsRemoved
         Try
             ' Renumbering is skipped while the application closes or a list is loading, and also
@@ -685,7 +685,7 @@ Partial Public Class frmHaupt
         End Try
     End Sub
 
-    ' --- aus frmHaupt.16.vb ---
+    ' --- aus frmHaupt.PalettenAuswahlUndFreigabe.vb ---
     Private Sub BCProgrammStart_Tick(sender As Object, e As EventArgs) Handles TimerBCProgrammStart.Tick
 
         Dim blnOK As Boolean = True

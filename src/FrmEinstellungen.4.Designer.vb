@@ -1,4 +1,0 @@
-Partial Class FrmEinstellungen
-    Inherits System.Windows.Forms.Form
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class frmHaupt
-    Inherits System.Windows.Forms.Form
-
-End Class
