@@ -200,10 +200,10 @@ Partial Public Class FrmHaupt
 
                             If APPSetting.NachEinscannenImmerEinProgrammStartenPalettenlauf Then
                                 If IO.File.Exists(APPSetting.StartProgrammNamePalettenlauf) Then
-                                    ' The run uses the configured program whose file was just
-                                    ' checked, chosen as the pallet program first.
+                                    ' The run uses the program the label shows, so the configured
+                                    ' program whose file was just checked is chosen there first.
                                     If lbl_AusgewaehltesProgramm.Text <> APPSetting.StartProgrammNamePalettenlauf Then ProgrammFuerPaletteAuswahl(APPSetting.StartProgrammNamePalettenlauf)
-                                    ProgrammVerzeichnis = APPSetting.StartProgrammNamePalettenlauf
+                                    ProgrammVerzeichnis = lbl_AusgewaehltesProgramm.Text
                                     dgvMessauftragListenPalettenlauf.Visible = False
                                     rbtAnsichtProgrammeinstellungen.Checked = True
                                     dgvFictureAssignment.Visible = False
