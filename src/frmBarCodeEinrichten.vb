@@ -132,8 +132,8 @@ Public Class frmBarCodeEinrichten
             For zeile As Integer = 0 To AnzahlZeilen
                 Select Case GestartetAus
                     Case "Barcode_Einzell"
-                        ' An empty barcode never counts as a duplicate, and the edited row BarcodeZeile is
-                        ' not compared with itself. Only the first match is reported.
+                        ' An empty barcode never counts as a duplicate, and the edited row BarcodeZeile
+                        ' is not compared with itself. Only the first match is reported.
                         If FrmHaupt.dgvMessauftragEinzell.Rows(zeile).Cells("Barcode_Einzell").Value = (barcode) And (barcode) <> ("") And (zeile <> BarcodeZeile) Then
                             codeIstVorhanden = True
                             CodeSchonVorhanden(zeile)

@@ -1,6 +1,7 @@
 ﻿' Ältere Wiederholungen von Membern der Klasse FrmHaupt, aus den älteren frmHaupt.*-Dateien hierher
 ' verschoben. Im Build steht jedes dieser Member einmal, in der Fassung des Programms (FrmHaupt*.vb,
-' frmHaupt.MehrfachlaufUndMenues.vb, frmHaupt.ProgrammkopieSpeichern.vb). Diese Datei bleibt außerhalb des Builds (Compile Remove in PCDMISOI.vbproj).
+' frmHaupt.MehrfachlaufUndMenues.vb, frmHaupt.ProgrammkopieSpeichern.vb). Diese Datei bleibt
+' außerhalb des Builds (Compile Remove in PCDMISOI.vbproj).
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmHaupt

@@ -231,8 +231,8 @@ Module mdlEinzelllauf
     End Sub
 
     ''' <summary>
-    ''' Hands the row index to the barcode form through BarcodeZeile. The form is non-modal, so this method
-    ''' returns before a barcode is entered.
+    ''' Hands the row index to the barcode form through BarcodeZeile. The form is non-modal, so this
+    ''' method returns before a barcode is entered.
     ''' </summary>
     Private Sub BarCodeEinrichten(e)
         Try
