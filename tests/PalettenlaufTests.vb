@@ -77,6 +77,15 @@ Public Class PalettenlaufTests
         Return Ordner & "Teil.PRG"
     End Function
 
+    ''' <summary>Scannt einen Barcode in der Listenansicht des Palettenlaufs, ohne Bildanzeige und ungeteilt.</summary>
+    Private Shared Sub ImPalettenlaufScannen(Haupt As FrmHaupt, Barcode As String)
+        APPSetting.BarcodeNichtSplitten = True
+        APPSetting.BildBeiBCAnzeigen = False
+        APPSetting.VerzoegerungsZeitBeimBCStart = 1
+        Haupt.RegisterKarten.SelectedIndex = eTabindexPalettlauf.Listenansicht
+        Haupt.tbxBarkodeStart.Text = Barcode
+    End Sub
+
     ''' <summary>Die Zuweisungen (Name -> Wert) jedes Programmlaufs, so wie der Host sie beim Start vorfindet.</summary>
     Private Shared Function LaeufeMitschreiben() As List(Of Dictionary(Of String, String))
         Dim Laeufe As New List(Of Dictionary(Of String, String))
@@ -148,11 +157,7 @@ Public Class PalettenlaufTests
                        Dim Programm As String = Vorbereiten(Haupt, 1, 1, Messprogramm)
                        Haupt.lbl_AusgewaehltesProgramm.Text = "..."
                        Haupt.dgvMessauftragListenPalettenlauf.Rows(0).Cells("Barcode_Liste").Value = "P-1"
-                       APPSetting.BarcodeNichtSplitten = True
-                       APPSetting.BildBeiBCAnzeigen = False
-                       APPSetting.VerzoegerungsZeitBeimBCStart = 1
-                       Haupt.RegisterKarten.SelectedIndex = eTabindexPalettlauf.Listenansicht
-                       Haupt.tbxBarkodeStart.Text = "P-1"
+                       ImPalettenlaufScannen(Haupt, "P-1")
                        Assert.True(WartenBis(Function() MessauftragLaeuft, 10))
                        Assert.Equal(Programm, Haupt.lbl_AusgewaehltesProgramm.Text)
                        Assert.True(WartenBis(Function() Haupt.StatusText.Text = MessauftragErgfolgreich, 30), Haupt.StatusText.Text)
@@ -169,11 +174,7 @@ Public Class PalettenlaufTests
                        Haupt.lbl_AusgewaehltesProgramm.Text = "..."
                        APPSetting.NachEinscannenImmerEinProgrammStartenPalettenlauf = True
                        APPSetting.StartProgrammNamePalettenlauf = Programm
-                       APPSetting.BarcodeNichtSplitten = True
-                       APPSetting.BildBeiBCAnzeigen = False
-                       APPSetting.VerzoegerungsZeitBeimBCStart = 1
-                       Haupt.RegisterKarten.SelectedIndex = eTabindexPalettlauf.Listenansicht
-                       Haupt.tbxBarkodeStart.Text = "X-9"
+                       ImPalettenlaufScannen(Haupt, "X-9")
                        Assert.True(WartenBis(Function() MessauftragLaeuft, 10))
                        Assert.Equal(Programm, Haupt.lbl_AusgewaehltesProgramm.Text)
                        Assert.True(WartenBis(Function() Haupt.StatusText.Text = MessauftragErgfolgreich, 30), Haupt.StatusText.Text)
