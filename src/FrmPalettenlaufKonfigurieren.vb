@@ -165,6 +165,7 @@ Public Class FrmPalettenlaufKonfigurieren
             ' emptied first row remains.
             grtProgrammVariable.RowCount = 1
             grtProgrammVariable.Rows(0).Cells("Variablen").Value = ""
+            grtProgrammBereiche.RowCount = 1
             grtProgrammBereiche.Rows(0).Cells("Bereiche").Value = ""
             pic_Teil.Image = Nothing
             Call mdlFunktionenBerechnungen.CfgDateiLesen(cfgfile)
@@ -297,6 +298,8 @@ Public Class FrmPalettenlaufKonfigurieren
                     .Rows(0).Cells("Variablen").Value = ""
                     .Rows(0).Cells("VordefinierteEintraege").Value = ""
                 End With
+                grtProgrammBereiche.RowCount = 1
+                grtProgrammBereiche.Rows(0).Cells("Bereiche").Value = ""
                 pic_Teil.Image = Nothing
                 FrmHaupt.pic_Teil.Image = Nothing
                 ' Empty arrays rather than Nothing, so .Length in EintraegeDarstellen returns 0.
@@ -360,14 +363,14 @@ Public Class FrmPalettenlaufKonfigurieren
         Try
             With PCD.App.ActivePartProgram
                 With .Commands
-                    ' This lowers the stored setting itself, not a local copy, so after a short
-                    ' program the search limit stays reduced for every later call until the text
-                    ' box sets it again.
-                    If .Count < APPSetting.AnzahlDerZeilenDieBeimVarieblenInsProgrammSchreibenDurchsuchtWerdenObExistieren Then APPSetting.AnzahlDerZeilenDieBeimVarieblenInsProgrammSchreibenDurchsuchtWerdenObExistieren = .Count
+                    ' A program shorter than the setting is searched to its last command; the
+                    ' setting itself stays as it is for the next program.
+                    Dim Suchgrenze As Integer = APPSetting.AnzahlDerZeilenDieBeimVarieblenInsProgrammSchreibenDurchsuchtWerdenObExistieren
+                    If .Count < Suchgrenze Then Suchgrenze = .Count
                     Dim cmd As PCDLRN.Command
                     ' Commands are indexed from 1 and the range is inclusive; with start 2 and a
                     ' limit of 10, commands 2 to 10 are checked.
-                    For i = StartKommando To APPSetting.AnzahlDerZeilenDieBeimVarieblenInsProgrammSchreibenDurchsuchtWerdenObExistieren
+                    For i = StartKommando To Suchgrenze
                         cmd = .Item(i)
                         If cmd.IsFlowControl Then
                             If VarID = cmd.FlowControlCommand.GetLeftSideOfExpression Then
@@ -487,8 +490,8 @@ Public Class FrmPalettenlaufKonfigurieren
                 PCD.Cmd = PCD.Cmds.Item(i1)
                 If PCD.Cmd.Type = PCDLRN.OBTYPE.ASSIGNMENT Then
                     InhalltdesZeileb = PCD.Cmd.FlowControlCommand.GetLeftSideOfExpression
-                    ' The duplicate check runs only against names already listed as variables.
-                    If Not VariableExists(ListOfExistingVariablesString, InhalltdesZeileb) Then
+                    ' A name already listed as a variable or as an area is not listed again.
+                    If Not VariableExists(ListOfExistingVariablesString, InhalltdesZeileb) AndAlso Not VariableExists(ListOfExistingBereicheString, InhalltdesZeileb) Then
                         Dim UsedVarValue As String = PCD.Cmd.FlowControlCommand.GetRightSideOfExpression.ToString
                         ' A right side of exactly "0" or "1" marks the name as an area; any other
                         ' value makes it a variable.

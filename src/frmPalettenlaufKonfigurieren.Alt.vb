@@ -304,10 +304,11 @@ Public Class frmPalettenlaufKonfigurieren
             MyPart = PCD_App.ActivePartProgram
             MyCmds = MyPart.Commands
 
-            ' This lowers the stored search range to the program's command count, and it stays
-            ' lowered after the call. The text box is not updated to match.
-            If MyCmds.Count < APPSetting.AnzahlDerZeilenDieBeimVarieblenInsProgrammSchreibenDurchsuchtWerdenObExistieren Then
-                APPSetting.AnzahlDerZeilenDieBeimVarieblenInsProgrammSchreibenDurchsuchtWerdenObExistieren = MyCmds.Count
+            ' A program shorter than the search range is searched to its last command; the
+            ' stored range stays as it is for the next program.
+            Dim Suchgrenze As Integer = APPSetting.AnzahlDerZeilenDieBeimVarieblenInsProgrammSchreibenDurchsuchtWerdenObExistieren
+            If MyCmds.Count < Suchgrenze Then
+                Suchgrenze = MyCmds.Count
             End If
 
             Dim MyCmd As Command
@@ -315,7 +316,7 @@ Public Class frmPalettenlaufKonfigurieren
             ' The upper bound is inclusive. A variable counts as existing only if a flow-control
             ' command in this range has exactly VarID as its left side. An exception also returns
             ' False, so the assignment gets added.
-            For nZ = StartKommando To APPSetting.AnzahlDerZeilenDieBeimVarieblenInsProgrammSchreibenDurchsuchtWerdenObExistieren
+            For nZ = StartKommando To Suchgrenze
                 MyCmd = MyCmds.Item(nZ)
                 If MyCmd.IsFlowControl = True Then
                     If VarID = MyCmd.FlowControlCommand.GetLeftSideOfExpression Then

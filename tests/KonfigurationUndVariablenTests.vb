@@ -117,6 +117,15 @@ Public Class KonfigurationUndVariablenTests
                        Assert.False(File.Exists(Cfg))
                        Assert.Empty(PalettenDeklarierteVariablen)
                        Assert.Empty(PalettenDeklarierteBereiche)
+                       ' The area grid is emptied with the file, and an import without areas keeps none of the old ones.
+                       Assert.Equal(1, Konfig.grtProgrammBereiche.RowCount)
+                       DialogBeantworten(Vorlage)
+                       Konfig.but_DateiImportieren.PerformClick()
+                       Dim OhneBereiche = APPSetting.FolderAlleUserEinstellungen & "OhneBereiche.cfg"
+                       File.WriteAllLines(OhneBereiche, {"[Variablen]", "LOS", "[Bild]", ""})
+                       DialogBeantworten(OhneBereiche)
+                       Konfig.but_DateiImportieren.PerformClick()
+                       Assert.Equal(1, Konfig.grtProgrammBereiche.RowCount)
                    End Sub)
     End Sub
 
@@ -124,18 +133,21 @@ Public Class KonfigurationUndVariablenTests
     Public Sub ZuweisungenWerdenAusDemProgrammGelesenUndNichtDoppeltEingefuegt()
         ImUiThread(Sub()
                        Dim Haupt = OhneLoad(Starten())
-                       ProgrammOeffnen("Teil", "COMMENT/DOC,Kopf", "COMMENT/DOC,Kopf2", "ASSIGN/FLANSCH=1", "ASSIGN/CHARGE=""A""", "ASSIGN/CURRUN=0", "COMMENT/DOC,Ende")
+                       ' A short program first: its end limits the search for it, not for the next program.
+                       ProgrammOeffnen("Kurz", "COMMENT/DOC,Kopf", "COMMENT/DOC,Kopf2")
                        Haupt.KonfigurierenMenu.PerformClick()
                        Dim Konfig = Global.PCDMIS_OI.My.MyProject.Forms.FrmPalettenlaufKonfigurieren
+                       Konfig.butVariablenInsProgramm.PerformClick()
+                       ProgrammOeffnen("Teil", "COMMENT/DOC,Kopf", "COMMENT/DOC,Kopf2", "ASSIGN/FLANSCH=1", "ASSIGN/CHARGE=""A""", "ASSIGN/CURRUN=0", "ASSIGN/FLANSCH=0", "COMMENT/DOC,Ende")
 
-                       ' A right side of 0 or 1 makes an area, any other a variable.
+                       ' A right side of 0 or 1 makes an area, any other a variable; a name assigned twice is listed once.
                        Konfig.butVariablenAusProgrammLesen.PerformClick()
                        Assert.Equal({"FLANSCH", "CURRUN"}, Konfig.grtProgrammBereiche.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells(0).Value))
                        Assert.Equal({"CHARGE"}, Konfig.grtProgrammVariable.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells(0).Value))
 
                        ' Assignments the program has are not inserted again; only CURCOMMENT is missing.
                        Konfig.butVariablenInsProgramm.PerformClick()
-                       Assert.Equal({"CURCOMMENT=""""", "FLANSCH=1", "CHARGE=""A""", "CURRUN=0"}, Zuweisungen(PCD.Part))
+                       Assert.Equal({"CURCOMMENT=""""", "FLANSCH=1", "CHARGE=""A""", "CURRUN=0", "FLANSCH=0"}, Zuweisungen(PCD.Part))
                    End Sub)
     End Sub
 
