@@ -515,9 +515,6 @@ Partial Public Class frmEinstellungen
                         End Select
 
                         ProgrammPfadBestandsteileErmitteln() ' die Algemeinen Programm paths werden ermittelt.
-                        ' Everything assigned below this call, from the start-list options to the
-                        ' start program names, is set only after EinstellungenSchreiben has run.
-                        EinstellungenSchreiben()
 
                         frmHaupt.but_PPHinzu.Enabled = Not APPSetting.ProgrammAuswahlSperren
                         frmHaupt.but_Palettenprogramm_Auswahl.Enabled = Not APPSetting.ProgrammAuswahlSperren
@@ -549,7 +546,9 @@ Partial Public Class frmEinstellungen
 
                         .NachEinscannenImmerEinProgrammStartenPalettenlauf = chkNachEinscannenImmerEinProgrammStartenPalettenlauf.Checked
                         .StartProgrammNamePalettenlauf = lblStartProgrammNamePalettenlauf.Text
-
+                        ' Written last, so the options from the start lists to the start program
+                        ' names above are saved as well.
+                        EinstellungenSchreiben()
 
                     End With
 
