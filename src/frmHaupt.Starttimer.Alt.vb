@@ -183,7 +183,9 @@ Partial Public Class frmHaupt
             Dim hti As DataGridView.HitTestInfo = Nothing
             Dim dgv As DataGridViewCell = Nothing
             With dgvFictureAssignment
-                hti = .HitTest(e.Location.X, e.Location.Y)
+                ' e.Location is relative to the cell, so the cell's place in the grid is added.
+                Dim Zelle As Rectangle = .GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, False)
+                hti = .HitTest(Zelle.X + e.Location.X, Zelle.Y + e.Location.Y)
 
                 If hti.Type = DataGridViewHitTestType.Cell Then
                     ' The place number under the mouse is shown in the window title.
