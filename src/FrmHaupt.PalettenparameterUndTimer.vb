@@ -146,8 +146,9 @@ Partial Public Class FrmHaupt
                             tbx_AnzahlDerTeile.Text = PartsCount()
 
                             AddHandler tbx_AnzahlDerTeile.TextChanged, AddressOf Tbx_AnzahlDerTeile_TextChanged
-                        Else
-
+                        ElseIf Anzahl >= 1 Then
+                            ' Without places the run stays, or the run 0 reset below would undo
+                            ' the cap for ever.
                             tbx_AktuellerLauf.Text = Anzahl
                         End If
 

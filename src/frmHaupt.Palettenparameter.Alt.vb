@@ -47,8 +47,9 @@ Partial Public Class frmHaupt
                         tbx_AktuellerLauf.Text + 1
                 Else
 
-                    ' The run number is capped at the number of places on the plate.
-                    tbx_AktuellerLauf.Text = Teile_
+                    ' The run number is capped at the number of places on the plate. Without
+                    ' places it stays, or the run 0 reset below would undo the cap for ever.
+                    If Teile_ >= 1 Then tbx_AktuellerLauf.Text = Teile_
                 End If
 
                 If sender.text = 0 Then

@@ -293,6 +293,12 @@ Public Class PalettenlaufTests
     Public Sub VersatzFolgtDerSchlangenlinieUndDenGewaehltenRichtungen()
         ImUiThread(Sub()
                        Dim Haupt = Starten()
+                       ' No program chosen yet, rows 0: there are no places, and a typed run stays as it is.
+                       APPSetting.APP_Open = True
+                       Haupt.tbx_ReihenRichtungAnzahlDerVersaetze.Text = "0"
+                       Haupt.tbx_AktuellerLauf.Text = "2"
+                       Assert.Equal("2", Haupt.tbx_AktuellerLauf.Text)
+                       APPSetting.APP_Open = False
                        Vorbereiten(Haupt, 2, 2, Messprogramm)
                        ' Spannplatzrichtung X -> Y, die Reihenrichtung wird Z
                        Klicken(Haupt.Lbl_SpannplatzRichtung)
