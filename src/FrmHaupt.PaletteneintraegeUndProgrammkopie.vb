@@ -195,15 +195,15 @@ Partial Public Class FrmHaupt
 
     Private Sub Grt_Messauftrag_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles dgvMessauftragMehrfachlauf.RowsAdded
         Try
-            With dgvMessauftragEinzell
+            With dgvMessauftragMehrfachlauf
                 ' Renumbers only while APP_Open. Each row with a program gets its position plus
                 ' one, e.g. the third row gets 3. Rows with an empty program keep their old
                 ' number.
                 If APPSetting.APP_Open Then
                     For i As Integer = 0 To .RowCount - 1
-                        If .Rows(i).Cells("Programm_Einzell") IsNot Nothing Then
-                            If Not .Rows(i).Cells("Programm_Einzell").Value = "" Then
-                                .Rows(i).Cells("Nummer_Einzell").Value = i + 1
+                        If .Rows(i).Cells("Programm_Mehrfach") IsNot Nothing Then
+                            If Not .Rows(i).Cells("Programm_Mehrfach").Value = "" Then
+                                .Rows(i).Cells("Nummer_Mehrfach").Value = i + 1
                             End If
                         End If
                     Next
@@ -217,12 +217,12 @@ Partial Public Class FrmHaupt
 
     Private Sub Grt_Messauftrag_RowsRemoved(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles dgvMessauftragMehrfachlauf.RowsRemoved
         Try
-            With dgvMessauftragEinzell
+            With dgvMessauftragMehrfachlauf
                 If APPSetting.APP_Open Then
                     For i As Integer = 0 To .RowCount - 1
-                        If .Rows(i).Cells("Programm_Einzell") IsNot Nothing Then
-                            If Not .Rows(i).Cells("Programm_Einzell").Value = "" Then
-                                .Rows(i).Cells("Nummer_Einzell").Value = i + 1
+                        If .Rows(i).Cells("Programm_Mehrfach") IsNot Nothing Then
+                            If Not .Rows(i).Cells("Programm_Mehrfach").Value = "" Then
+                                .Rows(i).Cells("Nummer_Mehrfach").Value = i + 1
                             End If
                         End If
                     Next

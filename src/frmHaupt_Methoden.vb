@@ -49,7 +49,7 @@ Partial Public Class frmHaupt
 
 	Private Sub grt_Messauftrag_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles dgvMessauftragMehrfachlauf.RowsAdded
 		Try
-			With dgvMessauftragEinzell
+			With dgvMessauftragMehrfachlauf
 				' No renumbering until APP_Open is set.
 				If APPSetting.APP_Open Then
 					' beim Zufügen eines Programmes die Nummerierung in der Liste entsprechend anpassen
@@ -57,8 +57,8 @@ Partial Public Class frmHaupt
 						' An empty cell, including a new row whose value is Nothing, compares
 						' equal to "". Such rows keep no number. Numbers follow the row index, so
 						' a blank row leaves a gap.
-						If Not .Rows(iZAehler).Cells("Programm_Einzell").Value = "" Then
-							.Rows(iZAehler).Cells("Nummer_Einzell").Value = iZAehler + 1
+						If Not .Rows(iZAehler).Cells("Programm_Mehrfach").Value = "" Then
+							.Rows(iZAehler).Cells("Nummer_Mehrfach").Value = iZAehler + 1
 						End If
 					Next
 				End If
@@ -70,12 +70,12 @@ Partial Public Class frmHaupt
 
 	Private Sub grt_Messauftrag_RowsRemoved(sender As Object, e As DataGridViewRowsRemovedEventArgs) Handles dgvMessauftragMehrfachlauf.RowsRemoved
 		Try
-			With dgvMessauftragEinzell
+			With dgvMessauftragMehrfachlauf
 				If APPSetting.APP_Open Then
 					' beim Entfernen eines Programmes die Nummerierung in der Liste entsprechend anpassen
 					For iZAehler As Integer = 0 To .RowCount - 1
-						If Not .Rows(iZAehler).Cells("Programm_Einzell").Value = "" Then
-							.Rows(iZAehler).Cells("Nummer_Einzell").Value = iZAehler + 1
+						If Not .Rows(iZAehler).Cells("Programm_Mehrfach").Value = "" Then
+							.Rows(iZAehler).Cells("Nummer_Mehrfach").Value = iZAehler + 1
 						End If
 					Next
 				End If
