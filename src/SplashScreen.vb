@@ -42,13 +42,13 @@ Public Class SplashScreen
     Private nStartPos As Point ' Fenster Startposition merken
     Private nDragPos As Point  ' Mauszeiger Dragposition
 
-    Private Sub Splash_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+    Private Sub Splash_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         If e.Button <> Windows.Forms.MouseButtons.Left Then Exit Sub
         nStartPos = Me.Location   ' aktuelle Fenster Location merken
         nDragPos = Me.PointToScreen(New Point(e.X, e.Y)) ' aktuelle Position merken
     End Sub
 
-    Private Sub Splash_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Private Sub Splash_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         If e.Button <> Windows.Forms.MouseButtons.Left Then Exit Sub
         Dim nDragNewPos As Point
         nDragNewPos = Me.PointToScreen(New Point(e.X, e.Y)) ' Verschiebung des Mauszeigers (neue Position) ermitteln

@@ -103,7 +103,7 @@ Public NotInheritable Class frmStartanzeige
     Private nStartPos As Point
     Private nDragPos As Point
 
-    Private Sub Startanzeige_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+    Private Sub Startanzeige_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs)
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
 
@@ -114,7 +114,7 @@ Public NotInheritable Class frmStartanzeige
 
     End Sub
 
-    Private Sub Startanzeige_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Private Sub Startanzeige_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs)
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
 

@@ -94,6 +94,15 @@ Public Class FensterTests
                        Assert.Contains(APPSetting.FolderAlleUserEinstellungen, Info)
                        Assert.Contains("License valid: No", Info)
                        Assert.True(Haupt.Visible)
+
+                       ' The start screens follow the mouse that drags them, by the mouse's own way.
+                       For Each Anzeige As Form In {Global.PCDMIS_OI.My.MyProject.Forms.frmStartanzeige, New Splash()}
+                           Anzeige.Show()
+                           Anzeige.Location = New Point(100, 100)
+                           GetType(Control).GetMethod("OnMouseDown", NP).Invoke(Anzeige, {New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0)})
+                           GetType(Control).GetMethod("OnMouseMove", NP).Invoke(Anzeige, {New MouseEventArgs(MouseButtons.Left, 0, 30, 20, 0)})
+                           Assert.Equal(New Point(120, 110), Anzeige.Location)
+                       Next
                    End Sub)
     End Sub
 
